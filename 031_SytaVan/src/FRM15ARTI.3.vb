@@ -1,0 +1,580 @@
+Partial Public Class FRM15ARTI
+    Inherits SytaVan.FRM__CHIL
+
+    Private Sub InitializeComponentPart2()
+        Me.edAr_hhcodviti.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhcodviti.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhcodviti.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhcodviti.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhcodviti.Properties.AutoHeight = False
+        Me.edAr_hhcodviti.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhcodviti.Properties.MaxLength = 65536
+        Me.edAr_hhcodviti.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhcodviti.Size = New System.Drawing.Size(113, 20)
+        Me.edAr_hhcodviti.TabIndex = 602
+        Me.lbXx_hhcodviti.BackColor = System.Drawing.Color.Transparent
+        Me.lbXx_hhcodviti.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbXx_hhcodviti.Location = New System.Drawing.Point(221, 28)
+        Me.lbXx_hhcodviti.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbXx_hhcodviti.Name = "lbXx_hhcodviti"
+        Me.lbXx_hhcodviti.SOLNONEXDbField = ""
+        Me.lbXx_hhcodviti.Size = New System.Drawing.Size(259, 20)
+        Me.lbXx_hhcodviti.TabIndex = 628
+        Me.lbXx_hhcodviti.Tooltip = ""
+        Me.lbXx_hhcodviti.UseMnemonic = False
+        Me.edAr_hhcoddenom.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhcoddenom.EditValue = "0"
+        Me.edAr_hhcoddenom.Location = New System.Drawing.Point(100, 55)
+        Me.edAr_hhcoddenom.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhcoddenom.Name = "edAr_hhcoddenom"
+        Me.edAr_hhcoddenom.SOLNONEXDbField = ""
+        Me.edAr_hhcoddenom.SOLNONEXFormat = "0"
+        Me.edAr_hhcoddenom.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhcoddenom.SOLNONEXOldValue = ""
+        Me.edAr_hhcoddenom.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhcoddenom.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhcoddenom.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhcoddenom.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhcoddenom.Properties.AutoHeight = False
+        Me.edAr_hhcoddenom.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhcoddenom.Properties.MaxLength = 65536
+        Me.edAr_hhcoddenom.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhcoddenom.Size = New System.Drawing.Size(113, 20)
+        Me.edAr_hhcoddenom.TabIndex = 602
+        Me.lbXx_hhcoddenom.BackColor = System.Drawing.Color.Transparent
+        Me.lbXx_hhcoddenom.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbXx_hhcoddenom.Location = New System.Drawing.Point(221, 55)
+        Me.lbXx_hhcoddenom.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbXx_hhcoddenom.Name = "lbXx_hhcoddenom"
+        Me.lbXx_hhcoddenom.SOLNONEXDbField = ""
+        Me.lbXx_hhcoddenom.Size = New System.Drawing.Size(259, 20)
+        Me.lbXx_hhcoddenom.TabIndex = 628
+        Me.lbXx_hhcoddenom.Tooltip = ""
+        Me.lbXx_hhcoddenom.UseMnemonic = False
+        Me.edAr_hhlitri.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhlitri.Location = New System.Drawing.Point(100, 83)
+        Me.edAr_hhlitri.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhlitri.Name = "edAr_hhlitri"
+        Me.edAr_hhlitri.SOLNONEXDbField = ""
+        Me.edAr_hhlitri.SOLNONEXFormat = "0"
+        Me.edAr_hhlitri.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhlitri.SOLNONEXOldValue = ""
+        Me.edAr_hhlitri.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhlitri.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhlitri.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhlitri.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhlitri.Properties.AutoHeight = False
+        Me.edAr_hhlitri.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhlitri.Properties.MaxLength = 65536
+        Me.edAr_hhlitri.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhlitri.Size = New System.Drawing.Size(113, 20)
+        Me.edAr_hhlitri.TabIndex = 24
+        Me.lbAr_hhlitri.AutoSize = True
+        Me.lbAr_hhlitri.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhlitri.Location = New System.Drawing.Point(11, 88)
+        Me.lbAr_hhlitri.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhlitri.Name = "lbAr_hhlitri"
+        Me.lbAr_hhlitri.SOLNONEXDbField = ""
+        Me.lbAr_hhlitri.Size = New System.Drawing.Size(24, 13)
+        Me.lbAr_hhlitri.TabIndex = 600
+        Me.lbAr_hhlitri.Text = "Litri"
+        Me.lbAr_hhlitri.Tooltip = ""
+        Me.lbAr_hhlitri.UseMnemonic = False
+        Me.lbAr_hhmetodospu.AutoSize = True
+        Me.lbAr_hhmetodospu.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhmetodospu.Location = New System.Drawing.Point(397, 204)
+        Me.lbAr_hhmetodospu.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhmetodospu.Name = "lbAr_hhmetodospu"
+        Me.lbAr_hhmetodospu.SOLNONEXDbField = ""
+        Me.lbAr_hhmetodospu.Size = New System.Drawing.Size(93, 13)
+        Me.lbAr_hhmetodospu.TabIndex = 600
+        Me.lbAr_hhmetodospu.Text = "Metodo spumante"
+        Me.lbAr_hhmetodospu.Tooltip = ""
+        Me.lbAr_hhmetodospu.UseMnemonic = False
+        Me.lbAr_hhnaturaspu.AutoSize = True
+        Me.lbAr_hhnaturaspu.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhnaturaspu.Location = New System.Drawing.Point(397, 231)
+        Me.lbAr_hhnaturaspu.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhnaturaspu.Name = "lbAr_hhnaturaspu"
+        Me.lbAr_hhnaturaspu.SOLNONEXDbField = ""
+        Me.lbAr_hhnaturaspu.Size = New System.Drawing.Size(90, 13)
+        Me.lbAr_hhnaturaspu.TabIndex = 600
+        Me.lbAr_hhnaturaspu.Text = "Natura spumante"
+        Me.lbAr_hhnaturaspu.Tooltip = ""
+        Me.lbAr_hhnaturaspu.UseMnemonic = False
+        Me.lbAr_hhcodconf.AutoSize = True
+        Me.lbAr_hhcodconf.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcodconf.Location = New System.Drawing.Point(11, 204)
+        Me.lbAr_hhcodconf.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcodconf.Name = "lbAr_hhcodconf"
+        Me.lbAr_hhcodconf.SOLNONEXDbField = ""
+        Me.lbAr_hhcodconf.Size = New System.Drawing.Size(78, 13)
+        Me.lbAr_hhcodconf.TabIndex = 600
+        Me.lbAr_hhcodconf.Text = "Codice confez."
+        Me.lbAr_hhcodconf.Tooltip = ""
+        Me.lbAr_hhcodconf.UseMnemonic = False
+        Me.lbAr_hhcodviti.AutoSize = True
+        Me.lbAr_hhcodviti.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcodviti.Location = New System.Drawing.Point(11, 33)
+        Me.lbAr_hhcodviti.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcodviti.Name = "lbAr_hhcodviti"
+        Me.lbAr_hhcodviti.SOLNONEXDbField = ""
+        Me.lbAr_hhcodviti.Size = New System.Drawing.Size(74, 13)
+        Me.lbAr_hhcodviti.TabIndex = 600
+        Me.lbAr_hhcodviti.Text = "Codice vitigno"
+        Me.lbAr_hhcodviti.Tooltip = ""
+        Me.lbAr_hhcodviti.UseMnemonic = False
+        Me.lbAr_hhcoddenom.AutoSize = True
+        Me.lbAr_hhcoddenom.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcoddenom.Location = New System.Drawing.Point(11, 60)
+        Me.lbAr_hhcoddenom.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcoddenom.Name = "lbAr_hhcoddenom"
+        Me.lbAr_hhcoddenom.SOLNONEXDbField = ""
+        Me.lbAr_hhcoddenom.Size = New System.Drawing.Size(78, 13)
+        Me.lbAr_hhcoddenom.TabIndex = 600
+        Me.lbAr_hhcoddenom.Text = "Codice denom."
+        Me.lbAr_hhcoddenom.Tooltip = ""
+        Me.lbAr_hhcoddenom.UseMnemonic = False
+        Me.lbAr_hhtipovino.AutoSize = True
+        Me.lbAr_hhtipovino.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhtipovino.Location = New System.Drawing.Point(397, 175)
+        Me.lbAr_hhtipovino.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhtipovino.Name = "lbAr_hhtipovino"
+        Me.lbAr_hhtipovino.SOLNONEXDbField = ""
+        Me.lbAr_hhtipovino.Size = New System.Drawing.Size(50, 13)
+        Me.lbAr_hhtipovino.TabIndex = 600
+        Me.lbAr_hhtipovino.Text = "Tipo vino"
+        Me.lbAr_hhtipovino.Tooltip = ""
+        Me.lbAr_hhtipovino.UseMnemonic = False
+        Me.cbAr_hhtipovino.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cbAr_hhtipovino.DataSource = Nothing
+        Me.cbAr_hhtipovino.DisplayMember = ""
+        Me.cbAr_hhtipovino.Location = New System.Drawing.Point(495, 172)
+        Me.cbAr_hhtipovino.Margin = New System.Windows.Forms.Padding(5)
+        Me.cbAr_hhtipovino.Name = "cbAr_hhtipovino"
+        Me.cbAr_hhtipovino.SOLNONEXDbField = ""
+        Me.cbAr_hhtipovino.Properties.AutoHeight = False
+        Me.cbAr_hhtipovino.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbAr_hhtipovino.Properties.DropDownRows = 30
+        Me.cbAr_hhtipovino.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
+        Me.cbAr_hhtipovino.SelectedValue = ""
+        Me.cbAr_hhtipovino.Size = New System.Drawing.Size(162, 20)
+        Me.cbAr_hhtipovino.TabIndex = 605
+        Me.cbAr_hhtipovino.ValueMember = ""
+        Me.lbAr_hhvalorizz.AutoSize = True
+        Me.lbAr_hhvalorizz.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhvalorizz.Location = New System.Drawing.Point(11, 175)
+        Me.lbAr_hhvalorizz.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhvalorizz.Name = "lbAr_hhvalorizz"
+        Me.lbAr_hhvalorizz.SOLNONEXDbField = ""
+        Me.lbAr_hhvalorizz.Size = New System.Drawing.Size(74, 13)
+        Me.lbAr_hhvalorizz.TabIndex = 600
+        Me.lbAr_hhvalorizz.Text = "Valorizzazione"
+        Me.lbAr_hhvalorizz.Tooltip = ""
+        Me.lbAr_hhvalorizz.UseMnemonic = False
+        Me.cbAr_hhvalorizz.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cbAr_hhvalorizz.DataSource = Nothing
+        Me.cbAr_hhvalorizz.DisplayMember = ""
+        Me.cbAr_hhvalorizz.Location = New System.Drawing.Point(100, 172)
+        Me.cbAr_hhvalorizz.Margin = New System.Windows.Forms.Padding(5)
+        Me.cbAr_hhvalorizz.Name = "cbAr_hhvalorizz"
+        Me.cbAr_hhvalorizz.SOLNONEXDbField = ""
+        Me.cbAr_hhvalorizz.Properties.AutoHeight = False
+        Me.cbAr_hhvalorizz.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbAr_hhvalorizz.Properties.DropDownRows = 30
+        Me.cbAr_hhvalorizz.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
+        Me.cbAr_hhvalorizz.SelectedValue = ""
+        Me.cbAr_hhvalorizz.Size = New System.Drawing.Size(213, 20)
+        Me.cbAr_hhvalorizz.TabIndex = 605
+        Me.cbAr_hhvalorizz.ValueMember = ""
+        Me.edAr_hhcodcont.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhcodcont.EditValue = "0"
+        Me.edAr_hhcodcont.Location = New System.Drawing.Point(100, 227)
+        Me.edAr_hhcodcont.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhcodcont.Name = "edAr_hhcodcont"
+        Me.edAr_hhcodcont.SOLNONEXDbField = ""
+        Me.edAr_hhcodcont.SOLNONEXFormat = "0"
+        Me.edAr_hhcodcont.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhcodcont.SOLNONEXOldValue = ""
+        Me.edAr_hhcodcont.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhcodcont.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhcodcont.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhcodcont.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhcodcont.Properties.AutoHeight = False
+        Me.edAr_hhcodcont.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhcodcont.Properties.MaxLength = 65536
+        Me.edAr_hhcodcont.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhcodcont.Size = New System.Drawing.Size(71, 20)
+        Me.edAr_hhcodcont.TabIndex = 602
+        Me.lbXx_hhcodcont.BackColor = System.Drawing.Color.Transparent
+        Me.lbXx_hhcodcont.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbXx_hhcodcont.Location = New System.Drawing.Point(181, 227)
+        Me.lbXx_hhcodcont.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbXx_hhcodcont.Name = "lbXx_hhcodcont"
+        Me.lbXx_hhcodcont.SOLNONEXDbField = ""
+        Me.lbXx_hhcodcont.Size = New System.Drawing.Size(204, 20)
+        Me.lbXx_hhcodcont.TabIndex = 628
+        Me.lbXx_hhcodcont.Tooltip = ""
+        Me.lbXx_hhcodcont.UseMnemonic = False
+        Me.lbAr_hhcodcont.AutoSize = True
+        Me.lbAr_hhcodcont.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcodcont.Location = New System.Drawing.Point(11, 231)
+        Me.lbAr_hhcodcont.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcodcont.Name = "lbAr_hhcodcont"
+        Me.lbAr_hhcodcont.SOLNONEXDbField = ""
+        Me.lbAr_hhcodcont.Size = New System.Drawing.Size(68, 13)
+        Me.lbAr_hhcodcont.TabIndex = 600
+        Me.lbAr_hhcodcont.Text = "Codice pallet"
+        Me.lbAr_hhcodcont.Tooltip = ""
+        Me.lbAr_hhcodcont.UseMnemonic = False
+        Me.fmOpzioni.AllowDrop = True
+        Me.fmOpzioni.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.fmOpzioni.Appearance.Options.UseBackColor = True
+        Me.fmOpzioni.Controls.Add(Me.ckAr_hhstampadaa)
+        Me.fmOpzioni.Controls.Add(Me.ckAr_hhstarimb)
+        Me.fmOpzioni.Controls.Add(Me.ckAr_hhstarmaf)
+        Me.fmOpzioni.Controls.Add(Me.ckAr_hhstarmcr)
+        Me.fmOpzioni.Controls.Add(Me.ckAr_hhvuoto)
+        Me.fmOpzioni.Cursor = System.Windows.Forms.Cursors.Default
+        Me.fmOpzioni.Location = New System.Drawing.Point(490, 25)
+        Me.fmOpzioni.Margin = New System.Windows.Forms.Padding(5)
+        Me.fmOpzioni.Name = "fmOpzioni"
+        Me.fmOpzioni.Size = New System.Drawing.Size(167, 140)
+        Me.fmOpzioni.TabIndex = 0
+        Me.fmOpzioni.Text = "OPZIONI"
+        Me.ckAr_hhstampadaa.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ckAr_hhstampadaa.Location = New System.Drawing.Point(11, 89)
+        Me.ckAr_hhstampadaa.Margin = New System.Windows.Forms.Padding(5)
+        Me.ckAr_hhstampadaa.Name = "ckAr_hhstampadaa"
+        Me.ckAr_hhstampadaa.SOLNONEXCheckValue = "S"
+        Me.ckAr_hhstampadaa.SOLNONEXUnCheckValue = "N"
+        Me.ckAr_hhstampadaa.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.ckAr_hhstampadaa.Properties.Appearance.Options.UseBackColor = True
+        Me.ckAr_hhstampadaa.Properties.AutoHeight = False
+        Me.ckAr_hhstampadaa.Properties.Caption = "Stampa su &DAA"
+        Me.ckAr_hhstampadaa.Size = New System.Drawing.Size(209, 19)
+        Me.ckAr_hhstampadaa.TabIndex = 633
+        Me.ckAr_hhstarimb.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ckAr_hhstarimb.Location = New System.Drawing.Point(11, 45)
+        Me.ckAr_hhstarimb.Margin = New System.Windows.Forms.Padding(5)
+        Me.ckAr_hhstarimb.Name = "ckAr_hhstarimb"
+        Me.ckAr_hhstarimb.SOLNONEXCheckValue = "S"
+        Me.ckAr_hhstarimb.SOLNONEXUnCheckValue = "N"
+        Me.ckAr_hhstarimb.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.ckAr_hhstarimb.Properties.Appearance.Options.UseBackColor = True
+        Me.ckAr_hhstarimb.Properties.AutoHeight = False
+        Me.ckAr_hhstarimb.Properties.Caption = "Stampa su Reg &Imb."
+        Me.ckAr_hhstarimb.Size = New System.Drawing.Size(209, 19)
+        Me.ckAr_hhstarimb.TabIndex = 6331
+        Me.ckAr_hhstarmaf.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ckAr_hhstarmaf.Location = New System.Drawing.Point(11, 22)
+        Me.ckAr_hhstarmaf.Margin = New System.Windows.Forms.Padding(5)
+        Me.ckAr_hhstarmaf.Name = "ckAr_hhstarmaf"
+        Me.ckAr_hhstarmaf.SOLNONEXCheckValue = "S"
+        Me.ckAr_hhstarmaf.SOLNONEXUnCheckValue = "N"
+        Me.ckAr_hhstarmaf.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.ckAr_hhstarmaf.Properties.Appearance.Options.UseBackColor = True
+        Me.ckAr_hhstarmaf.Properties.AutoHeight = False
+        Me.ckAr_hhstarmaf.Properties.Caption = "Stampa su reg. &MAF"
+        Me.ckAr_hhstarmaf.Size = New System.Drawing.Size(209, 19)
+        Me.ckAr_hhstarmaf.TabIndex = 633
+        Me.ckAr_hhstarmcr.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ckAr_hhstarmcr.Location = New System.Drawing.Point(11, 67)
+        Me.ckAr_hhstarmcr.Margin = New System.Windows.Forms.Padding(5)
+        Me.ckAr_hhstarmcr.Name = "ckAr_hhstarmcr"
+        Me.ckAr_hhstarmcr.SOLNONEXCheckValue = "S"
+        Me.ckAr_hhstarmcr.SOLNONEXUnCheckValue = "N"
+        Me.ckAr_hhstarmcr.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.ckAr_hhstarmcr.Properties.Appearance.Options.UseBackColor = True
+        Me.ckAr_hhstarmcr.Properties.AutoHeight = False
+        Me.ckAr_hhstarmcr.Properties.Caption = "Stampa su reg. MC&R"
+        Me.ckAr_hhstarmcr.Size = New System.Drawing.Size(209, 19)
+        Me.ckAr_hhstarmcr.TabIndex = 633
+        Me.ckAr_hhvuoto.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ckAr_hhvuoto.Location = New System.Drawing.Point(11, 111)
+        Me.ckAr_hhvuoto.Margin = New System.Windows.Forms.Padding(5)
+        Me.ckAr_hhvuoto.Name = "ckAr_hhvuoto"
+        Me.ckAr_hhvuoto.SOLNONEXCheckValue = "S"
+        Me.ckAr_hhvuoto.SOLNONEXUnCheckValue = "N"
+        Me.ckAr_hhvuoto.Properties.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.ckAr_hhvuoto.Properties.Appearance.Options.UseBackColor = True
+        Me.ckAr_hhvuoto.Properties.AutoHeight = False
+        Me.ckAr_hhvuoto.Properties.Caption = "&Vuoto"
+        Me.ckAr_hhvuoto.Size = New System.Drawing.Size(209, 19)
+        Me.ckAr_hhvuoto.TabIndex = 633
+        Me.fmAcciseDAA.AllowDrop = True
+        Me.fmAcciseDAA.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.fmAcciseDAA.Appearance.Options.UseBackColor = True
+        Me.fmAcciseDAA.Controls.Add(Me.lbAr_hhcadd)
+        Me.fmAcciseDAA.Controls.Add(Me.edAr_hhcadd)
+        Me.fmAcciseDAA.Controls.Add(Me.lbAr_hhtaric)
+        Me.fmAcciseDAA.Controls.Add(Me.edAr_hhtaric)
+        Me.fmAcciseDAA.Controls.Add(Me.lbAr_hhcpa)
+        Me.fmAcciseDAA.Controls.Add(Me.edAr_hhcpa)
+        Me.fmAcciseDAA.Controls.Add(Me.lbNC)
+        Me.fmAcciseDAA.Controls.Add(Me.lbXx_hhNC)
+        Me.fmAcciseDAA.Cursor = System.Windows.Forms.Cursors.Default
+        Me.fmAcciseDAA.Location = New System.Drawing.Point(7, 257)
+        Me.fmAcciseDAA.Margin = New System.Windows.Forms.Padding(5)
+        Me.fmAcciseDAA.Name = "fmAcciseDAA"
+        Me.fmAcciseDAA.Size = New System.Drawing.Size(650, 66)
+        Me.fmAcciseDAA.TabIndex = 0
+        Me.fmAcciseDAA.Text = "Codifica per Accise/DAA telematico"
+        Me.lbAr_hhcadd.AutoSize = True
+        Me.lbAr_hhcadd.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcadd.Location = New System.Drawing.Point(509, 29)
+        Me.lbAr_hhcadd.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcadd.Name = "lbAr_hhcadd"
+        Me.lbAr_hhcadd.SOLNONEXDbField = ""
+        Me.lbAr_hhcadd.Size = New System.Drawing.Size(35, 13)
+        Me.lbAr_hhcadd.TabIndex = 600
+        Me.lbAr_hhcadd.Text = "CADD"
+        Me.lbAr_hhcadd.Tooltip = ""
+        Me.lbAr_hhcadd.UseMnemonic = False
+        Me.edAr_hhcadd.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhcadd.Location = New System.Drawing.Point(555, 24)
+        Me.edAr_hhcadd.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhcadd.Name = "edAr_hhcadd"
+        Me.edAr_hhcadd.SOLNONEXDbField = ""
+        Me.edAr_hhcadd.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhcadd.SOLNONEXOldValue = ""
+        Me.edAr_hhcadd.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhcadd.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhcadd.Properties.AutoHeight = False
+        Me.edAr_hhcadd.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhcadd.Properties.MaxLength = 65536
+        Me.edAr_hhcadd.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhcadd.Size = New System.Drawing.Size(76, 20)
+        Me.edAr_hhcadd.TabIndex = 617
+        Me.lbAr_hhtaric.AutoSize = True
+        Me.lbAr_hhtaric.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhtaric.Location = New System.Drawing.Point(327, 31)
+        Me.lbAr_hhtaric.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhtaric.Name = "lbAr_hhtaric"
+        Me.lbAr_hhtaric.SOLNONEXDbField = ""
+        Me.lbAr_hhtaric.Size = New System.Drawing.Size(38, 13)
+        Me.lbAr_hhtaric.TabIndex = 600
+        Me.lbAr_hhtaric.Text = "TARIC"
+        Me.lbAr_hhtaric.Tooltip = ""
+        Me.lbAr_hhtaric.UseMnemonic = False
+        Me.edAr_hhtaric.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhtaric.Location = New System.Drawing.Point(376, 26)
+        Me.edAr_hhtaric.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhtaric.Name = "edAr_hhtaric"
+        Me.edAr_hhtaric.SOLNONEXDbField = ""
+        Me.edAr_hhtaric.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhtaric.SOLNONEXOldValue = ""
+        Me.edAr_hhtaric.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhtaric.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhtaric.Properties.AutoHeight = False
+        Me.edAr_hhtaric.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhtaric.Properties.MaxLength = 65536
+        Me.edAr_hhtaric.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhtaric.Size = New System.Drawing.Size(64, 20)
+        Me.edAr_hhtaric.TabIndex = 617
+        Me.lbAr_hhcpa.AutoSize = True
+        Me.lbAr_hhcpa.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhcpa.Location = New System.Drawing.Point(10, 31)
+        Me.lbAr_hhcpa.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhcpa.Name = "lbAr_hhcpa"
+        Me.lbAr_hhcpa.SOLNONEXDbField = ""
+        Me.lbAr_hhcpa.Size = New System.Drawing.Size(27, 13)
+        Me.lbAr_hhcpa.TabIndex = 600
+        Me.lbAr_hhcpa.Text = "CPA"
+        Me.lbAr_hhcpa.Tooltip = ""
+        Me.lbAr_hhcpa.UseMnemonic = False
+        Me.edAr_hhcpa.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhcpa.Location = New System.Drawing.Point(38, 26)
+        Me.edAr_hhcpa.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhcpa.Name = "edAr_hhcpa"
+        Me.edAr_hhcpa.SOLNONEXDbField = ""
+        Me.edAr_hhcpa.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhcpa.SOLNONEXOldValue = ""
+        Me.edAr_hhcpa.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhcpa.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhcpa.Properties.AutoHeight = False
+        Me.edAr_hhcpa.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhcpa.Properties.MaxLength = 65536
+        Me.edAr_hhcpa.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhcpa.Size = New System.Drawing.Size(77, 20)
+        Me.edAr_hhcpa.TabIndex = 617
+        Me.lbNC.AutoSize = True
+        Me.lbNC.BackColor = System.Drawing.Color.Transparent
+        Me.lbNC.Location = New System.Drawing.Point(149, 31)
+        Me.lbNC.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbNC.Name = "lbNC"
+        Me.lbNC.SOLNONEXDbField = ""
+        Me.lbNC.Size = New System.Drawing.Size(21, 13)
+        Me.lbNC.TabIndex = 600
+        Me.lbNC.Text = "NC"
+        Me.lbNC.Tooltip = ""
+        Me.lbNC.UseMnemonic = False
+        Me.lbXx_hhNC.BackColor = System.Drawing.Color.Transparent
+        Me.lbXx_hhNC.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lbXx_hhNC.Location = New System.Drawing.Point(175, 26)
+        Me.lbXx_hhNC.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbXx_hhNC.Name = "lbXx_hhNC"
+        Me.lbXx_hhNC.SOLNONEXDbField = ""
+        Me.lbXx_hhNC.Size = New System.Drawing.Size(116, 20)
+        Me.lbXx_hhNC.TabIndex = 669
+        Me.lbXx_hhNC.Tooltip = ""
+        Me.lbXx_hhNC.UseMnemonic = False
+        Me.fm15Gradi3.AllowDrop = True
+        Me.fm15Gradi3.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.fm15Gradi3.Appearance.Options.UseBackColor = True
+        Me.fm15Gradi3.Controls.Add(Me.edAr_hhseriedocgini)
+        Me.fm15Gradi3.Controls.Add(Me.edAr_hhseriedocgfin)
+        Me.fm15Gradi3.Controls.Add(Me.edAr_hhnumerodocgini)
+        Me.fm15Gradi3.Controls.Add(Me.edAr_hhnumerodocgfin)
+        Me.fm15Gradi3.Controls.Add(Me.lbAr_hhseriedocgini)
+        Me.fm15Gradi3.Controls.Add(Me.lbAr_hhseriedocgfin)
+        Me.fm15Gradi3.Cursor = System.Windows.Forms.Cursors.Default
+        Me.fm15Gradi3.Location = New System.Drawing.Point(166, 5)
+        Me.fm15Gradi3.Margin = New System.Windows.Forms.Padding(5)
+        Me.fm15Gradi3.Name = "fm15Gradi3"
+        Me.fm15Gradi3.Size = New System.Drawing.Size(669, 341)
+        Me.fm15Gradi3.TabIndex = 0
+        Me.fm15Gradi3.Text = "Fascetta DOCG"
+        Me.edAr_hhseriedocgini.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhseriedocgini.Location = New System.Drawing.Point(121, 28)
+        Me.edAr_hhseriedocgini.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhseriedocgini.Name = "edAr_hhseriedocgini"
+        Me.edAr_hhseriedocgini.SOLNONEXDbField = ""
+        Me.edAr_hhseriedocgini.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhseriedocgini.SOLNONEXOldValue = ""
+        Me.edAr_hhseriedocgini.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhseriedocgini.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhseriedocgini.Properties.AutoHeight = False
+        Me.edAr_hhseriedocgini.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhseriedocgini.Properties.MaxLength = 65536
+        Me.edAr_hhseriedocgini.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhseriedocgini.Size = New System.Drawing.Size(70, 20)
+        Me.edAr_hhseriedocgini.TabIndex = 617
+        Me.edAr_hhseriedocgfin.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhseriedocgfin.Location = New System.Drawing.Point(121, 56)
+        Me.edAr_hhseriedocgfin.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhseriedocgfin.Name = "edAr_hhseriedocgfin"
+        Me.edAr_hhseriedocgfin.SOLNONEXDbField = ""
+        Me.edAr_hhseriedocgfin.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhseriedocgfin.SOLNONEXOldValue = ""
+        Me.edAr_hhseriedocgfin.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhseriedocgfin.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhseriedocgfin.Properties.AutoHeight = False
+        Me.edAr_hhseriedocgfin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhseriedocgfin.Properties.MaxLength = 65536
+        Me.edAr_hhseriedocgfin.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhseriedocgfin.Size = New System.Drawing.Size(70, 20)
+        Me.edAr_hhseriedocgfin.TabIndex = 617
+        Me.edAr_hhnumerodocgini.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhnumerodocgini.Location = New System.Drawing.Point(201, 28)
+        Me.edAr_hhnumerodocgini.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhnumerodocgini.Name = "edAr_hhnumerodocgini"
+        Me.edAr_hhnumerodocgini.SOLNONEXDbField = ""
+        Me.edAr_hhnumerodocgini.SOLNONEXFormat = "0"
+        Me.edAr_hhnumerodocgini.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhnumerodocgini.SOLNONEXOldValue = ""
+        Me.edAr_hhnumerodocgini.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhnumerodocgini.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhnumerodocgini.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhnumerodocgini.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhnumerodocgini.Properties.AutoHeight = False
+        Me.edAr_hhnumerodocgini.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhnumerodocgini.Properties.MaxLength = 65536
+        Me.edAr_hhnumerodocgini.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhnumerodocgini.Size = New System.Drawing.Size(150, 20)
+        Me.edAr_hhnumerodocgini.TabIndex = 24
+        Me.edAr_hhnumerodocgfin.Cursor = System.Windows.Forms.Cursors.Default
+        Me.edAr_hhnumerodocgfin.Location = New System.Drawing.Point(201, 56)
+        Me.edAr_hhnumerodocgfin.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhnumerodocgfin.Name = "edAr_hhnumerodocgfin"
+        Me.edAr_hhnumerodocgfin.SOLNONEXDbField = ""
+        Me.edAr_hhnumerodocgfin.SOLNONEXFormat = "0"
+        Me.edAr_hhnumerodocgfin.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhnumerodocgfin.SOLNONEXOldValue = ""
+        Me.edAr_hhnumerodocgfin.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhnumerodocgfin.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.edAr_hhnumerodocgfin.Properties.AppearanceDisabled.ForeColor = System.Drawing.Color.Black
+        Me.edAr_hhnumerodocgfin.Properties.AppearanceDisabled.Options.UseForeColor = True
+        Me.edAr_hhnumerodocgfin.Properties.AutoHeight = False
+        Me.edAr_hhnumerodocgfin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.edAr_hhnumerodocgfin.Properties.MaxLength = 65536
+        Me.edAr_hhnumerodocgfin.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.edAr_hhnumerodocgfin.Size = New System.Drawing.Size(150, 20)
+        Me.edAr_hhnumerodocgfin.TabIndex = 24
+        Me.lbAr_hhseriedocgini.AutoSize = True
+        Me.lbAr_hhseriedocgini.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhseriedocgini.Location = New System.Drawing.Point(11, 32)
+        Me.lbAr_hhseriedocgini.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhseriedocgini.Name = "lbAr_hhseriedocgini"
+        Me.lbAr_hhseriedocgini.SOLNONEXDbField = ""
+        Me.lbAr_hhseriedocgini.Size = New System.Drawing.Size(106, 13)
+        Me.lbAr_hhseriedocgini.TabIndex = 600
+        Me.lbAr_hhseriedocgini.Text = "Serie/Numero iniziale"
+        Me.lbAr_hhseriedocgini.Tooltip = ""
+        Me.lbAr_hhseriedocgini.UseMnemonic = False
+        Me.lbAr_hhseriedocgfin.AutoSize = True
+        Me.lbAr_hhseriedocgfin.BackColor = System.Drawing.Color.Transparent
+        Me.lbAr_hhseriedocgfin.Location = New System.Drawing.Point(11, 61)
+        Me.lbAr_hhseriedocgfin.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.lbAr_hhseriedocgfin.Name = "lbAr_hhseriedocgfin"
+        Me.lbAr_hhseriedocgfin.SOLNONEXDbField = ""
+        Me.lbAr_hhseriedocgfin.Size = New System.Drawing.Size(101, 13)
+        Me.lbAr_hhseriedocgfin.TabIndex = 600
+        Me.lbAr_hhseriedocgfin.Text = "Serie/Numero finale"
+        Me.lbAr_hhseriedocgfin.Tooltip = ""
+        Me.lbAr_hhseriedocgfin.UseMnemonic = False
+        Me.fm15Gradi2.AllowDrop = True
+        Me.fm15Gradi2.Appearance.BackColor = System.Drawing.Color.Transparent
+        Me.fm15Gradi2.Appearance.Options.UseBackColor = True
+        Me.fm15Gradi2.Controls.Add(Me.cbAr_hhgruppouva)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhgradomin)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhresa)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhpercsupdoc)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhartsupero)
+        Me.fm15Gradi2.Controls.Add(Me.lbXx_hhartsupero)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhzonadoc)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhalboiscrizione)
+        Me.fm15Gradi2.Controls.Add(Me.edAr_hhtipovinificazione)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhgradomin)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhresa)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhpercsupdoc)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhartsupero)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhzonadoc)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhalboiscrizione)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhtipovinificazione)
+        Me.fm15Gradi2.Controls.Add(Me.lbAr_hhgruppouva)
+        Me.fm15Gradi2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.fm15Gradi2.Location = New System.Drawing.Point(167, 5)
+        Me.fm15Gradi2.Margin = New System.Windows.Forms.Padding(5)
+        Me.fm15Gradi2.Name = "fm15Gradi2"
+        Me.fm15Gradi2.Size = New System.Drawing.Size(668, 341)
+        Me.fm15Gradi2.TabIndex = 0
+        Me.fm15Gradi2.Text = "UVA"
+        Me.cbAr_hhgruppouva.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cbAr_hhgruppouva.DataSource = Nothing
+        Me.cbAr_hhgruppouva.DisplayMember = ""
+        Me.cbAr_hhgruppouva.Location = New System.Drawing.Point(111, 221)
+        Me.cbAr_hhgruppouva.Margin = New System.Windows.Forms.Padding(5)
+        Me.cbAr_hhgruppouva.Name = "cbAr_hhgruppouva"
+        Me.cbAr_hhgruppouva.SOLNONEXDbField = ""
+        Me.cbAr_hhgruppouva.Properties.AutoHeight = False
+        Me.cbAr_hhgruppouva.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cbAr_hhgruppouva.Properties.DropDownRows = 30
+        Me.cbAr_hhgruppouva.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
+        Me.cbAr_hhgruppouva.SelectedValue = ""
+        Me.cbAr_hhgruppouva.Size = New System.Drawing.Size(178, 20)
+        Me.cbAr_hhgruppouva.TabIndex = 605
+        Me.cbAr_hhgruppouva.ValueMember = ""
+        Me.edAr_hhgradomin.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.edAr_hhgradomin.Location = New System.Drawing.Point(111, 25)
+        Me.edAr_hhgradomin.Margin = New System.Windows.Forms.Padding(5)
+        Me.edAr_hhgradomin.Name = "edAr_hhgradomin"
+        Me.edAr_hhgradomin.SOLNONEXDbField = ""
+        Me.edAr_hhgradomin.SOLNONEXFormat = "0"
+        Me.edAr_hhgradomin.SOLNONEXForzaVisZoom = False
+        Me.edAr_hhgradomin.SOLNONEXOldValue = ""
+        Me.edAr_hhgradomin.Properties.Appearance.Options.UseTextOptions = True
+        Me.edAr_hhgradomin.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+    End Sub
+
+End Class

@@ -1,0 +1,11 @@
+using DevExpress.XtraEditors;
+using DevExpress.Data;
+using System.Windows.Forms;
+
+namespace SytaVan
+{
+    public partial class FROORGNNP : SytaVan.FRMORGNNP
+    {
+
+    }
+}

@@ -1,0 +1,48 @@
+Public Class fZoomDocumenti
+
+    Public Sub New(vCodiceTabella As String, vDB As Libreria.cDB, vTitolo As String)
+        MyBase.New(vCodiceTabella, vDB, vTitolo)
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview is set on the form, so Enter reaches this handler first and runs the search from
+    ''' whichever control has the focus.
+    ''' </summary>
+    Private Sub fZoomDocumenti_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Enter
+                Call Me.CercaRecord()
+        End Select
+    End Sub
+
+    Public Sub New(vStoredProcedure As cStored, vDB As Libreria.cDB, vTitolo As String)
+        MyBase.New(vStoredProcedure, vDB, vTitolo)
+        InitializeComponent()
+    End Sub
+
+    Private Sub fZoomDocumenti_Load(sender As Object, e As EventArgs)
+        spContenitore.Panel1Collapsed = False
+        lbRicerca1.Text = "Codice cliente"
+        lbRicerca2.Visible = False
+        lbRicerca3.Visible = False
+        tbRicerca2.Visible = False
+        tbRicerca3.Visible = False
+
+        Me.AcceptButton = btnCerca
+        Call SendKeys.Send("{TAB}")
+    End Sub
+
+    Protected Overrides Sub CercaRecord()
+        MyBase.CercaRecord()
+
+        If CStr(tbRicerca1.Text) > "" Then
+            mView.RowFilter = "tm_conto=" & tbRicerca1.Text
+        Else
+            ' An empty code clears the filter and shows every document.
+            mView.RowFilter = ""
+        End If
+
+        dgvZoom.Focus()
+    End Sub
+End Class
