@@ -1,7 +1,6 @@
-using AcciseAuto.Classi;
+using Accise.Libreria;
 using AcciseAuto.ModelDB;
 using AcciseAuto.Properties;
-using Crypto;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel.DataAnnotations;
@@ -105,6 +104,7 @@ namespace AcciseAuto
         private string ELENCO_UM_SCATOLE;
 
         public string MessaggioRitorno { get; set; }
+        public bool Esito { get; private set; }
 
         public CAccise(string pAmbienteReale, string pTipoFile, DateTime pDataFile, string pConnessioneArcproc, string pConnessioneAzienda)
             {
@@ -937,8 +937,8 @@ namespace AcciseAuto
             try
                 {
                 cFirmaDigitale f = new cFirmaDigitale();
-                string m;
-                ritorno = f.ApplicaFirmaDigitale(FileCertificato, PasswordKeystore, NomeCompletoFlusso, NomeCompletoFlussoP7M, out m);
+                string m = "";
+                ritorno = f.ApplicaFirmaDigitale(FileCertificato, PasswordKeystore, NomeCompletoFlusso, NomeCompletoFlussoP7M, ref m);
                 // Replaces MessaggioRitorno with the signer's message instead of appending to it,
                 // so text from earlier steps is dropped here.
                 MessaggioRitorno = m;
@@ -985,8 +985,8 @@ namespace AcciseAuto
                                 string sRitLs = s.ls(NomeFlussoSenzaEstensione + ".*");
                                 if (sRitLs.Contains(NomeFlussoP7M_ESITO) == true)
                                     {
-                                    string mess;
-                                    ritorno = s.ElaboraFileEsito(NomeFlussoP7M_ESITO, NomeCompletoFlusso_ESITO, "ALCOAV", out mess);
+                                    string mess = "";
+                                    ritorno = s.ElaboraFileEsito(NomeFlussoP7M_ESITO, NomeCompletoFlusso_ESITO, "ALCOAV", ref mess);
                                     MessaggioRitorno = mess;
                                     letto = true;
                                     break;
@@ -996,7 +996,7 @@ namespace AcciseAuto
                             if (!letto)
                                 {
                                 ritorno = false;
-                                MessaggioRitorno = "Errore trasmissione: Controllare esito sul sito. " + s.ElaboraFileRisposta(NomeFlussoP7M_RISPOSTA, NomeCompletoFlussoP7M_RISPOSTA) + Environment.NewLine;
+                                MessaggioRitorno = "Errore trasmissione: Controllare esito sul sito. " + s.ElaboraFileRisposta(NomeFlussoP7M_RISPOSTA, NomeCompletoFlussoP7M_RISPOSTA, "ALCOAV") + Environment.NewLine;
                                 }
                             }
                         else
@@ -1118,6 +1118,7 @@ namespace AcciseAuto
                     {
                     ritorno = InserisceNomeFile();
                     }
+                Esito = ritorno;
                 }
             catch (Exception ex)
                 {
