@@ -140,7 +140,7 @@ Public Class cFirmaDigitale
             Dim certV2 As Org.BouncyCastle.Asn1.Ess.SigningCertificateV2 = New Org.BouncyCastle.Asn1.Ess.SigningCertificateV2(
                 New Org.BouncyCastle.Asn1.Ess.EssCertIDv2() {
                     New Org.BouncyCastle.Asn1.Ess.EssCertIDv2(
-                        New AlgorithmIdentifier("2.16.840.1.101.3.4.2.1"),
+                        New X509.AlgorithmIdentifier("2.16.840.1.101.3.4.2.1"),
                         New SHA256Managed().ComputeHash(cert.RawData)
                     )
                 }
