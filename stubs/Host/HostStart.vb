@@ -1,7 +1,67 @@
 ' Stand-in for the host program's start (see README): opens the database, creates oApp and
 ' oMenu, loads the customisation assemblies and opens the child form named on the command line.
+' Usage: SytaVanHost.exe [FRMxxxx] [/ditta:CODE]; with no form named, the forms found are listed
+' to pick one.
 Public Module HostStart
     <STAThread()>
     Public Sub Main(ByVal args As String())
+        Application.EnableVisualStyles()
+        Dim strForm As String = ""
+        Dim strDitta As String = Configuration.ConfigurationManager.AppSettings("Ditta")
+        If strDitta Is Nothing Then strDitta = "PROVA"
+        For Each a As String In args
+            If a.StartsWith("/ditta:", StringComparison.OrdinalIgnoreCase) Then
+                strDitta = a.Substring(7)
+            Else
+                strForm = a
+            End If
+        Next
+
+        Dim oApp As New CLE__APP
+        oApp.Ditta = strDitta
+        oApp.Interattivo = True
+        Dim oMenu As New CLE__MENU(oApp)
+        HostLoader.CaricaAssembly()
+
+        If strForm = "" Then strForm = ScegliForm()
+        If strForm = "" Then Return
+        Dim frm As Form = ApriForm(oMenu, strForm)
+        If frm IsNot Nothing Then Application.Run(frm)
     End Sub
+
+    ''' <summary>Creates the child form strForm (or its customisation), calls its Init(oMenu, oParam,
+    ''' ditta); the form, or Nothing when it did not start (the reason is shown).</summary>
+    Public Function ApriForm(ByVal oMenu As CLE__MENU, ByVal strForm As String, Optional ByVal strParam As String = "") As Form
+        Dim frm As Object
+        Try
+            frm = HostLoader.CreaOggetto(strForm)
+        Catch ex As Exception
+            oMenu.App.MsgBoxErr(ex.Message)
+            Return Nothing
+        End Try
+        Dim oPar As New CLE__CLDP
+        oPar.strParam = strParam
+        If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
+        Return CType(frm, Form)
+    End Function
+
+    ''' <summary>Lists the child forms found; the one picked, "" when none.</summary>
+    Private Function ScegliForm() As String
+        Dim l As List(Of String) = HostLoader.ElencoForm()
+        Using f As New Form, lst As New ListBox, btn As New Button
+            f.Text = "SytaVan - scegliere il programma"
+            f.Size = New Size(320, 480)
+            lst.Dock = DockStyle.Fill
+            lst.Items.AddRange(l.ToArray())
+            btn.Text = "Apri"
+            btn.Dock = DockStyle.Bottom
+            btn.DialogResult = DialogResult.OK
+            f.Controls.Add(lst)
+            f.Controls.Add(btn)
+            f.AcceptButton = btn
+            AddHandler lst.DoubleClick, Sub() f.DialogResult = DialogResult.OK
+            If f.ShowDialog() = DialogResult.OK AndAlso lst.SelectedItem IsNot Nothing Then Return CStr(lst.SelectedItem)
+        End Using
+        Return ""
+    End Function
 End Module

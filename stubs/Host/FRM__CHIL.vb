@@ -1,0 +1,176 @@
+' Stand-in for the host's child form (FRM__CHIL), the base of every form: menu, application,
+' company, entity events, data binding by NTSDbField, control rules and report formula helpers.
+Public Class FRM__CHIL
+    Inherits Form
+
+    Public oMenu As CLE__MENU
+    Public oApp As CLE__APP
+    Public DittaCorrente As String = ""
+    Public GctlTipoDoc As String = ""
+    Public oScript As INT__SCRIPT
+    Public SerieMaxLen As Integer = 3
+    Public NTSLastControlFocussed As Control
+    Public dttSmartArt As New DataTable("SmartArt")
+    Public NTSZOOM As New CLN__ZOOM
+
+    ''' <summary>Raised once, the first time the form is activated.</summary>
+    Public Event ActivatedFirst(ByVal sender As Object, ByVal e As EventArgs)
+    Private bActivated As Boolean = False
+
+    Public Property NTSScript() As INT__SCRIPT
+        Get
+            Return oScript
+        End Get
+        Set(ByVal value As INT__SCRIPT)
+            oScript = value
+        End Set
+    End Property
+
+    Public Overridable Sub InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub OnActivated(ByVal e As EventArgs)
+        MyBase.OnActivated(e)
+        If Not bActivated Then
+            bActivated = True
+            RaiseEvent ActivatedFirst(Me, e)
+        End If
+    End Sub
+
+    '-------------------------------------------------------------------------------------------
+    ' entity events
+    '-------------------------------------------------------------------------------------------
+    ''' <summary>Handles an entity's RemoteEvent: "" shows the message, "MSG_YESNO" asks and gives
+    ''' back "YES"/"NO" in RetValue; other types are for the form's own override.</summary>
+    Public Overridable Sub GestisciEventiEntity(ByVal sender As Object, ByRef e As NTSEventArgs)
+        If Not IsMyThrowRemoteEvent() Then Return
+        Select Case e.TipoEvento
+            Case ""
+                If e.Message <> "" Then oApp.MsgBoxInfo(e.Message)
+            Case "MSG_YESNO"
+                e.RetValue = If(oApp.MsgBoxInfoYesNo_DefYes(e.Message) = DialogResult.Yes, "YES", "NO")
+        End Select
+    End Sub
+
+    ''' <summary>The event raised belongs to this form (always so: one form per entity here).</summary>
+    Public Function IsMyThrowRemoteEvent() As Boolean
+        Return True
+    End Function
+
+    '-------------------------------------------------------------------------------------------
+    ' controls
+    '-------------------------------------------------------------------------------------------
+    ''' <summary>Ends the edit of the focused control, so its value reaches the bound row.</summary>
+    Public Sub ValidaLastControl()
+        Me.Validate()
+        For Each b As BindingSource In Fonti()
+            Try
+                b.EndEdit()
+            Catch
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>Applies the control rules of the document type (none in the stand-in).</summary>
+    Public Sub GctlSetRoules()
+    End Sub
+
+    ''' <summary>Sets a control (or bar item, grid column) visible and enabled as its rules say;
+    ''' with no rules it is enabled.</summary>
+    Public Sub GctlSetVisEnab(ByVal ctl As Object, ByVal bFiller As Boolean)
+        Try
+            ctl.Enabled = True
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
+    Public Function GctlControllaOutNotEqual() As Boolean
+        Return True
+    End Function
+
+    ''' <summary>Opens the zoom of the focused control (F5).</summary>
+    Public Sub NTSCallStandardZoom()
+        Dim ctl As Control = Me.ActiveControl
+        While TypeOf ctl Is ContainerControl AndAlso CType(ctl, ContainerControl).ActiveControl IsNot Nothing
+            ctl = CType(ctl, ContainerControl).ActiveControl
+        End While
+        If ctl Is Nothing Then Return
+        Dim mi As Reflection.MethodInfo = ctl.GetType.GetMethod("NTSZoom", Type.EmptyTypes)
+        If mi IsNot Nothing Then mi.Invoke(ctl, Nothing)
+    End Sub
+
+    Public Sub NTSScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
+        ' the stand-in runs no scripts
+    End Sub
+
+    ''' <summary>BeginInit/EndInit on every control of the form that supports it.</summary>
+    Public Sub InitControlsBeginEndInit(ByVal ctlPadre As Control, ByVal bBegin As Boolean)
+        For Each c As Control In ctlPadre.Controls
+            If TypeOf c Is ComponentModel.ISupportInitialize Then
+                If bBegin Then CType(c, ComponentModel.ISupportInitialize).BeginInit() Else CType(c, ComponentModel.ISupportInitialize).EndInit()
+            End If
+            InitControlsBeginEndInit(c, bBegin)
+        Next
+    End Sub
+
+    '-------------------------------------------------------------------------------------------
+    ' data binding by NTSDbField ("table.column")
+    '-------------------------------------------------------------------------------------------
+    Private ReadOnly lFonti As New List(Of BindingSource)
+
+    Private Function Fonti() As List(Of BindingSource)
+        Return lFonti
+    End Function
+
+    Private Shared Function CampiDb(ByVal ctlPadre As Control, ByVal l As List(Of Control)) As List(Of Control)
+        For Each c As Control In ctlPadre.Controls
+            Dim p As Reflection.PropertyInfo = c.GetType.GetProperty("NTSDbField")
+            If p IsNot Nothing AndAlso CLN__STD.NTSCStr(p.GetValue(c, Nothing)) <> "" Then l.Add(c)
+            CampiDb(c, l)
+        Next
+        Return l
+    End Function
+
+    ''' <summary>Binds each control whose NTSDbField names a column of the source's table to it.</summary>
+    Public Sub NTSFormAddDataBinding(ByVal bs As BindingSource, ByVal frm As Control)
+        If Not lFonti.Contains(bs) Then lFonti.Add(bs)
+        For Each c As Control In CampiDb(frm, New List(Of Control))
+            Dim strCampo As String = CStr(CObj(c).NTSDbField)
+            If strCampo.Contains(".") Then strCampo = strCampo.Substring(strCampo.IndexOf("."c) + 1)
+            CObj(c).NTSAddDataBinding(bs, strCampo)
+        Next
+    End Sub
+
+    ''' <summary>Removes the data bindings of every control of the form.</summary>
+    Public Sub NTSFormClearDataBinding(ByVal frm As Control)
+        lFonti.Clear()
+        For Each c As Control In CampiDb(frm, New List(Of Control))
+            c.DataBindings.Clear()
+        Next
+    End Sub
+
+    '-------------------------------------------------------------------------------------------
+    ' other forms and programs
+    '-------------------------------------------------------------------------------------------
+    ''' <summary>Creates the form strNome (or its customisation) to be shown modal by the caller.</summary>
+    Public Function NTSNewFormModal(ByVal strNome As String) As Object
+        Return HostLoader.CreaOggetto(strNome)
+    End Function
+
+    Public Sub NTSProcessStart(ByVal strProgramma As String, Optional ByVal strArgomenti As String = "")
+        Process.Start(strProgramma, strArgomenti)
+    End Sub
+
+    '-------------------------------------------------------------------------------------------
+    ' reports
+    '-------------------------------------------------------------------------------------------
+    ''' <summary>The report's stored selection formula joined with the form's selection.</summary>
+    Public Function CrpeResolveFormula(ByVal frm As Object, ByVal strFormula As String, ByVal strSelezione As String) As String
+        strFormula = CLN__STD.NTSCStr(strFormula).Trim
+        strSelezione = CLN__STD.NTSCStr(strSelezione).Trim
+        If strFormula = "" Then Return strSelezione
+        If strSelezione = "" Then Return strFormula
+        Return "(" & strFormula & ") AND (" & strSelezione & ")"
+    End Function
+End Class
