@@ -1,0 +1,84 @@
+using System;
+using System.IO;
+using System.Reflection;
+using Org.BouncyCastle.Asn1.X509;
+using Org.BouncyCastle.Crypto;
+using Org.BouncyCastle.Crypto.Generators;
+using Org.BouncyCastle.Crypto.Operators;
+using Org.BouncyCastle.Math;
+using Org.BouncyCastle.Pkcs;
+using Org.BouncyCastle.Security;
+using Org.BouncyCastle.X509;
+
+namespace AcciseAuto.Tests
+{
+    /// <summary>
+    /// What the tests share: a fresh folder, a .p12 made here for the signing, and the private
+    /// steps and fields of CAccise and of the message classes (behind the SQL Server step).
+    /// </summary>
+    static class Prove
+    {
+        public const string PasswordKeystore = "chiave";
+
+        public static string Cartella()
+        {
+            string d = Path.Combine(Path.GetTempPath(), "acciseauto-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(d);
+            return d;
+        }
+
+        public static string Certificato(string cartella)
+        {
+            RsaKeyPairGenerator g = new RsaKeyPairGenerator();
+            g.Init(new KeyGenerationParameters(new SecureRandom(), 2048));
+            AsymmetricCipherKeyPair k = g.GenerateKeyPair();
+            X509V3CertificateGenerator cg = new X509V3CertificateGenerator();
+            X509Name nome = new X509Name("CN=Cantina di prova");
+            cg.SetSerialNumber(BigInteger.One);
+            cg.SetIssuerDN(nome);
+            cg.SetSubjectDN(nome);
+            cg.SetNotBefore(DateTime.UtcNow.AddDays(-1));
+            cg.SetNotAfter(DateTime.UtcNow.AddYears(1));
+            cg.SetPublicKey(k.Public);
+            X509Certificate cert = cg.Generate(new Asn1SignatureFactory("SHA256WithRSA", k.Private));
+            Pkcs12Store p12 = new Pkcs12StoreBuilder().Build();
+            p12.SetKeyEntry("firma", new AsymmetricKeyEntry(k.Private), new[] { new X509CertificateEntry(cert) });
+            string file = Path.Combine(cartella, "firma.p12");
+            using (FileStream fs = File.Create(file))
+            {
+                p12.Save(fs, PasswordKeystore.ToCharArray(), new SecureRandom());
+            }
+            return file;
+        }
+
+        public static void Imposta(object o, string campo, object valore)
+        {
+            for (Type t = o.GetType(); t != null; t = t.BaseType)
+            {
+                FieldInfo f = t.GetField(campo, BindingFlags.NonPublic | BindingFlags.Instance);
+                if (f != null) { f.SetValue(o, valore); return; }
+            }
+            throw new MissingFieldException(campo);
+        }
+
+        public static bool Esegui(object o, string metodo, params object[] argomenti)
+        {
+            return (bool)o.GetType().GetMethod(metodo, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(o, argomenti);
+        }
+
+        /// <summary>The settings the message classes read from TABHHDIBE.</summary>
+        public static void ImpostaMessaggio(cMessaggioAccise m, string cartella, string p12)
+        {
+            Imposta(m, "CartellaDestinazione", cartella);
+            Imposta(m, "CodiceUA", "AB12");
+            Imposta(m, "SezioneDoganale", "01");
+            Imposta(m, "CodiceFiscalePartitaIva", "01234567890");
+            Imposta(m, "ProgressivoSede", (short)1);
+            Imposta(m, "CodiceAccisa", "IT00ABC00001");
+            Imposta(m, "UtenteTelematico", "utente");
+            Imposta(m, "PasswordTelematico", "segreta");
+            Imposta(m, "FileCertificato", p12);
+            Imposta(m, "PasswordKeystore", PasswordKeystore);
+        }
+    }
+}
