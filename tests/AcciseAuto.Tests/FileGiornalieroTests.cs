@@ -10,10 +10,18 @@ namespace AcciseAuto.Tests
     /// <summary>
     /// CAccise's daily ALCOAV file. Its settings and rows come from SQL Server, which this machine
     /// lacks: the test gives what LeggiImpostazioni and CaricaDocumento would have read, then runs
-    /// the steps PreparaInviaFile runs after them.
+    /// the steps PreparaInviaFile runs after them, against the customs service stand-in.
     /// </summary>
+    [Collection("Dogane")]
     public class FileGiornalieroTests
     {
+        readonly CustomsService.Servizio servizio;
+
+        public FileGiornalieroTests(ServizioDogane f)
+        {
+            servizio = f.Servizio;
+        }
+
         static CAccise Accise(string cartella, string p12)
         {
             CAccise a = new CAccise("PROVA", "ALCOAV", new DateTime(2026, 12, 14), "", "");
@@ -61,12 +69,15 @@ namespace AcciseAuto.Tests
         public void FileGiornaliero_ScrittoFirmatoInviato()
         {
             string cartella = Prove.Cartella();
-            CAccise a = Accise(cartella, Prove.Certificato(cartella));
+            CAccise a = Accise(cartella, Prove.P12);
+            Prove.FileUfficio(servizio, "AB121214.J01.p7m", "Esito\r\n" + "IE815".PadRight(50) + "P".PadRight(40) + "26ITABC00000000000001");
 
             Assert.True(Prove.Esegui(a, "ControllaParametri"), a.MessaggioRitorno);
             Assert.True(Prove.Esegui(a, "PreparaNomeFlusso"));
             Assert.True(Prove.Esegui(a, "ScriviFlusso"), a.MessaggioRitorno);
             Assert.True(Prove.Esegui(a, "FirmaFlusso"), a.MessaggioRitorno);
+            Assert.True(Prove.Esegui(a, "InviaFlusso", false), a.MessaggioRitorno);
+            Assert.Equal("26ITABC00000000000001", a.MessaggioRitorno);
 
             string file = Path.Combine(cartella, "AB121214.C01");
             string[] righe = File.ReadAllLines(file);
@@ -79,6 +90,7 @@ namespace AcciseAuto.Tests
             Assert.Equal("ALCOAVIT00ABC0000120261214FI\tC\t100.00\t0.00\t0.00\t0.00\t900.00\t\t\t", righe[4]);
             byte[] firmato = File.ReadAllBytes(file + ".p7m");
             Assert.Equal(File.ReadAllBytes(file), new cFirmaDigitale().LeggiFirmatoDigitaleInByte(firmato));
+            Assert.Equal(firmato, File.ReadAllBytes(Path.Combine(servizio.Cartella, "TelematicoProva", "AB121214.C01.p7m")));
         }
 
         [Fact]

@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using System.Reflection;
+using Accise.Libreria;
 using Org.BouncyCastle.Asn1.X509;
 using Org.BouncyCastle.Crypto;
 using Org.BouncyCastle.Crypto.Generators;
@@ -9,6 +10,7 @@ using Org.BouncyCastle.Math;
 using Org.BouncyCastle.Pkcs;
 using Org.BouncyCastle.Security;
 using Org.BouncyCastle.X509;
+using Xunit;
 
 namespace AcciseAuto.Tests
 {
@@ -19,6 +21,10 @@ namespace AcciseAuto.Tests
     static class Prove
     {
         public const string PasswordKeystore = "chiave";
+        static readonly Lazy<string> p12 = new Lazy<string>(() => Certificato(Cartella()));
+
+        /// <summary>The .p12 of the tests' company, made once.</summary>
+        public static string P12 { get { return p12.Value; } }
 
         public static string Cartella()
         {
@@ -51,6 +57,20 @@ namespace AcciseAuto.Tests
             return file;
         }
 
+        /// <summary>
+        /// What the office leaves for a file sent to the test environment: its outcome file nome,
+        /// signed, in the stand-in's folder.
+        /// </summary>
+        public static void FileUfficio(CustomsService.Servizio servizio, string nome, string testo)
+        {
+            string chiaro = Path.Combine(Cartella(), nome + ".txt");
+            File.WriteAllText(chiaro, testo);
+            string cartella = Path.Combine(servizio.Cartella, "TelematicoProva");
+            Directory.CreateDirectory(cartella);
+            string esito = "";
+            Assert.True(new cFirmaDigitale().ApplicaFirmaDigitale(P12, PasswordKeystore, chiaro, Path.Combine(cartella, nome), ref esito), esito);
+        }
+
         public static void Imposta(object o, string campo, object valore)
         {
             for (Type t = o.GetType(); t != null; t = t.BaseType)
@@ -67,7 +87,7 @@ namespace AcciseAuto.Tests
         }
 
         /// <summary>The settings the message classes read from TABHHDIBE.</summary>
-        public static void ImpostaMessaggio(cMessaggioAccise m, string cartella, string p12)
+        public static void ImpostaMessaggio(cMessaggioAccise m, string cartella)
         {
             Imposta(m, "CartellaDestinazione", cartella);
             Imposta(m, "CodiceUA", "AB12");
@@ -77,8 +97,25 @@ namespace AcciseAuto.Tests
             Imposta(m, "CodiceAccisa", "IT00ABC00001");
             Imposta(m, "UtenteTelematico", "utente");
             Imposta(m, "PasswordTelematico", "segreta");
-            Imposta(m, "FileCertificato", p12);
+            Imposta(m, "FileCertificato", P12);
             Imposta(m, "PasswordKeystore", PasswordKeystore);
         }
     }
+}
+
+namespace AcciseAuto.Tests
+{
+    /// <summary>The customs service stand-in, at the address of the tests' config.</summary>
+    public class ServizioDogane : IDisposable
+    {
+        public readonly CustomsService.Servizio Servizio = new CustomsService.Servizio("http://127.0.0.1:18096/", Prove.Cartella());
+
+        public void Dispose()
+        {
+            Servizio.Dispose();
+        }
+    }
+
+    [CollectionDefinition("Dogane")]
+    public class Dogane : ICollectionFixture<ServizioDogane> { }
 }
