@@ -1,0 +1,141 @@
+' Stand-in for the host's entity base class CLE__BASE: Init creates the data layer named by
+' strNomeDal ("BD__BASE" -> CLD__BASE, "BDxxxx" -> CLDxxxx or its CLH customisation), and
+' Apri/Nuovo/Ripristina/Salva handle the table strNomeTabella of the current company in dsShared.
+Public Class CLE__BASE
+    Public strNomeDal As String = "BD__BASE"
+    Public ocldBase As CLD__BASE
+    Public oApp As CLE__APP
+    Public oScript As INT__SCRIPT
+    Public oCleComm As Object
+    Public strDittaCorrente As String = ""
+    Public strNomeTabella As String = ""
+    Public dsShared As DataSet
+    Public bHasChanges As Boolean = False
+    Public strPrevCelValue As String = ""
+    ' Activity log: "-1" when on; program, object name and description of what is logged.
+    Public strActLog As String = "0"
+    Public strActLogProg As String = ""
+    Public strActLogNomOggLog As String = ""
+    Public strActLogDesLog As String = ""
+
+    Public Event RemoteEvent(ByVal sender As Object, ByRef e As NTSEventArgs)
+
+    Public Overridable Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object,
+                                     ByVal strTabella As String, ByVal bRemoting As Boolean, ByVal strRemoteServer As String,
+                                     ByVal strRemotePort As String) As Boolean
+        oApp = App
+        oScript = oScriptEngine
+        oCleComm = oCleLbmenu
+        strNomeTabella = strTabella
+        ocldBase = CType(HostLoader.CreaOggetto(strNomeDal), CLD__BASE)
+        ocldBase.Init(oApp)
+        Return True
+    End Function
+
+    ''' <summary>Raises RemoteEvent (the form shows the message or asks the question in e).</summary>
+    Public Overridable Sub ThrowRemoteEvent(ByRef e As NTSEventArgs)
+        RaiseEvent RemoteEvent(Me, e)
+    End Sub
+
+    ''' <summary>The extra modules enabled for company strDitta: none in this stand-in.</summary>
+    Public Overridable Function ModuliDittaDitt(ByVal strDitta As String) As Integer
+        Return 0
+    End Function
+
+    Private Sub Errore(ByVal ex As Exception)
+        If GestErrorCallThrow() Then
+            Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
+        Else
+            ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
+        End If
+    End Sub
+
+#Region "Table strNomeTabella"
+    ''' <summary>Loads the rows of strNomeTabella of company strDitta into ds (dsShared), with the
+    ''' database's and SetDefaultValue's defaults, and hooks the column-update handlers.</summary>
+    Public Overridable Function Apri(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
+        Try
+            strDittaCorrente = strDitta
+            If Not ocldBase.LeggiTabellaSemplice(strDitta, strNomeTabella, ds, False, "") Then Return False
+            ocldBase.SetTableDefaultValueFromDB(strNomeTabella, ds)
+            SetDefaultValue(ds)
+            dsShared = ds
+            AddHandler dsShared.Tables(strNomeTabella).ColumnChanging, AddressOf ColonnaInCambio
+            AddHandler dsShared.Tables(strNomeTabella).ColumnChanged, AddressOf ColonnaCambiata
+            AddHandler dsShared.Tables(strNomeTabella).RowDeleted, AddressOf RigaCancellata
+            bHasChanges = False
+            Return True
+        Catch ex As Exception
+            Errore(ex)
+            Return False
+        End Try
+    End Function
+
+    Private Sub ColonnaInCambio(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        strPrevCelValue = CLN__STD.NTSCStr(e.Row(e.Column))
+        BeforeColUpdate(sender, e)
+    End Sub
+
+    Private Sub ColonnaCambiata(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        bHasChanges = True
+        AfterColUpdate(sender, e)
+    End Sub
+
+    Private Sub RigaCancellata(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+        bHasChanges = True
+    End Sub
+
+    Public Overridable Sub SetDefaultValue(ByRef ds As DataSet)
+    End Sub
+
+    Public Overridable Sub BeforeColUpdate(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+    End Sub
+
+    Public Overridable Sub AfterColUpdate(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+    End Sub
+
+    Public Overridable Function TestPreSalva() As Boolean
+        Return True
+    End Function
+
+    ''' <summary>True when rows were changed since the last Apri or Salva.</summary>
+    Public Overridable Function RecordIsChanged() As Boolean
+        Return bHasChanges
+    End Function
+
+    ''' <summary>Adds a new row (with the columns' default values).</summary>
+    Public Overridable Sub Nuovo()
+        Try
+            dsShared.Tables(strNomeTabella).Rows.Add(dsShared.Tables(strNomeTabella).NewRow())
+            bHasChanges = True
+        Catch ex As Exception
+            Errore(ex)
+        End Try
+    End Sub
+
+    ''' <summary>Reverts row nRow of the rows matching strFilter.</summary>
+    Public Overridable Function Ripristina(ByVal nRow As Integer, ByVal strFilter As String) As Boolean
+        Try
+            dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
+            bHasChanges = False
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Writes the changed rows (TestPreSalva first, unless deleting).</summary>
+    Public Overridable Function Salva(ByVal bDelete As Boolean) As Boolean
+        Try
+            If Not bDelete AndAlso Not TestPreSalva() Then Return False
+            Dim dt As DataTable = dsShared.Tables(strNomeTabella)
+            If Not ocldBase.ScriviTabellaSemplice(strDittaCorrente, strNomeTabella, dt, strActLogProg, strActLogNomOggLog, strActLogDesLog) Then Return False
+            bHasChanges = False
+            Return True
+        Catch ex As Exception
+            Errore(ex)
+            Return False
+        End Try
+    End Function
+#End Region
+End Class
