@@ -1,0 +1,14 @@
+' Stand-in for the host's flow layout panel (NTSFlowLayoutPanel).
+Partial Public Module CLN__STD
+    Public Class NTSFlowLayoutPanel
+        Inherits FlowLayoutPanel
+
+        Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strTitolo As String)
+            AccessibleName = strTitolo
+        End Sub
+
+        Public Sub SOLNONEXSetParam(ByVal oMenu As CLE__MENU, ByVal strTitolo As String)
+            NTSSetParam(oMenu, strTitolo)
+        End Sub
+    End Class
+End Module

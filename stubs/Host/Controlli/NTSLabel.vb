@@ -1,0 +1,65 @@
+' Stand-in for the host's label control (NTSLabel), a WinForms label bound by NTSDbField. The
+' controls are nested in the module CLN__STD, so callers reach them both as SytaVan.NTSLabel and as
+' CLN__STD.NTSLabel.
+Partial Public Module CLN__STD
+    Public Class NTSLabel
+        Inherits Label
+
+        Public Enum NTSBorderStyle
+            None
+            Flat
+            FixedSingle
+            Fixed3D
+            TopAndBottom
+            Bordato
+            GroupStyle
+            Incassato
+            InsetBorder3D
+            Recessed
+            Rilievo
+            Sunken
+            BOTTONE
+        End Enum
+
+        Public Property NTSDbField As String = ""
+        Public Property Tooltip As String = ""
+        Private eBordo As NTSBorderStyle = NTSBorderStyle.None
+
+        Public Property NTSBordeStyle As NTSBorderStyle
+            Get
+                Return eBordo
+            End Get
+            Set(ByVal value As NTSBorderStyle)
+                eBordo = value
+                Select Case value
+                    Case NTSBorderStyle.None, NTSBorderStyle.Flat : BorderStyle = Windows.Forms.BorderStyle.None
+                    Case NTSBorderStyle.FixedSingle, NTSBorderStyle.Bordato, NTSBorderStyle.GroupStyle, NTSBorderStyle.TopAndBottom : BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                    Case Else : BorderStyle = Windows.Forms.BorderStyle.Fixed3D
+                End Select
+            End Set
+        End Property
+
+        Public Property SOLNONEXDbField As String
+            Get
+                Return NTSDbField
+            End Get
+            Set(ByVal value As String)
+                NTSDbField = value
+            End Set
+        End Property
+
+        Public Property SOLNONEXBordeStyle As SOLNONEXLabel.SOLNONEXBorderStyle
+            Get
+                Return CType(eBordo, SOLNONEXLabel.SOLNONEXBorderStyle)
+            End Get
+            Set(ByVal value As SOLNONEXLabel.SOLNONEXBorderStyle)
+                NTSBordeStyle = CType(value, NTSBorderStyle)
+            End Set
+        End Property
+
+        ''' <summary>Binds the text to a column of the source (read only: a label shows the value).</summary>
+        Public Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
+            DataBindings.Add("Text", bs, strCampo, True, DataSourceUpdateMode.Never)
+        End Sub
+    End Class
+End Module
