@@ -2,6 +2,7 @@
 ' strNomeDal ("BD__BASE" -> CLD__BASE, "BDxxxx" -> CLDxxxx or its CLH customisation), and
 ' Apri/Nuovo/Ripristina/Salva handle the table strNomeTabella of the current company in dsShared.
 Public Class CLE__BASE
+    Implements CLE__BASN
     Public strNomeDal As String = "BD__BASE"
     Public ocldBase As CLD__BASE
     Public oApp As CLE__APP
@@ -18,7 +19,7 @@ Public Class CLE__BASE
     Public strActLogNomOggLog As String = ""
     Public strActLogDesLog As String = ""
 
-    Public Event RemoteEvent(ByVal sender As Object, ByRef e As NTSEventArgs)
+    Public Event RemoteEvent As NTSEventHandler Implements CLE__BASN.RemoteEvent
 
     Public Overridable Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object,
                                      ByVal strTabella As String, ByVal bRemoting As Boolean, ByVal strRemoteServer As String,

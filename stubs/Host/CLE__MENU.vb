@@ -11,7 +11,7 @@ Public Class CLE__MENU
     Public ReportSetprinter As Boolean = False
     Public ReportUseLastPrinter As Boolean = True
 
-    Private oCld As Object
+    Private oCld As CLD__BASE
     Private ReadOnly dicJob As New Dictionary(Of Integer, List(Of String))
     Private nUltimoJob As Integer = 0
 
@@ -20,10 +20,10 @@ Public Class CLE__MENU
     End Sub
 
     ''' <summary>The host's data object (a CLD__BASE on the application) the menu's lookups go to.</summary>
-    Public ReadOnly Property oCldMenu() As Object
+    Public ReadOnly Property oCldMenu() As CLD__BASE
         Get
             If oCld Is Nothing Then
-                oCld = HostLoader.CreaOggetto("CLD__BASE")
+                oCld = New CLD__BASE
                 oCld.Init(App)
             End If
             Return oCld
@@ -61,13 +61,13 @@ Public Class CLE__MENU
                                 ByVal strTipo As String, Optional ByRef strDescr As String = "",
                                 Optional ByRef dttOut As DataTable = Nothing, Optional ByVal strFiltro1 As String = "",
                                 Optional ByVal strFiltro2 As String = "", Optional ByVal strFiltro3 As String = "") As Boolean
-        Return CBool(oCldMenu.ValCodiceDb(strCodice, strDitta, strTabella, strTipo, strDescr, dttOut, strFiltro1, strFiltro2, strFiltro3))
+        Return oCldMenu.ValCodiceDb(strCodice, strDitta, strTabella, strTipo, strDescr, dttOut, strFiltro1, strFiltro2, strFiltro3)
     End Function
 
     Public Function GetSettingBus(ByVal strProg As String, ByVal strSezione As String, ByVal strSottoSez As String,
                                   ByVal strChiave As String, ByVal strDefault As String, ByVal strTipo As String,
                                   ByVal strDefault2 As String) As String
-        Return CStr(oCldMenu.GetSettingBus(strProg, strSezione, strSottoSez, strChiave, strDefault, strTipo, strDefault2))
+        Return oCldMenu.GetSettingBus(strProg, strSezione, strSottoSez, strChiave, strDefault, strTipo, strDefault2)
     End Function
 
     '-------------------------------------------------------------------------------------------

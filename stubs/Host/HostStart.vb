@@ -1,14 +1,15 @@
 ' Stand-in for the host program's start (see README): opens the database, creates oApp and
 ' oMenu, loads the customisation assemblies and opens the child form named on the command line.
-' Usage: SytaVanHost.exe [FRMxxxx] [/ditta:CODE]; with no form named, the forms found are listed
-' to pick one.
+' Usage: SytaVanHost.exe [FRMxxxx] [/ditta:CODE]; the company is also read from the setting
+' SYTAVAN_DITTA (default PROVA), the database file from SYTAVAN_DB (see HostDb). With no form named,
+' the forms found are listed to pick one.
 Public Module HostStart
     <STAThread()>
     Public Sub Main(ByVal args As String())
         Application.EnableVisualStyles()
         Dim strForm As String = ""
-        Dim strDitta As String = Configuration.ConfigurationManager.AppSettings("Ditta")
-        If strDitta Is Nothing Then strDitta = "PROVA"
+        Dim strDitta As String = Environment.GetEnvironmentVariable("SYTAVAN_DITTA")
+        If String.IsNullOrEmpty(strDitta) Then strDitta = "PROVA"
         For Each a As String In args
             If a.StartsWith("/ditta:", StringComparison.OrdinalIgnoreCase) Then
                 strDitta = a.Substring(7)
@@ -17,6 +18,7 @@ Public Module HostStart
             End If
         Next
 
+        HostDb.Apri()
         Dim oApp As New CLE__APP
         oApp.Ditta = strDitta
         oApp.Interattivo = True
