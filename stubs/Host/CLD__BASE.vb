@@ -377,6 +377,43 @@ Public Class CLD__BASE
         strDescr = If(lCol.Contains(strDesCol), CLN__STD.NTSCStr(dtRow.Rows(0)(strDesCol)), "")
         Return True
     End Function
+
+    ''' <summary>True for the columns of dt an INSERT writes: codditt and those starting with one of the prefixes given.</summary>
+    Private Shared Function ColonnaInsert(ByVal c As DataColumn, ByVal prefissi() As String) As Boolean
+        If c.ColumnName.ToLowerInvariant() = "codditt" Then Return True
+        For Each strPref As String In prefissi
+            If strPref <> "" AndAlso c.ColumnName.StartsWith(strPref, StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>The column list of an INSERT of dt's rows: "(codditt, vs_a, vs_b ...)".</summary>
+    Public Function GetQueryInsertField(ByVal dt As DataTable, ByVal strPrefisso1 As String, ByVal strPrefisso2 As String, ByVal strPrefisso3 As String) As String
+        Dim l As New List(Of String)
+        For Each c As DataColumn In dt.Columns
+            If ColonnaInsert(c, {strPrefisso1, strPrefisso2, strPrefisso3}) Then l.Add(c.ColumnName)
+        Next
+        Return "(" & String.Join(", ", l.ToArray()) & ")"
+    End Function
+
+    ''' <summary>The values of row dr for the column list of GetQueryInsertField: "('A', 1.5 ...)".</summary>
+    Public Function GetQueryInsertValue(ByVal dt As DataTable, ByVal dr As DataRow, ByVal strPrefisso1 As String, ByVal strPrefisso2 As String, ByVal strPrefisso3 As String) As String
+        Dim l As New List(Of String)
+        For Each c As DataColumn In dt.Columns
+            If Not ColonnaInsert(c, {strPrefisso1, strPrefisso2, strPrefisso3}) Then Continue For
+            Dim o As Object = dr(c)
+            If o Is DBNull.Value Then
+                l.Add("NULL")
+            ElseIf c.DataType Is GetType(String) Then
+                l.Add(CLN__STD.CStrSQL(CStr(o)))
+            ElseIf c.DataType Is GetType(Date) Then
+                l.Add(CLN__STD.CDataSQL(CDate(o)))
+            Else
+                l.Add(CLN__STD.CDblSQL(o))
+            End If
+        Next
+        Return "(" & String.Join(", ", l.ToArray()) & ")"
+    End Function
 #End Region
 
 #Region "Settings and numbering"
