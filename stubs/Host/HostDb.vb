@@ -27,8 +27,9 @@ Public NotInheritable Class HostDb
         End Set
     End Property
 
+    ''' <summary>The host's folder (where it was built to, also when a test runner shadow-copies it).</summary>
     Public Shared Function CartellaHost() As String
-        Return Path.GetDirectoryName(GetType(HostDb).Assembly.Location)
+        Return Path.GetDirectoryName(New Uri(GetType(HostDb).Assembly.CodeBase).LocalPath)
     End Function
 
     ''' <summary>The schema file: schema.sql beside the host.</summary>

@@ -278,7 +278,7 @@ Public NotInheritable Class HostSql
         If strWhere <> "" Then lCond.Add(strWhere)
         Dim sb As New StringBuilder("UPDATE " & strTarget)
         If strAlias <> "" Then sb.Append(" AS " & strAlias)
-        sb.Append(" SET" & String.Join(",", lSet).TrimEnd())
+        sb.Append(" SET " & String.Join(",", lSet).Trim())
         If sbFrom.Length > 0 Then sb.Append(" FROM " & sbFrom.ToString())
         If lCond.Count > 0 Then sb.Append(" WHERE " & String.Join(" AND ", lCond.ConvertAll(Function(c) "(" & c & ")").ToArray()))
         Return sb.ToString()
