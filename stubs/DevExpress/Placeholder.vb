@@ -1,2 +1,0 @@
-Namespace DevExpress.Utils
-End Namespace

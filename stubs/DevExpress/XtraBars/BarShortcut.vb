@@ -1,0 +1,12 @@
+' Stand-in for DevExpress.XtraBars.BarShortcut: the key that clicks a bar item (see BarManager).
+Namespace DevExpress.XtraBars
+
+    Public Class BarShortcut
+        Public ReadOnly Property Key As Keys
+
+        Public Sub New(ByVal key As Keys)
+            Me.Key = key
+        End Sub
+    End Class
+
+End Namespace

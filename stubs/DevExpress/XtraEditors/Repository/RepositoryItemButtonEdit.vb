@@ -1,0 +1,28 @@
+' Stand-in for DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit: a text editor's settings plus its buttons.
+Imports DevExpress.XtraEditors.Controls
+
+Namespace DevExpress.XtraEditors.Repository
+
+    Public Class RepositoryItemButtonEdit
+        Inherits RepositoryItemTextEdit
+
+        Private mTextEditStyle As TextEditStyles
+
+        Public ReadOnly Property Buttons As New EditorButtonCollection
+
+        Public Sub New()
+            AddHandler Buttons.Changed, Sub() OnPropertiesChanged()
+        End Sub
+
+        Public Property TextEditStyle As TextEditStyles
+            Get
+                Return mTextEditStyle
+            End Get
+            Set(ByVal value As TextEditStyles)
+                mTextEditStyle = value
+                OnPropertiesChanged()
+            End Set
+        End Property
+    End Class
+
+End Namespace

@@ -1,0 +1,26 @@
+' Stand-in for DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit: a check editor's caption and style.
+Imports DevExpress.XtraEditors.Controls
+
+Namespace DevExpress.XtraEditors.Repository
+
+    Public Class RepositoryItemCheckEdit
+        Inherits RepositoryItem
+
+        Private mCaption As String = ""
+
+        Public Property CheckStyle As CheckStyles
+        Public Property PictureChecked As Image
+        Public Property PictureUnchecked As Image
+
+        Public Property Caption As String
+            Get
+                Return mCaption
+            End Get
+            Set(ByVal value As String)
+                mCaption = value
+                OnPropertiesChanged()
+            End Set
+        End Property
+    End Class
+
+End Namespace

@@ -1,0 +1,341 @@
+' Stand-in for DevExpress.XtraGrid.Views.Grid.GridView: shows its Columns in the GridControl's
+' DataGridView bound to the control's DataSource; edits, adds and deletes the bound rows, keeps the
+' focused row (a row handle is the row's index in the bound list) and raises FocusedRowChanged,
+' BeforeRowUpdate (when the grid leaves a row), CellValueChanged and InitNewRow.
+Imports System.ComponentModel
+Imports DevExpress.Data
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Base
+
+Namespace DevExpress.XtraGrid.Views.Grid
+
+    Public Class GridView
+        Inherits BaseView
+
+        Private mSource As BindingSource
+        Private mGrid As DataGridView
+        Private mBinding As Boolean
+        Private mLastRow As Integer = -1
+
+        Public Event FocusedRowChanged As FocusedRowChangedEventHandler
+        Public Event BeforeRowUpdate As RowAllowEventHandler
+        Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event InitNewRow As InitNewRowEventHandler
+
+        Public ReadOnly Property Columns As New GridColumnCollection
+        Public ReadOnly Property OptionsView As New GridOptionsView
+        Public ReadOnly Property OptionsNavigation As New GridOptionsNavigation
+        Public ReadOnly Property OptionsSelection As New GridOptionsSelection
+        Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
+        Public ReadOnly Property OptionsFilter As New GridOptionsFilter
+        Public Property ActiveFilterEnabled As Boolean = True
+        Public Property CustomizationFormBounds As Rectangle
+        Public Property Enabled As Boolean = True
+        Public Property GroupFooterShowMode As GroupFooterShowMode
+        Public Property GroupPanelText As String = ""
+        Public Property MinRowHeight As Integer
+        Public Property RowHeight As Integer
+
+        Public Sub New()
+            AddHandler Columns.Changed, AddressOf ColumnsChanged
+            AddHandler OptionsView.Changed, Sub() ApplyOptions()
+        End Sub
+
+        Private Sub ColumnsChanged(ByVal sender As Object, ByVal e As EventArgs)
+            For Each c As GridColumn In Columns
+                c.View = Me
+            Next
+            If mGrid IsNot Nothing Then Bind()
+        End Sub
+
+        ' Rebuilds the grid's columns from Columns and binds it to the grid control's data source.
+        Friend Overrides Sub Bind()
+            If GridControl Is Nothing Then Exit Sub
+            Dim g As DataGridView = GridControl.Grid
+            If mGrid IsNot g Then
+                mGrid = g
+                AddHandler g.CurrentCellChanged, AddressOf GridCurrentCellChanged
+                AddHandler g.RowValidating, AddressOf GridRowValidating
+                AddHandler g.CellValueChanged, AddressOf GridCellValueChanged
+                AddHandler g.DataError, AddressOf GridDataError
+            End If
+            Dim bs As BindingSource = ListSource.ToBindingSource(GridControl.DataSource)
+            If bs IsNot mSource Then
+                If mSource IsNot Nothing Then RemoveHandler mSource.ListChanged, AddressOf SourceListChanged
+                mSource = bs
+                If mSource IsNot Nothing Then AddHandler mSource.ListChanged, AddressOf SourceListChanged
+            End If
+            mBinding = True
+            Try
+                g.DataSource = Nothing
+                g.Columns.Clear()
+                For Each c As GridColumn In Columns
+                    Dim dc As DataGridViewColumn
+                    If TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit OrElse FieldType(c.FieldName) Is GetType(Boolean) Then
+                        dc = New DataGridViewCheckBoxColumn
+                    Else
+                        dc = New DataGridViewTextBoxColumn
+                    End If
+                    dc.Name = If(c.Name <> "", c.Name, c.FieldName)
+                    dc.DataPropertyName = c.FieldName
+                    dc.Tag = c
+                    g.Columns.Add(dc)
+                    c.Shown = dc
+                    c.Apply()
+                Next
+                LayoutColumns()
+                g.DataSource = mSource
+                ApplyOptions()
+            Finally
+                mBinding = False
+            End Try
+            mLastRow = FocusedRowHandle
+        End Sub
+
+        Private Function FieldType(ByVal field As String) As Type
+            Dim dv As DataView = If(mSource Is Nothing, Nothing, TryCast(mSource.List, DataView))
+            If dv Is Nothing OrElse field = "" OrElse Not dv.Table.Columns.Contains(field) Then Return Nothing
+            Return dv.Table.Columns(field).DataType
+        End Function
+
+        ' Orders the shown columns by VisibleIndex.
+        Friend Sub LayoutColumns()
+            If mGrid Is Nothing Then Exit Sub
+            Dim order As New List(Of GridColumn)
+            For Each c As GridColumn In Columns
+                If c.Shown IsNot Nothing AndAlso c.Visible Then order.Add(c)
+            Next
+            order.Sort(Function(a, b) a.VisibleIndex.CompareTo(b.VisibleIndex))
+            For Each c As GridColumn In Columns
+                If c.Shown IsNot Nothing AndAlso Not c.Visible Then order.Add(c)
+            Next
+            For i As Integer = 0 To order.Count - 1
+                order(i).Shown.DisplayIndex = i
+                order(i).Apply()
+            Next
+        End Sub
+
+        Private Sub ApplyOptions()
+            If mGrid Is Nothing Then Exit Sub
+            mGrid.AllowUserToAddRows = OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso mSource IsNot Nothing AndAlso mSource.AllowNew
+            If RowHeight > 0 Then mGrid.RowTemplate.Height = RowHeight
+        End Sub
+
+        ' ---- rows ----
+
+        Public ReadOnly Property DataSource As Object
+            Get
+                Return mSource
+            End Get
+        End Property
+
+        Public ReadOnly Property RowCount As Integer
+            Get
+                If mSource Is Nothing Then Return 0
+                Return mSource.Count
+            End Get
+        End Property
+
+        Public Property FocusedRowHandle As Integer
+            Get
+                If mGrid IsNot Nothing AndAlso mGrid.CurrentCell IsNot Nothing Then Return mGrid.CurrentCell.RowIndex
+                If mSource IsNot Nothing AndAlso mSource.Count > 0 Then Return mSource.Position
+                Return -1
+            End Get
+            Set(ByVal value As Integer)
+                If mSource Is Nothing OrElse value < 0 OrElse value >= mSource.Count Then Exit Property
+                mSource.Position = value
+                If mGrid IsNot Nothing AndAlso value < mGrid.Rows.Count AndAlso (mGrid.CurrentCell Is Nothing OrElse mGrid.CurrentCell.RowIndex <> value) Then
+                    Dim col As DataGridViewColumn = mGrid.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+                    If col IsNot Nothing Then mGrid.CurrentCell = mGrid(col.Index, value)
+                End If
+            End Set
+        End Property
+
+        Public Function GetRow(ByVal rowHandle As Integer) As Object
+            If mSource Is Nothing OrElse rowHandle < 0 OrElse rowHandle >= mSource.Count Then Return Nothing
+            Return mSource(rowHandle)
+        End Function
+
+        Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
+            Dim drv As DataRowView = TryCast(GetRow(rowHandle), DataRowView)
+            If drv Is Nothing Then Return Nothing
+            Return drv.Row
+        End Function
+
+        Public Function GetFocusedDataRow() As DataRow
+            Return GetDataRow(FocusedRowHandle)
+        End Function
+
+        Public Function GetFocusedRow() As Object
+            Return GetRow(FocusedRowHandle)
+        End Function
+
+        Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn) As Object
+            If column Is Nothing Then Return Nothing
+            Return GetRowCellValue(rowHandle, column.FieldName)
+        End Function
+
+        Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String) As Object
+            Return ListSource.GetValue(GetRow(rowHandle), fieldName)
+        End Function
+
+        Public Function GetFocusedRowCellValue(ByVal column As GridColumn) As Object
+            Return GetRowCellValue(FocusedRowHandle, column)
+        End Function
+
+        Public Function GetFocusedRowCellValue(ByVal fieldName As String) As Object
+            Return GetRowCellValue(FocusedRowHandle, fieldName)
+        End Function
+
+        Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
+            If column Is Nothing Then Exit Sub
+            SetRowCellValue(rowHandle, column.FieldName, value)
+        End Sub
+
+        Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String, ByVal value As Object)
+            Dim row As Object = GetRow(rowHandle)
+            If row Is Nothing Then Exit Sub
+            ListSource.SetValue(row, fieldName, value)
+            If mGrid IsNot Nothing AndAlso rowHandle < mGrid.Rows.Count Then mGrid.InvalidateRow(rowHandle)
+            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, Columns(fieldName), value))
+        End Sub
+
+        Public Sub SetFocusedRowCellValue(ByVal column As GridColumn, ByVal value As Object)
+            SetRowCellValue(FocusedRowHandle, column, value)
+        End Sub
+
+        Public Sub SetFocusedRowCellValue(ByVal fieldName As String, ByVal value As Object)
+            SetRowCellValue(FocusedRowHandle, fieldName, value)
+        End Sub
+
+        ' Adds a row to the bound list and focuses it (InitNewRow is raised for it).
+        Public Sub AddNewRow()
+            If mSource Is Nothing OrElse Not mSource.AllowNew Then Exit Sub
+            CloseEditor()
+            mSource.AddNew()
+            FocusedRowHandle = mSource.Position
+        End Sub
+
+        Public Sub DeleteRow(ByVal rowHandle As Integer)
+            If mSource Is Nothing OrElse rowHandle < 0 OrElse rowHandle >= mSource.Count Then Exit Sub
+            CloseEditor()
+            mSource.RemoveAt(rowHandle)
+        End Sub
+
+        ' Ends the edit of the current cell, keeping the typed value.
+        Public Sub CloseEditor()
+            If mGrid IsNot Nothing AndAlso mGrid.IsCurrentCellInEditMode Then mGrid.EndEdit()
+        End Sub
+
+        Public Function PostEditor() As Boolean
+            CloseEditor()
+            Return True
+        End Function
+
+        ' Writes the focused row's edits into the bound row.
+        Public Function UpdateCurrentRow() As Boolean
+            CloseEditor()
+            If mSource IsNot Nothing Then mSource.EndEdit()
+            Return True
+        End Function
+
+        Public Sub CancelUpdateCurrentRow()
+            If mGrid IsNot Nothing Then mGrid.CancelEdit()
+            If mSource IsNot Nothing Then mSource.CancelEdit()
+        End Sub
+
+        Public Sub RefreshData()
+            If mSource IsNot Nothing Then mSource.ResetBindings(False)
+        End Sub
+
+        Public Sub MoveFirst()
+            If RowCount > 0 Then FocusedRowHandle = 0
+        End Sub
+
+        Public Sub MoveLast()
+            If RowCount > 0 Then FocusedRowHandle = RowCount - 1
+        End Sub
+
+        Public Sub MoveNext()
+            If FocusedRowHandle + 1 < RowCount Then FocusedRowHandle = FocusedRowHandle + 1
+        End Sub
+
+        Public Sub MovePrev()
+            If FocusedRowHandle > 0 Then FocusedRowHandle = FocusedRowHandle - 1
+        End Sub
+
+        ' ---- focus and columns ----
+
+        Public Property FocusedColumn As GridColumn
+            Get
+                If mGrid Is Nothing OrElse mGrid.CurrentCell Is Nothing Then Return Nothing
+                Return TryCast(mGrid.Columns(mGrid.CurrentCell.ColumnIndex).Tag, GridColumn)
+            End Get
+            Set(ByVal value As GridColumn)
+                If mGrid Is Nothing OrElse value Is Nothing OrElse value.Shown Is Nothing OrElse Not value.Shown.Visible Then Exit Property
+                Dim r As Integer = If(mGrid.CurrentCell Is Nothing, 0, mGrid.CurrentCell.RowIndex)
+                If r < mGrid.Rows.Count Then mGrid.CurrentCell = mGrid(value.Shown.Index, r)
+            End Set
+        End Property
+
+        Public Property LeftCoord As Integer
+            Get
+                If mGrid Is Nothing Then Return 0
+                Return mGrid.HorizontalScrollingOffset
+            End Get
+            Set(ByVal value As Integer)
+                If mGrid IsNot Nothing Then mGrid.HorizontalScrollingOffset = Math.Max(0, value)
+            End Set
+        End Property
+
+        Public ReadOnly Property Focused As Boolean
+            Get
+                Return mGrid IsNot Nothing AndAlso mGrid.ContainsFocus
+            End Get
+        End Property
+
+        Public Sub Focus()
+            If mGrid IsNot Nothing Then mGrid.Focus()
+        End Sub
+
+        ' ---- grid events ----
+
+        Private Sub GridCurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If mBinding Then Exit Sub
+            Dim r As Integer = FocusedRowHandle
+            If r = mLastRow Then Exit Sub
+            Dim prev As Integer = mLastRow
+            mLastRow = r
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, r))
+        End Sub
+
+        Private Sub GridRowValidating(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
+            If mBinding OrElse mSource Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= mSource.Count Then Exit Sub
+            Dim a As New RowAllowEventArgs(e.RowIndex, True)
+            RaiseEvent BeforeRowUpdate(Me, a)
+            If Not a.Allow Then e.Cancel = True
+        End Sub
+
+        Private Sub GridCellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+            If mBinding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+            Dim col As GridColumn = TryCast(mGrid.Columns(e.ColumnIndex).Tag, GridColumn)
+            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(e.RowIndex, col, mGrid(e.ColumnIndex, e.RowIndex).Value))
+        End Sub
+
+        Private Sub GridDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
+            ' A value that does not fit its column stays in the cell for the user to correct.
+            e.ThrowException = False
+            If e.RowIndex >= 0 AndAlso e.RowIndex < mGrid.Rows.Count AndAlso e.Exception IsNot Nothing Then mGrid.Rows(e.RowIndex).ErrorText = e.Exception.Message
+        End Sub
+
+        Private Sub SourceListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            If e.ListChangedType <> ListChangedType.ItemAdded OrElse mSource Is Nothing Then Exit Sub
+            If e.NewIndex < 0 OrElse e.NewIndex >= mSource.Count Then Exit Sub
+            Dim drv As DataRowView = TryCast(mSource(e.NewIndex), DataRowView)
+            If drv Is Nothing OrElse Not drv.IsNew Then Exit Sub
+            RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(e.NewIndex))
+        End Sub
+    End Class
+
+End Namespace
