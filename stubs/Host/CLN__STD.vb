@@ -44,6 +44,11 @@ Partial Public Module CLN__STD
         Return ToDec(o)
     End Function
 
+    ''' <summary>A value rounded to nDecimali decimals (halves away from zero).</summary>
+    Public Function ArrDbl(ByVal dValore As Double, ByVal nDecimali As Integer) As Double
+        Return Math.Round(dValore, nDecimali, MidpointRounding.AwayFromZero)
+    End Function
+
     ''' <summary>Date of a value; texts are read as dd/MM/yyyy; empty gives 01/01/1900.</summary>
     Public Function NTSCDate(ByVal o As Object) As Date
         If IsVuoto(o) Then Return New Date(1900, 1, 1)
