@@ -33,6 +33,11 @@ Public Class CLE__BASE
         Return True
     End Function
 
+    ''' <summary>Init with the table only (FRM15ELFA): no remoting.</summary>
+    Public Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, ByVal strTabella As String) As Boolean
+        Return Init(App, oScriptEngine, oCleLbmenu, strTabella, False, "", "")
+    End Function
+
     ''' <summary>Raises RemoteEvent (the form shows the message or asks the question in e).</summary>
     Public Overridable Sub ThrowRemoteEvent(ByRef e As NTSEventArgs)
         RaiseEvent RemoteEvent(Me, e)
