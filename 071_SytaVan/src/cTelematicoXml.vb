@@ -396,7 +396,7 @@ Public Class cTelematicoXml
         ' ##-##-####  AccettTa e normalizzata solo nel formato ANNO-MESE-GIORNO in quanto rappresentazion epiu corretta e consueta
         If datain <> Nothing Then
 
-            Return Format$(Year(datain), "0000") & "-" & Format$(Month(datain), "00") & "-" & Format$(Day(datain), "00")
+            Return Format$(Year(datain), "0000") & "-" & Format$(Month(datain), "00") & "-" & Format$(DateAndTime.Day(datain), "00")
 
         Else
             Return ""
