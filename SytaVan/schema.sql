@@ -1243,7 +1243,7 @@ CREATE TABLE tabhhas (
     tb_deshhcage varchar(255),
     tb_qtaasse decimal(19,4),
     tb_qtaord decimal(19,4),
-    PRIMARY KEY (codditt, tb_codhhas)
+    PRIMARY KEY (codditt, tb_anno, tb_codhhar, tb_codhhcage)
 );
 CREATE TABLE tabhhbi (
     codditt varchar(12),

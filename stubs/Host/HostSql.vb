@@ -144,6 +144,19 @@ Public NotInheritable Class HostSql
         s = AdattaFunzione(s, "DAY", "CAST(strftime('%d', {0}) AS INTEGER)")
         s = AdattaDelete(s)
         s = AdattaUpdateFrom(s)
+        s = SeparaNumeri(s)
+        Return s
+    End Function
+
+    ''' <summary>A number written against the word after it, which SQL Server reads as two tokens
+    ''' (+ 23.13WHERE ...), gets a space: + 23.13 WHERE.</summary>
+    Private Shared Function SeparaNumeri(ByVal s As String) As String
+        Dim nDepth As Integer() = Nothing
+        Dim m As String = Maschera(s, nDepth)
+        Dim l As MatchCollection = Regex.Matches(m, "(?<![\w.])\d+(\.\d+)?(?=[A-Za-z])(?![eE][+-]?\d)")
+        For i As Integer = l.Count - 1 To 0 Step -1
+            s = s.Insert(l(i).Index + l(i).Length, " ")
+        Next
         Return s
     End Function
 

@@ -1,0 +1,59 @@
+Imports SytaVan
+Imports Xunit
+
+''' <summary>015 + 016 + 057: members' share capital (CLE15CASO / CLD15CASO, FRM15CASO) and members' invoices (FRM15FASO, CLE15FASO / CLD15FASO).</summary>
+Public Class Part016Tests
+    Private Function Caso(ByVal oCld As CLD__BASE, ByVal oApp As CLE__APP) As CLE15CASO
+        oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 101, 'Rossi Mario', 'F'); INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 102, 'Verdi Anna', 'F')")
+        oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 5001, 'Capitale sociale', 'S')")
+        oCld.Execute("INSERT INTO tabhhsoci (codditt, an_conto, an_capsoc) VALUES ('PROVA', 101, 100); INSERT INTO tabhhsoci (codditt, an_conto) VALUES ('PROVA', 102)")
+        oCld.Execute("INSERT INTO movhhconf (codditt, cu_anno, cu_conto, cu_codart, cu_netto) VALUES ('PROVA', 2026, 101, 'UVA1', 1000); INSERT INTO movhhconf (codditt, cu_anno, cu_conto, cu_codart, cu_netto) VALUES ('PROVA', 2026, 101, 'UVA2', 850)")
+        oCld.Execute("INSERT INTO movhhconf (codditt, cu_anno, cu_conto, cu_codart, cu_netto) VALUES ('PROVA', 2025, 102, 'UVA1', 400)")
+        Dim o As Object = Nothing, strErr As String = ""
+        Assert.True(NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15CASO", "BE15CASO", o, strErr), strErr)
+        Dim oCle As CLE15CASO = CType(o, CLE15CASO)
+        Assert.True(oCle.Init(oApp, Nothing, Nothing, "", False, "", ""))
+        oCle.strDittaCorrente = "PROVA"
+        Return oCle
+    End Function
+
+    <Fact>
+    Public Sub ElaboraQuoteThenAggiornaStorico()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})
+        Assert.True(oCle.ElaboraQuote(2026, 0, 999999999, 5001, 0.0125D), String.Join("|", CLE__APP.AppCorrente.Messaggi))
+        Assert.True(oCle.ElaboraQuote(2026, 0, 999999999, 5001, 0.0125D))   ' a second run replaces the quotas
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT * FROM hhcapitalesociale ORDER BY cs_conto")
+        Assert.Equal(2, dtt.Rows.Count)
+        Assert.Equal(1850D, CDec(dtt.Rows(0)!cs_kg))
+        Assert.Equal(23.13D, CDec(dtt.Rows(0)!cs_quota))   ' 1850 kg x 0.0125 = 23.125, halves away from zero
+        Assert.Equal(0D, CDec(dtt.Rows(1)!cs_quota))
+        Assert.Equal(5001, CInt(dtt.Rows(1)!cs_codsc))
+
+        Assert.True(oCle.AggiornaStorico(2026, 0, 999999999, 5001, 0.0125D), String.Join("|", CLE__APP.AppCorrente.Messaggi))
+        dtt = oCld.OpenRecordset("SELECT an_conto, an_quotaanno, an_capsoc FROM tabhhsoci ORDER BY an_conto")
+        Assert.Equal(23.13D, CDec(dtt.Rows(0)!an_quotaanno))
+        Assert.Equal(123.13D, CDec(dtt.Rows(0)!an_capsoc))
+        Assert.Equal(0D, CDec(dtt.Rows(1)!an_capsoc))
+    End Sub
+
+    <Fact>
+    Public Sub ValidatorsOfTheCasoForm()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})
+        Dim strDes As String = "", strErr As String = ""
+        Assert.False(oCle.edEuroKg_Validated(0D, strDes, strErr))
+        Assert.Equal("Inserire un importo diverso da zero.", strErr)
+        Assert.True(oCle.edEuroKg_Validated(-1D, strDes, strErr))     ' only zero is refused
+        Assert.True(oCle.edConto_Validated(101, strDes, strErr))
+        Assert.Equal("Rossi Mario", strDes)
+        Assert.True(oCle.edConto_Validated(0, strDes, strErr))
+        Assert.Equal("", strDes)
+        Assert.False(oCle.edConto_Validated(5001, strDes, strErr))     ' a sottoconto is no member
+        Assert.Equal("Codice conferente non corretto", strErr)
+        Assert.True(oCle.edSottoconto_Validated(5001, strDes, strErr))
+        Assert.Equal("Capitale sociale", strDes)
+        Assert.False(oCle.edSottoconto_Validated(101, strDes, strErr))
+        Assert.Equal("Codice sottoconto non corretto", strErr)
+    End Sub
+End Class
