@@ -54,7 +54,7 @@ Public Class CLE15DICA
     End Property
     Public Overrides Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, _
                                      ByVal strTabella As String, ByVal bRemoting As Boolean, _
-                                     Optional ByVal strRemoteServer As String = "", Optional ByVal strRemotePort As String = "") As Boolean
+                                     ByVal strRemoteServer As String, ByVal strRemotePort As String) As Boolean
         If strNomeDal = "BD__BASE" Then strNomeDal = "BD15DICA"
         MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, strRemoteServer, strRemotePort)
         oCldDica = ocldBase

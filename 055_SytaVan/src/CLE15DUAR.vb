@@ -17,7 +17,7 @@ Public Class CLE15DUAR
 
 
 
-    Public Overrides Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, strTabella As String, bFiller1 As Boolean, strFiller1 As String, Optional strFiller2 As String = "") As Boolean
+    Public Overrides Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, strTabella As String, bFiller1 As Boolean, strFiller1 As String, strFiller2 As String) As Boolean
         ' This runs before the base Init so the replaced name is already set when the base runs.
         If strNomeDal = "BD__BASE" Then strNomeDal = "BD15DUAR"
         MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, False, "", "")

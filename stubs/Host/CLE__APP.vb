@@ -72,7 +72,7 @@ Public Class CLE__APP
     End Sub
 
     ''' <summary>Translation: the text as given, the | that mark the parts left untranslated removed.</summary>
-    Public Function Tr(ByVal obj As Object, ByVal lId As Long, ByVal strTesto As String) As String
+    Public Function Tr(ByRef obj As Object, ByVal lId As Long, ByVal strTesto As String) As String
         Return strTesto.Replace("|", "")
     End Function
 

@@ -59,6 +59,11 @@ Partial Public Module CLN__STD
         Return NTSCDate(o).ToString("dd/MM/yyyy")
     End Function
 
+    ''' <summary>d rounded to nDec decimals (halves away from zero).</summary>
+    Public Function ArrDbl(ByVal d As Double, ByVal nDec As Integer) As Double
+        Return Math.Round(d, nDec, MidpointRounding.AwayFromZero)
+    End Function
+
     ''' <summary>The two cell values are the same (the column update has nothing to do).</summary>
     Public Function ValoriUguali(ByVal strVal1 As String, ByVal strVal2 As String) As Boolean
         Return NTSCStr(strVal1) = NTSCStr(strVal2)
@@ -66,7 +71,7 @@ Partial Public Module CLN__STD
 
     ''' <summary>Checks the proposed value of a cell fits its column (length of a text, a number for
     ''' a numeric column, a date for a date column); strErr gets the message when it does not.</summary>
-    Public Function CheckCellaShort(ByVal e As DataColumnChangeEventArgs, ByRef strErr As String) As Boolean
+    Public Function CheckCellaShort(ByRef e As DataColumnChangeEventArgs, ByRef strErr As String) As Boolean
         strErr = ""
         Dim v As Object = e.ProposedValue
         If IsVuoto(v) Then Return True

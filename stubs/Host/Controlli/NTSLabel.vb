@@ -9,6 +9,7 @@ Partial Public Module CLN__STD
             None
             Flat
             FixedSingle
+            [Single]
             Fixed3D
             TopAndBottom
             Bordato
@@ -33,7 +34,7 @@ Partial Public Module CLN__STD
                 eBordo = value
                 Select Case value
                     Case NTSBorderStyle.None, NTSBorderStyle.Flat : BorderStyle = Windows.Forms.BorderStyle.None
-                    Case NTSBorderStyle.FixedSingle, NTSBorderStyle.Bordato, NTSBorderStyle.GroupStyle, NTSBorderStyle.TopAndBottom : BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                    Case NTSBorderStyle.FixedSingle, NTSBorderStyle.Single, NTSBorderStyle.Bordato, NTSBorderStyle.GroupStyle, NTSBorderStyle.TopAndBottom : BorderStyle = Windows.Forms.BorderStyle.FixedSingle
                     Case Else : BorderStyle = Windows.Forms.BorderStyle.Fixed3D
                 End Select
             End Set
