@@ -64,11 +64,6 @@ Partial Public Module CLN__STD
         Return NTSCDate(o).ToString("dd/MM/yyyy")
     End Function
 
-    ''' <summary>d rounded to nDec decimals (halves away from zero).</summary>
-    Public Function ArrDbl(ByVal d As Double, ByVal nDec As Integer) As Double
-        Return Math.Round(d, nDec, MidpointRounding.AwayFromZero)
-    End Function
-
     ''' <summary>The two cell values are the same (the column update has nothing to do).</summary>
     Public Function ValoriUguali(ByVal strVal1 As String, ByVal strVal2 As String) As Boolean
         Return NTSCStr(strVal1) = NTSCStr(strVal2)

@@ -1,0 +1,92 @@
+' Stand-in for the host's grid view (NTSGridView): a DevExpress GridView with the row jobs of the
+' table forms (new, save, delete, restore the current row of the form's BindingSource, asking the
+' user through oApp), the NTSAllow* switches and the NTS* row events.
+Partial Public Module CLN__STD
+    Public Class NTSGridView
+        Inherits DevExpress.XtraGrid.Views.Grid.GridView
+
+        Public Property NTSAllowInsert As Boolean = True
+        Public Property NTSAllowDelete As Boolean = True
+        Public Property NTSAllowUpdate As Boolean = True
+        Public Property NTSMenuContext As Object
+        Public oMenu As CLE__MENU
+        Public strTitolo As String = ""
+
+        ''' <summary>Raised when the grid leaves a row (the form saves it; Allow = False keeps it).</summary>
+        Public Event NTSBeforeRowUpdate As DevExpress.XtraGrid.Views.Base.RowAllowEventHandler
+        Public Event NTSFocusedRowChanged As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventHandler
+        Public Event NTSNewRow As EventHandler
+
+        Public Sub New()
+            AddHandler BeforeRowUpdate, Sub(s, e) RaiseEvent NTSBeforeRowUpdate(Me, e)
+            AddHandler FocusedRowChanged, Sub(s, e) RaiseEvent NTSFocusedRowChanged(Me, e)
+            AddHandler InitNewRow, Sub(s, e) RaiseEvent NTSNewRow(Me, EventArgs.Empty)
+        End Sub
+
+        Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strTit As String)
+            oMenu = Menu
+            strTitolo = strTit
+        End Sub
+
+        Private ReadOnly Property App As CLE__APP
+            Get
+                If oMenu IsNot Nothing Then Return oMenu.App
+                Return CLE__APP.AppCorrente
+            End Get
+        End Property
+
+        ''' <summary>The data row of the focused grid row (Nothing when none).</summary>
+        Public Function NTSGetCurrentDataRow() As DataRow
+            Return GetFocusedDataRow()
+        End Function
+
+        ''' <summary>Adds a new row and focuses it, when inserting is allowed.</summary>
+        Public Sub NTSNuovo(Optional ByVal strFiller As String = "")
+            If Not NTSAllowInsert Then Return
+            AddNewRow()
+            MoveFirstColumn()
+        End Sub
+
+        Public Sub NTSMoveFirstColunn()
+            MoveFirstColumn()
+        End Sub
+
+        Private Sub MoveFirstColumn()
+            Dim primo As DevExpress.XtraGrid.Columns.GridColumn = Nothing
+            For Each c As DevExpress.XtraGrid.Columns.GridColumn In Columns
+                If c.Visible AndAlso (primo Is Nothing OrElse c.VisibleIndex < primo.VisibleIndex) Then primo = c
+            Next
+            If primo IsNot Nothing Then FocusedColumn = primo
+        End Sub
+
+        ''' <summary>What to do with the current row before leaving it: Abort when it has no changes,
+        ''' else the user's answer to "save?" (Yes, No or Cancel; Yes without asking when bNoDomanda).</summary>
+        Public Function NTSSalvaRigaCorrente(ByVal dc As BindingSource, ByVal bModificato As Boolean, Optional ByVal bNoDomanda As Boolean = False) As DialogResult
+            If Not bModificato Then Return DialogResult.Abort
+            If bNoDomanda Then Return DialogResult.Yes
+            Return App.MsgBoxInfoYesNoCancel_DefYes(App.Tr(Me, 0, "Salvare le modifiche apportate?"))
+        End Function
+
+        ''' <summary>Deletes the current row of dc (asking first when bChiedi); True when deleted.</summary>
+        Public Function NTSDeleteRigaCorrente(ByVal dc As BindingSource, Optional ByVal bChiedi As Boolean = True, Optional ByVal oFiller As Object = Nothing) As Boolean
+            If Not NTSAllowDelete OrElse dc Is Nothing OrElse dc.Current Is Nothing Then Return False
+            If bChiedi AndAlso App.MsgBoxInfoYesNo_DefNo(App.Tr(Me, 0, "Cancellare la riga corrente?")) <> DialogResult.Yes Then Return False
+            CloseEditor()
+            dc.RemoveCurrent()
+            Return True
+        End Function
+
+        ''' <summary>Before restoring the current row: asks first when bChiedi and ends the grid's
+        ''' edit; True when the row is to be restored.</summary>
+        Public Function NTSRipristinaRigaCorrenteBefore(ByVal dc As BindingSource, ByVal bChiedi As Boolean) As Boolean
+            If bChiedi AndAlso App.MsgBoxInfoYesNo_DefNo(App.Tr(Me, 0, "Ripristinare i dati della riga corrente?")) <> DialogResult.Yes Then Return False
+            CancelUpdateCurrentRow()
+            Return True
+        End Function
+
+        ''' <summary>After restoring: the grid shows the rows again.</summary>
+        Public Sub NTSRipristinaRigaCorrenteAfter()
+            RefreshData()
+        End Sub
+    End Class
+End Module

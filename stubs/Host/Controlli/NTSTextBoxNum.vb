@@ -1,0 +1,45 @@
+' Stand-in for the host's text box for numbers (NTSTextBoxNum).
+Partial Public Module CLN__STD
+    Public Class NTSTextBoxNum
+        Inherits NTSTextBox
+
+        Public nCifre As Integer = 0
+        Public dMin As Decimal = 0
+        Public dMax As Decimal = 0
+        Public nTabe As Integer = 0
+
+        Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strTit As String, ByVal strFormato As String,
+                               Optional ByVal nNumCifre As Integer = 0, Optional ByVal dMinimo As Decimal = 0, Optional ByVal dMassimo As Decimal = 0)
+            ImpostaParam(Menu, strTit)
+            NTSFormat = strFormato
+            nCifre = nNumCifre
+            dMin = dMinimo
+            dMax = dMassimo
+        End Sub
+
+        ''' <summary>A code box whose zoom is the host's table nTabella.</summary>
+        Public Sub NTSSetParamTabe(ByVal Menu As CLE__MENU, ByVal strTit As String, ByVal nTabella As Integer, Optional ByVal bVuoto As Boolean = True)
+            ImpostaParam(Menu, strTit)
+            nTabe = nTabella
+            NTSFormat = "0"
+        End Sub
+
+        Public Property TextDec As Decimal
+            Get
+                Return NTSCDec(Text)
+            End Get
+            Set(ByVal value As Decimal)
+                Text = value.ToString(If(NTSFormat = "", "0", NTSFormat))
+            End Set
+        End Property
+
+        Public Property TextInt As Integer
+            Get
+                Return NTSCInt(Text)
+            End Get
+            Set(ByVal value As Integer)
+                Text = value.ToString(If(NTSFormat = "", "0", NTSFormat))
+            End Set
+        End Property
+    End Class
+End Module
