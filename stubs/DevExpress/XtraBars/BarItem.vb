@@ -95,6 +95,7 @@ Namespace DevExpress.XtraBars
 
         Protected Sub Track(ByVal t As ToolStripItem)
             t.Name = Name
+            t.AutoToolTip = False
             Shown.Add(t)
             RefreshItem(t)
         End Sub
@@ -107,7 +108,6 @@ Namespace DevExpress.XtraBars
 
         Private Sub RefreshItem(ByVal t As ToolStripItem)
             t.Text = mCaption
-            t.ToolTipText = mCaption
             t.Image = mGlyph
             t.Enabled = mEnabled
             t.Visible = mVisible AndAlso mVisibility <> BarItemVisibility.Never

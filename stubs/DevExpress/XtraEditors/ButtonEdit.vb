@@ -50,7 +50,9 @@ Namespace DevExpress.XtraEditors
                 btn.Text = If(b.Caption <> "", b.Caption, "...")
                 btn.Enabled = b.Enabled AndAlso Not Properties.ReadOnly
                 btn.Margin = New Padding(0)
-                btn.Size = New Size(20, Math.Max(Inner.Height, 18))
+                btn.Padding = New Padding(0)
+                btn.Font = New Font(btn.Font.FontFamily, 7)
+                btn.Size = New Size(22, Math.Max(Inner.Height, 18))
                 btn.TabStop = False
                 AddHandler btn.Click, Sub() PerformClick(eb)
                 mButtonPanel.Controls.Add(btn)

@@ -1,7 +1,9 @@
 ' Stand-in for DevExpress.XtraGrid.Views.Grid.GridView: shows its Columns in the GridControl's
 ' DataGridView bound to the control's DataSource; edits, adds and deletes the bound rows, keeps the
 ' focused row (a row handle is the row's index in the bound list) and raises FocusedRowChanged,
-' BeforeRowUpdate (when the grid leaves a row), CellValueChanged and InitNewRow.
+' BeforeRowUpdate (when the grid leaves a row; Allow = False brings it back), CellValueChanged and
+' InitNewRow. With a new item row, Down on the last row adds a row; a new row left without an edit
+' is dropped.
 Imports System.ComponentModel
 Imports DevExpress.Data
 Imports DevExpress.XtraGrid.Columns
@@ -16,6 +18,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private mGrid As DataGridView
         Private mBinding As Boolean
         Private mLastRow As Integer = -1
+        ' The row added by AddNewRow until the grid leaves it, and whether the user edited it.
+        Private mNewRow As Object
+        Private mNewRowEdited As Boolean
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event BeforeRowUpdate As RowAllowEventHandler
@@ -55,7 +60,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mGrid IsNot g Then
                 mGrid = g
                 AddHandler g.CurrentCellChanged, AddressOf GridCurrentCellChanged
-                AddHandler g.RowValidating, AddressOf GridRowValidating
+                AddHandler g.KeyDown, AddressOf GridKeyDown
+                AddHandler g.EditingControlShowing, AddressOf GridEditingControlShowing
                 AddHandler g.CellValueChanged, AddressOf GridCellValueChanged
                 AddHandler g.DataError, AddressOf GridDataError
             End If
@@ -117,7 +123,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub ApplyOptions()
             If mGrid Is Nothing Then Exit Sub
-            mGrid.AllowUserToAddRows = OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso mSource IsNot Nothing AndAlso mSource.AllowNew
+            ' Rows are added by AddNewRow (Down on the last row), not by the grid's own new row.
+            mGrid.AllowUserToAddRows = False
+            mGrid.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
             If RowHeight > 0 Then mGrid.RowTemplate.Height = RowHeight
         End Sub
 
@@ -138,9 +146,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Property FocusedRowHandle As Integer
             Get
-                If mGrid IsNot Nothing AndAlso mGrid.CurrentCell IsNot Nothing Then Return mGrid.CurrentCell.RowIndex
-                If mSource IsNot Nothing AndAlso mSource.Count > 0 Then Return mSource.Position
-                Return -1
+                If mSource Is Nothing OrElse mSource.Count = 0 Then Return -1
+                If mGrid IsNot Nothing AndAlso mGrid.CurrentCell IsNot Nothing AndAlso mGrid.CurrentCell.RowIndex < mSource.Count Then Return mGrid.CurrentCell.RowIndex
+                Return mSource.Position
             End Get
             Set(ByVal value As Integer)
                 If mSource Is Nothing OrElse value < 0 OrElse value >= mSource.Count Then Exit Property
@@ -209,18 +217,36 @@ Namespace DevExpress.XtraGrid.Views.Grid
             SetRowCellValue(FocusedRowHandle, fieldName, value)
         End Sub
 
+        Private ReadOnly Property CanAddRows As Boolean
+            Get
+                Return OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso mSource IsNot Nothing AndAlso mSource.AllowNew
+            End Get
+        End Property
+
         ' Adds a row to the bound list and focuses it (InitNewRow is raised for it).
         Public Sub AddNewRow()
             If mSource Is Nothing OrElse Not mSource.AllowNew Then Exit Sub
             CloseEditor()
-            mSource.AddNew()
-            FocusedRowHandle = mSource.Position
+            mSource.EndEdit()
+            mNewRowEdited = False
+            mNewRow = mSource.AddNew()
+            FocusedRowHandle = mSource.IndexOf(mNewRow)
         End Sub
 
         Public Sub DeleteRow(ByVal rowHandle As Integer)
             If mSource Is Nothing OrElse rowHandle < 0 OrElse rowHandle >= mSource.Count Then Exit Sub
             CloseEditor()
-            mSource.RemoveAt(rowHandle)
+            Dim prev As Integer = mLastRow
+            mBinding = True
+            Try
+                If GetRow(rowHandle) Is mNewRow Then mNewRow = Nothing
+                mSource.RemoveAt(rowHandle)
+            Finally
+                mBinding = False
+            End Try
+            ' The row that takes the deleted row's place is the focused one.
+            mLastRow = FocusedRowHandle
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, mLastRow))
         End Sub
 
         ' Ends the edit of the current cell, keeping the typed value.
@@ -306,20 +332,63 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim r As Integer = FocusedRowHandle
             If r = mLastRow Then Exit Sub
             Dim prev As Integer = mLastRow
+            If mNewRow IsNot Nothing AndAlso GetRow(r) IsNot mNewRow Then
+                ' Leaving the added row: without an edit it is dropped, otherwise it stays.
+                Dim nr As Object = mNewRow
+                mNewRow = Nothing
+                If Not mNewRowEdited Then
+                    mLastRow = r
+                    mGrid.BeginInvoke(New MethodInvoker(Sub() DropRow(nr)))
+                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, r))
+                    Exit Sub
+                End If
+            End If
+            If prev >= 0 AndAlso prev < RowCount Then
+                Dim a As New RowAllowEventArgs(prev, True)
+                RaiseEvent BeforeRowUpdate(Me, a)
+                If Not a.Allow Then
+                    ' The row may not be left: the grid goes back to it.
+                    Dim col As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
+                    mGrid.BeginInvoke(New MethodInvoker(Sub() BackTo(prev, col)))
+                    Exit Sub
+                End If
+            End If
             mLastRow = r
             RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, r))
         End Sub
 
-        Private Sub GridRowValidating(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
-            If mBinding OrElse mSource Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex >= mSource.Count Then Exit Sub
-            Dim a As New RowAllowEventArgs(e.RowIndex, True)
-            RaiseEvent BeforeRowUpdate(Me, a)
-            If Not a.Allow Then e.Cancel = True
+        Private Sub DropRow(ByVal row As Object)
+            If mSource IsNot Nothing AndAlso mSource.Contains(row) Then mSource.Remove(row)
+            mLastRow = FocusedRowHandle
+        End Sub
+
+        Private Sub BackTo(ByVal row As Integer, ByVal col As Integer)
+            If row >= mGrid.Rows.Count Then Exit Sub
+            If col < 0 OrElse Not mGrid.Columns(col).Visible Then
+                Dim c As DataGridViewColumn = mGrid.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+                If c Is Nothing Then Exit Sub
+                col = c.Index
+            End If
+            mGrid.CurrentCell = mGrid(col, row)
+        End Sub
+
+        Private Sub GridKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+            If e.KeyData <> Keys.Down OrElse Not CanAddRows Then Exit Sub
+            If RowCount > 0 AndAlso FocusedRowHandle <> RowCount - 1 Then Exit Sub
+            If mNewRow IsNot Nothing AndAlso Not mNewRowEdited Then Exit Sub
+            e.Handled = True
+            AddNewRow()
+        End Sub
+
+        Private Sub GridEditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+            RemoveHandler e.Control.KeyDown, AddressOf GridKeyDown
+            AddHandler e.Control.KeyDown, AddressOf GridKeyDown
         End Sub
 
         Private Sub GridCellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If mBinding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             Dim col As GridColumn = TryCast(mGrid.Columns(e.ColumnIndex).Tag, GridColumn)
+            If mNewRow IsNot Nothing AndAlso GetRow(e.RowIndex) Is mNewRow Then mNewRowEdited = True
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(e.RowIndex, col, mGrid(e.ColumnIndex, e.RowIndex).Value))
         End Sub
 
