@@ -100,6 +100,15 @@ Public Class FRM__CHIL
         If mi IsNot Nothing Then mi.Invoke(ctl, Nothing)
     End Sub
 
+    ''' <summary>The innermost control of frm that has the focus, Nothing when none.</summary>
+    Public Function NTSFindControlFocused(ByVal frm As ContainerControl) As Control
+        Dim ctl As Control = frm.ActiveControl
+        While TypeOf ctl Is ContainerControl AndAlso CType(ctl, ContainerControl).ActiveControl IsNot Nothing
+            ctl = CType(ctl, ContainerControl).ActiveControl
+        End While
+        Return ctl
+    End Function
+
     Public Sub NTSScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
         ' the stand-in runs no scripts
     End Sub
