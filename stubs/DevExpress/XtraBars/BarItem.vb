@@ -79,8 +79,12 @@ Namespace DevExpress.XtraBars
             End Get
         End Property
 
+        ' The manager that shows the item (set when the bars are built).
+        Friend Manager As BarManager
+
         Public Sub PerformClick()
             If Not CanClick Then Exit Sub
+            If Manager IsNot Nothing Then Manager.EndCellEdit()
             RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
         End Sub
 

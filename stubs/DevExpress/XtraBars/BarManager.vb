@@ -53,6 +53,9 @@ Namespace DevExpress.XtraBars
         Private Sub Build()
             If mBuilt OrElse mForm Is Nothing OrElse Bars.Count = 0 Then Exit Sub
             mBuilt = True
+            For Each it As BarItem In Items
+                it.Manager = Me
+            Next
             For Each b As Bar In Bars
                 Dim ts As ToolStrip = b.CreateStrip()
                 Dim side As DockStyle = SideOf(b.DockStyle)
@@ -77,6 +80,19 @@ Namespace DevExpress.XtraBars
                 Case Else : Return DockStyle.Top
             End Select
         End Function
+
+        ' A click on a bar does not take the focus: the value typed in a grid cell is kept first.
+        Friend Sub EndCellEdit()
+            Dim c As Control = mForm
+            While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
+                c = CType(c, ContainerControl).ActiveControl
+            End While
+            While c IsNot Nothing AndAlso Not TypeOf c Is DataGridView
+                c = c.Parent
+            End While
+            Dim g As DataGridView = TryCast(c, DataGridView)
+            If g IsNot Nothing AndAlso g.IsCurrentCellInEditMode Then g.EndEdit()
+        End Sub
 
         Private Sub FormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             For Each it As BarItem In Items

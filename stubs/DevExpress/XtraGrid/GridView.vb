@@ -389,6 +389,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mBinding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             Dim col As GridColumn = TryCast(mGrid.Columns(e.ColumnIndex).Tag, GridColumn)
             If mNewRow IsNot Nothing AndAlso GetRow(e.RowIndex) Is mNewRow Then mNewRowEdited = True
+            mGrid.Rows(e.RowIndex).ErrorText = ""
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(e.RowIndex, col, mGrid(e.ColumnIndex, e.RowIndex).Value))
         End Sub
 
