@@ -98,7 +98,7 @@ Public Class CLEMGARTI
         Return True
     End Function
 
-    Public Function Salva() As Boolean
+    Public Overloads Function Salva() As Boolean
         Return Salva(False)
     End Function
 

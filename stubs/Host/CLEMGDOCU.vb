@@ -61,6 +61,12 @@ Public Class CLEMGDOCU
         Return MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, strRemoteServer, strRemotePort)
     End Function
 
+    ''' <summary>Start naming only the table (the rest left at its default).</summary>
+    Public Overloads Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object,
+                                   Optional ByVal strTabella As String = "") As Boolean
+        Return Init(App, oScriptEngine, oCleLbmenu, strTabella, False, "", "")
+    End Function
+
     ''' <summary>Second step of the start: reads the registry options of the document.</summary>
     Public Overridable Function InitExt() As Boolean
         LeggiRegistro()
