@@ -36,16 +36,16 @@ Public Class CLEORGNNP
     End Sub
 
     ''' <summary>Generates one delivery note of type strTipoDoc for each order listed in TTOLTOMO
-    ''' under lIITTOltomo (columns: company, instance, row, type, year, series, number); the number
+    ''' under lIITTOltomo; the number
     ''' of notes written.</summary>
     Public Overridable Function GeneraDocumenti(ByVal strTipoDoc As String, ByVal nAnno As Integer, ByVal strSerie As String) As Integer
         Dim nDoc As Integer = 0
-        Dim dttOrd As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM ttoltomo")
-        For Each dtrOrd As DataRow In dttOrd.Select("", dttOrd.Columns(2).ColumnName)
-            If CLN__STD.NTSCStr(dtrOrd(0)) <> strDittaCorrente OrElse CLN__STD.NTSCInt(dtrOrd(1)) <> lIITTOltomo Then Continue For
+        Dim dttOrd As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM ttoltomo WHERE codditt = @p0 AND instid = @p1 ORDER BY tt_riga",
+                                                 strDittaCorrente, lIITTOltomo)
+        For Each dtrOrd As DataRow In dttOrd.Rows
             Dim dttRighe As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM movord WHERE codditt = @p0 AND mo_tipork = @p1 AND mo_anno = @p2" &
                                                        " AND mo_serie = @p3 AND mo_numord = @p4 ORDER BY mo_riga", strDittaCorrente,
-                                                       dtrOrd(3), dtrOrd(4), dtrOrd(5), dtrOrd(6))
+                                                       dtrOrd!tt_tipork, dtrOrd!tt_anno, dtrOrd!tt_serie, dtrOrd!tt_numord)
             If dttRighe.Rows.Count = 0 Then Continue For
             HostDati.Rinomina(dttRighe, "mo_", "mn_")
             Dim strErr As String = ""
