@@ -58,7 +58,9 @@ Public Class CLEMGDOCU
                                    ByVal strTabella As String, ByVal bRemoting As Boolean,
                                    ByVal strRemoteServer As String, ByVal strRemotePort As String) As Boolean
         If strNomeDal = "BD__BASE" Then strNomeDal = strDalDoc
-        Return MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, strRemoteServer, strRemotePort)
+        If Not MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, strRemoteServer, strRemotePort) Then Return False
+        strDittaCorrente = App.Ditta
+        Return True
     End Function
 
     ''' <summary>Start naming only the table (the rest left at its default).</summary>

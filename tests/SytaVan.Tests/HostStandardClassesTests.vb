@@ -1,0 +1,70 @@
+Imports SytaVan
+Imports Xunit
+
+''' <summary>The host's standard classes (stubs/Host) with the project's customisations in their place.</summary>
+Public Class HostStandardClassesTests
+    Private Function Registrazione(ByVal oCld As CLD__BASE) As CLFREGSRE
+        Dim oApp As New CLE__APP
+        oApp.Ditta = "PROVA"
+        Dim obj As Object = Nothing, strErr As String = ""
+        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BNREGSRE", "BEREGSRE", obj, strErr), strErr)
+        Dim oCle As CLFREGSRE = Assert.IsType(Of CLFREGSRE)(obj)
+        Assert.True(oCle.Init(oApp, Nothing, New CLELBMENU(oApp), "", False, "", ""))
+        Assert.IsType(Of CLHREGSRE)(oCle.ocldBase)
+        Return oCle
+    End Function
+
+    <Fact>
+    Public Sub RegistrationCustomisationRunsItsHooks()
+        Dim oCld As CLD__BASE = NuovoDb()
+        oCld.Execute("INSERT INTO regprop (rp_codditt, rp_liv1, rp_liv2, rp_liv3, rp_nomprop, rp_valprop) VALUES ('PROVA', 'BSVEBOLL', 'Opzioni', '.', 'PDB_AttivaVuoti', '-1')")
+        Dim oCle As CLFREGSRE = Registrazione(oCld)
+        ' InitExt runs the customisation's LeggiOpzioniRegistro, which reads the option through CLHREGSRE
+        Assert.True(oCle.InitExt())
+        Assert.True(oCle.PDB_AttivaVuoti)
+
+        ' a sale with 10 crates delivered and 4 returned: GeneraDocumento writes the document, then the
+        ' customisation's empties (two MOVHHVUO rows) and its TESTMAGC slots
+        oCle.ApriDoc("PROVA", True, "B", 2026, "A", 0, Nothing)
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 7))
+        oCle.dttEt.Rows(0)!et_conto = 100
+        oCle.dttEt.Rows(0)!et_proforma = "N"
+        oCle.dttEtc.Rows(0)!tm_hhvuoto1 = "CASSA"
+        oCle.dttEtc.Rows(0)!tm_hhprzvuoto1 = 0.5D
+        oCle.dttEtc.Rows(0)!tm_hhconsvuoto1 = 10D
+        oCle.dttEtc.Rows(0)!tm_hhresovuoto1 = 4D
+        Assert.True(oCle.GeneraDocumento(False))
+
+        Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testmag WHERE codditt = 'PROVA' AND tm_tipork = 'B' AND tm_numdoc = 7").Rows.Count)
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT mvv_tipo, mvv_quant, mvv_conto FROM movhhvuo WHERE mvv_numdoc = 7 ORDER BY mvv_tipo")
+        Assert.Equal(2, dtt.Rows.Count)
+        Assert.Equal("C", dtt.Rows(0)!mvv_tipo)
+        Assert.Equal(10D, CDec(dtt.Rows(0)!mvv_quant))
+        Assert.Equal(4D, CDec(dtt.Rows(1)!mvv_quant))
+        Assert.Equal(100, CInt(dtt.Rows(1)!mvv_conto))
+        Assert.Equal("CASSA", oCld.OpenRecordset("SELECT tm_hhvuoto1 FROM testmagc WHERE tm_numdoc = 7").Rows(0)(0))
+
+        ' deleting runs CancellaDocumento: the document is gone, the slots are cleared
+        Assert.True(oCle.CancellaDocumento())
+        Assert.Equal(0, oCld.OpenRecordset("SELECT * FROM testmag WHERE tm_numdoc = 7").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ProformaSavesNoEmptiesAndNumberIsChecked()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oCle As CLFREGSRE = Registrazione(oCld)
+        Assert.True(oCle.InitExt())
+        Assert.False(oCle.PDB_AttivaVuoti)
+        oCle.ApriDoc("PROVA", True, "B", 2026, "A", 0, Nothing)
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 8))
+        oCle.dttEt.Rows(0)!et_proforma = "S"
+        oCle.dttEtc.Rows(0)!tm_hhvuoto1 = "CASSA"
+        oCle.dttEtc.Rows(0)!tm_hhconsvuoto1 = 10D
+        Assert.True(oCle.GeneraDocumento(False))
+        Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testmag WHERE tm_numdoc = 8").Rows.Count)
+        Assert.Equal(0, oCld.OpenRecordset("SELECT * FROM movhhvuo").Rows.Count)
+        ' a document without a number is refused by the check before saving
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 0))
+        Assert.False(oCle.GeneraDocumento(False))
+    End Sub
+End Class
