@@ -71,7 +71,7 @@ Partial Public Module CLN__STD
 
     ''' <summary>Checks the proposed value of a cell fits its column (length of a text, a number for
     ''' a numeric column, a date for a date column); strErr gets the message when it does not.</summary>
-    Public Function CheckCellaShort(ByVal e As DataColumnChangeEventArgs, ByRef strErr As String) As Boolean
+    Public Function CheckCellaShort(ByRef e As DataColumnChangeEventArgs, ByRef strErr As String) As Boolean
         strErr = ""
         Dim v As Object = e.ProposedValue
         If IsVuoto(v) Then Return True
