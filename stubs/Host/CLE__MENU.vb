@@ -17,6 +17,7 @@ Public Class CLE__MENU
 
     Public Sub New(ByVal oApp As CLE__APP)
         App = oApp
+        oCleComm = New CLELBMENU(oApp)
     End Sub
 
     ''' <summary>The host's data object (a CLD__BASE on the application) the menu's lookups go to.</summary>
