@@ -340,7 +340,7 @@ Public Class CLD__BASE
     ''' <summary>Looks up code strCodice in table strTabella ("N": numeric code, "S": text code):
     ''' True when found, with its description in strDescr and its row in dtRow.</summary>
     Public Function ValCodiceDb(ByVal strCodice As String, ByVal strDitta As String, ByVal strTabella As String, ByVal strTipo As String,
-                                ByRef strDescr As String, Optional ByRef dtRow As DataTable = Nothing,
+                                Optional ByRef strDescr As String = "", Optional ByRef dtRow As DataTable = Nothing,
                                 Optional ByVal strFiltro1 As String = "", Optional ByVal strFiltro2 As String = "",
                                 Optional ByVal strFiltro3 As String = "") As Boolean
         Dim strTab As String = strTabella.ToUpperInvariant()

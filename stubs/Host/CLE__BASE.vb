@@ -33,9 +33,9 @@ Public Class CLE__BASE
         Return True
     End Function
 
-    ''' <summary>Init with the table only (FRM15ELFA): no remoting.</summary>
-    Public Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, ByVal strTabella As String) As Boolean
-        Return Init(App, oScriptEngine, oCleLbmenu, strTabella, False, "", "")
+    ''' <summary>Init with the table only (FRM15ELFA) or also the remoting flag (FRM15DUAR): no remoting.</summary>
+    Public Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, ByVal strTabella As String, Optional ByVal bRemoting As Boolean = False) As Boolean
+        Return Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, "", "")
     End Function
 
     ''' <summary>Raises RemoteEvent (the form shows the message or asks the question in e).</summary>

@@ -84,6 +84,10 @@ Public Class FRM__CHIL
         End Try
     End Sub
 
+    ''' <summary>Puts the default values of the control rules in the controls (none in the stand-in).</summary>
+    Public Sub GctlApplicaDefaultValue(ByVal bFiller As Boolean)
+    End Sub
+
     ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
     Public Function GctlControllaOutNotEqual() As Boolean
         Return True
