@@ -471,6 +471,7 @@ CREATE TABLE hhprzgrado (
     gp_qualita varchar(255)
 );
 CREATE TABLE hhtestatafatture (
+    ID integer PRIMARY KEY,
     codditt varchar(12),
     ft_acconto varchar(255),
     ft_acconto1 decimal(19,4),
@@ -479,7 +480,7 @@ CREATE TABLE hhtestatafatture (
     ft_acconto4 decimal(19,4),
     ft_aliquota decimal(19,4),
     ft_anno int,
-    ft_assegno varchar(25),
+    ft_assegno varchar(25) DEFAULT '0',
     ft_capitalesociale decimal(19,4),
     ft_codana int,
     ft_codiva varchar(255),
@@ -1090,6 +1091,7 @@ CREATE TABLE tabanaz (
     tb_azrags1 varchar(255),
     tb_codanaz varchar(30),
     tb_desanaz varchar(255),
+    tb_escomp int,
     PRIMARY KEY (codditt)
 );
 CREATE TABLE tabcage (
@@ -1497,7 +1499,7 @@ CREATE TABLE tabhhsf (
 );
 CREATE TABLE tabhhsoci (
     codditt varchar(12),
-    an_assegno decimal(19,4),
+    an_assegno varchar(1),
     an_autofat varchar(255),
     an_capsoc varchar(255),
     an_cciaa varchar(255),

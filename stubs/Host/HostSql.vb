@@ -49,6 +49,8 @@ Public NotInheritable Class HostSql
         Dim nDepth As Integer() = Nothing
         Dim m As String = Maschera(s, nDepth)
         Dim d0 As Integer = nDepth(Math.Min(nStart, s.Length))
+        ' a part that opens with a parenthesis (a subquery) is searched outside it
+        If nStart < s.Length AndAlso m(nStart) = "("c Then d0 -= 1
         For Each mt As Match In Regex.Matches(m, strPattern, OPZ)
             If mt.Index >= nStart AndAlso nDepth(mt.Index) = d0 Then
                 nLen = mt.Length
