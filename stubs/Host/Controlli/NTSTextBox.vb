@@ -1,9 +1,9 @@
 ' Stand-in for the host's text box (NTSTextBox), the base of NTSTextBoxStr/Num/Data: a DevExpress
-' TextEdit with a title, a required flag, a zoom, binding by NTSDbField and the event
+' ButtonEdit (the designers give it buttons) with a title, a required flag, a zoom, binding by NTSDbField and the event
 ' ValidatedAndChanged (raised on leaving the box when its text differs from NTSOldValue).
 Partial Public Module CLN__STD
     Public Class NTSTextBox
-        Inherits DevExpress.XtraEditors.TextEdit
+        Inherits DevExpress.XtraEditors.ButtonEdit
 
         Public Property NTSDbField As String = ""
         Public Property NTSForzaVisZoom As Boolean = False
