@@ -2308,3 +2308,11 @@ CREATE TABLE tthhstvuor (
     tt_valcons decimal(19,4),
     tt_valresi decimal(19,4)
 );
+
+-- 041+071 (TELE), 007+029 (MOCA, PAMC): columns their SQL and rows read that the tables above lack.
+ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
+ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
+ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
+ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
+ALTER TABLE tabanaz ADD COLUMN tb_escomp smallint;
+-- end of the 041/071/007/029 block

@@ -25,6 +25,7 @@ Public Class CLE__BASE
                                      ByVal strTabella As String, ByVal bRemoting As Boolean, ByVal strRemoteServer As String,
                                      ByVal strRemotePort As String) As Boolean
         oApp = App
+        If App IsNot Nothing AndAlso strDittaCorrente = "" Then strDittaCorrente = App.Ditta
         oScript = oScriptEngine
         oCleComm = oCleLbmenu
         strNomeTabella = strTabella

@@ -14,7 +14,7 @@ Public NotInheritable Class HostLoader
 
     ''' <summary>Folder of the host program (where SytaVan.dll and SytaVanCS.dll stand).</summary>
     Public Shared Function HostDir() As String
-        Return Path.GetDirectoryName(GetType(HostLoader).Assembly.Location)
+        Return Path.GetDirectoryName(New Uri(GetType(HostLoader).Assembly.CodeBase).LocalPath)
     End Function
 
     ''' <summary>Loads every *.dll of the host's folder not loaded yet (once).</summary>

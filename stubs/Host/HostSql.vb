@@ -108,9 +108,12 @@ Public NotInheritable Class HostSql
         Return Nothing
     End Function
 
-    ''' <summary>Splits "IF [NOT] EXISTS (q) a [ELSE b]": returns False when strSQL is no such IF.</summary>
+    ''' <summary>Splits "IF [NOT] EXISTS (q) a [ELSE b] c": returns False when strSQL is no such IF.
+    ''' As on SQL Server, a branch is one statement: the statements after it (c, with no ";"
+    ''' between) go to strDopo and run whatever the condition.</summary>
     Public Shared Function DividiIf(ByVal strSQL As String, ByRef strEsiste As String, ByRef bNot As Boolean,
-                                    ByRef strAllora As String, ByRef strAltrimenti As String) As Boolean
+                                    ByRef strAllora As String, ByRef strAltrimenti As String,
+                                    Optional ByRef strDopo As String = Nothing) As Boolean
         Dim mt As Match = Regex.Match(strSQL, "^\s*IF\s+(NOT\s+)?EXISTS\s*\(", OPZ)
         If Not mt.Success Then Return False
         bNot = mt.Groups(1).Success
@@ -126,6 +129,13 @@ Public NotInheritable Class HostSql
         Else
             strAllora = strResto.Trim()
             strAltrimenti = ""
+        End If
+        strDopo = ""
+        Dim strRamo As String = If(nElse >= 0, strAltrimenti, strAllora)
+        Dim nDopo As Integer = Trova(strRamo, "\b(INSERT|UPDATE|DELETE)\b", 1, nLen)
+        If nDopo > 0 Then
+            strDopo = strRamo.Substring(nDopo).Trim()
+            If nElse >= 0 Then strAltrimenti = strRamo.Substring(0, nDopo).Trim() Else strAllora = strRamo.Substring(0, nDopo).Trim()
         End If
         Return True
     End Function
