@@ -6,6 +6,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class PanelControl
         Inherits Panel
+        Implements System.ComponentModel.ISupportInitialize
 
         Private mBorderStyle As BorderStyles
 
@@ -25,6 +26,12 @@ Namespace DevExpress.XtraEditors
                 MyBase.BorderStyle = If(value = BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
             End Set
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
     End Class
 
 End Namespace
