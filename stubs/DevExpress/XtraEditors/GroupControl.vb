@@ -4,6 +4,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class GroupControl
         Inherits GroupBox
+        Implements System.ComponentModel.ISupportInitialize
 
         Private mShowCaption As Boolean = True
         Private mCaption As String = ""
@@ -30,6 +31,12 @@ Namespace DevExpress.XtraEditors
                 MyBase.Text = If(mShowCaption, value, "")
             End Set
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
     End Class
 
 End Namespace
