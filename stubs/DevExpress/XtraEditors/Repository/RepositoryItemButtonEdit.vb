@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit: a text editor's settings plus its buttons.
+' Stand-in for DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit: a text editor's settings shown with its buttons.
 Imports DevExpress.XtraEditors.Controls
 
 Namespace DevExpress.XtraEditors.Repository
@@ -7,12 +7,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItemTextEdit
 
         Private mTextEditStyle As TextEditStyles
-
-        Public ReadOnly Property Buttons As New EditorButtonCollection
-
-        Public Sub New()
-            AddHandler Buttons.Changed, Sub() OnPropertiesChanged()
-        End Sub
 
         Public Property TextEditStyle As TextEditStyles
             Get

@@ -11,6 +11,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property CheckStyle As CheckStyles
         Public Property PictureChecked As Image
         Public Property PictureUnchecked As Image
+        Public ReadOnly Property ImageOptions As New CheckImageOptions
 
         Public Property Caption As String
             Get
@@ -21,6 +22,11 @@ Namespace DevExpress.XtraEditors.Repository
                 OnPropertiesChanged()
             End Set
         End Property
+    End Class
+
+    Public Class CheckImageOptions
+        Public Property ImageChecked As Image
+        Public Property ImageUnchecked As Image
     End Class
 
 End Namespace
