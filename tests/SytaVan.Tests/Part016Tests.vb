@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>015 + 016 + 057: members' share capital (CLE15CASO / CLD15CASO, FRM15CASO) and members' invoices (FRM15FASO, CLE15FASO / CLD15FASO).</summary>
 Public Class Part016Tests
-    Private Function Caso(ByVal oCld As CLD__BASE, ByVal oApp As CLE__APP) As CLE15CASO
+    Friend Function Caso(ByVal oCld As CLD__BASE, ByVal oApp As CLE__APP) As CLE15CASO
         oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 101, 'Rossi Mario', 'F'); INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 102, 'Verdi Anna', 'F')")
         oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 5001, 'Capitale sociale', 'S')")
         oCld.Execute("INSERT INTO tabhhsoci (codditt, an_conto, an_capsoc) VALUES ('PROVA', 101, 100); INSERT INTO tabhhsoci (codditt, an_conto) VALUES ('PROVA', 102)")
@@ -55,5 +55,31 @@ Public Class Part016Tests
         Assert.Equal("Capitale sociale", strDes)
         Assert.False(oCle.edSottoconto_Validated(101, strDes, strErr))
         Assert.Equal("Codice sottoconto non corretto", strErr)
+    End Sub
+End Class
+
+Public Class Part016FormTests
+    <Fact>
+    Public Sub CasoFormElaboraAggiornaStampa()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim oCle As CLE15CASO = New Part016Tests().Caso(oCld, oApp)
+        oCld.Execute("INSERT INTO tabanaz (codditt, tb_escomp) VALUES ('PROVA', 2026)")
+        Dim frm As FRM15CASO = CType(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15CASO"), FRM15CASO)
+        frm.Show()
+        Assert.Equal("2026", frm.edAnno.Text)
+        frm.ElaboraQuote()                                   ' no sottoconto yet: refused
+        Assert.Equal("ERR: Inserire un sottoconto valido", oApp.Messaggi.Last)
+        frm.edSottoconto.Text = "5001"
+        frm.edEuroKg.Text = "0.0125"
+        frm.ElaboraQuote()
+        Assert.Equal(23.13D, CDec(oCld.OpenRecordset("SELECT cs_quota FROM hhcapitalesociale WHERE cs_conto = 101").Rows(0)(0)))
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.AggiornaStorico()
+        Assert.Equal(123.13D, CDec(oCld.OpenRecordset("SELECT an_capsoc FROM tabhhsoci WHERE an_conto = 101").Rows(0)(0)))
+        If IO.File.Exists(oApp.RptDir & "/reports.txt") Then IO.File.Delete(oApp.RptDir & "/reports.txt")
+        frm.tlbStampa.PerformClick()
+        Assert.Contains("BSVICASO.RPT", IO.File.ReadAllText(oApp.RptDir & "/reports.txt"))
+        frm.Close()
     End Sub
 End Class
