@@ -83,3 +83,30 @@ Public Class Part016FormTests
         frm.Close()
     End Sub
 End Class
+
+Public Class Part057Tests
+    <Fact>
+    Public Sub FasoFormFiltersAndPrints()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        oCld.Execute("INSERT INTO tabanaz (codditt, tb_escomp) VALUES ('PROVA', 2026)")
+        For Each s As String In {"2026, '1', 101, 'Rossi Mario', 1, 'A', 1100", "2026, '1', 102, 'Verdi Anna', 2, 'F', 440", "2026, 'S', 101, 'Rossi Mario', 3, 'A', 0"}
+            oCld.Execute("INSERT INTO hhtestatafatture (codditt, ft_anno, ft_acconto, ft_codana, ft_descr1, ft_numdoc, ft_tipo, ft_totale) VALUES ('PROVA', " & s & ")")
+        Next
+        Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15FASO")
+        frm.Show()
+        Assert.Equal(String.Join("|", oApp.Messaggi), "")
+        Assert.Equal(2, frm.dcTabe.Count)                      ' year 2026, first advance
+        frm.dcTabe.Position = 1
+        Dim strLog As String = IO.Path.Combine(oApp.RptDir, "reports.txt")
+        If IO.File.Exists(strLog) Then IO.File.Delete(strLog)
+        frm.tlbStampa.PerformClick()                             ' the focused member's invoices
+        Assert.Contains("FATTURA001.RPT (BS15ELFA/Reports1)", IO.File.ReadAllText(strLog))
+        Assert.Contains("{hhTestataFatture.ft_codana}=102", IO.File.ReadAllText(strLog))
+        frm.cbAcconto.SelectedIndex = 4                          ' balance: one invoice of total 0
+        Assert.Equal(1, frm.dcTabe.Count)
+        frm.tlbStampa.PerformClick()
+        Assert.Contains("FATTURANEGATIVA.RPT", IO.File.ReadAllText(strLog))
+        frm.Close()
+    End Sub
+End Class

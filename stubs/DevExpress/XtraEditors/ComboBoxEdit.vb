@@ -41,6 +41,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
             Dim c As ComboBox = Combo
+            c.Visible = True   ' a hidden text editor still shows the chosen item (a drop-down list)
             c.DropDownStyle = If(Properties.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
             c.MaxDropDownItems = Math.Max(1, Math.Min(100, Properties.DropDownRows))
             c.Enabled = Not Properties.ReadOnly
@@ -92,6 +93,7 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Private Sub ComboSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If bLegaDati Then Exit Sub
             InnerChanged()
             RaiseEvent SelectedIndexChanged(Me, e)
         End Sub
@@ -114,13 +116,27 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        ' A list bound in place of Properties.Items.
+        ' True while a list is being bound: the edit raises no change then.
+        Private bLegaDati As Boolean = False
+
+        ' Binds (a list, its members) without raising a change, leaving item nIndice selected.
+        Private Sub Lega(ByVal azione As Action, ByVal nIndice As Integer)
+            bLegaDati = True
+            Try
+                azione()
+                If Combo.Items.Count > nIndice Then Combo.SelectedIndex = nIndice
+            Finally
+                bLegaDati = False
+            End Try
+        End Sub
+
+        ' A list bound in place of Properties.Items; binding it selects nothing (the forms select).
         Public Property DataSource As Object
             Get
                 Return Combo.DataSource
             End Get
             Set(ByVal value As Object)
-                Combo.DataSource = value
+                Lega(Sub() Combo.DataSource = value, -1)
             End Set
         End Property
 
@@ -129,7 +145,7 @@ Namespace DevExpress.XtraEditors
                 Return Combo.DisplayMember
             End Get
             Set(ByVal value As String)
-                Combo.DisplayMember = value
+                Lega(Sub() Combo.DisplayMember = value, Combo.SelectedIndex)
             End Set
         End Property
 
@@ -138,7 +154,7 @@ Namespace DevExpress.XtraEditors
                 Return Combo.ValueMember
             End Get
             Set(ByVal value As String)
-                Combo.ValueMember = value
+                Lega(Sub() Combo.ValueMember = value, Combo.SelectedIndex)
             End Set
         End Property
 
