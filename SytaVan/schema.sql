@@ -2741,3 +2741,10 @@ ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto60 decimal(19,4);
 ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto60 decimal(19,4);
 ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto60 decimal(19,4);
 -- end of the host standard classes' block
+
+-- 041+071 (TELE), 007+029 (MOCA, PAMC): columns their SQL and rows read that the tables above lack.
+ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
+ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
+ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
+ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
+-- end of the 041/071/007/029 block
