@@ -6,12 +6,9 @@ Imports System.Globalization
 Imports Mono.Data.Sqlite
 
 Public Class CLD__BASE
-    Public oApp As CLE__APP
+    Inherits HostCld
 
-    ' Open transactions by connection. SQLite takes one writer at a time, so while a transaction is
-    ' open a statement given no connection runs on the transaction's connection.
-    Private Shared ReadOnly dicTrans As New Dictionary(Of DbConnection, DbTransaction)
-    Private cnTrans As DbConnection
+    Public oApp As CLE__APP
 
     Public Overridable Sub Init(ByVal App As CLE__APP)
         oApp = App
@@ -57,98 +54,11 @@ Public Class CLD__BASE
 #End Region
 
 #Region "SQL"
-    ''' <summary>Runs a batch of SQL Server statements on the database: oConn (or the open
-    ''' transaction's connection, or a connection of its own). The rows of the last query go into
-    ''' dtRisultato when given; returns the rows changed.</summary>
-    Protected Overridable Function EseguiSql(ByVal strSQL As String, ByVal oConn As DbConnection, ByVal dtRisultato As DataTable) As Integer
-        Dim tr As DbTransaction = Nothing
-        Dim bMia As Boolean = False
-        SyncLock dicTrans
-            If oConn Is Nothing Then
-                If cnTrans IsNot Nothing Then
-                    oConn = cnTrans
-                ElseIf dicTrans.Count > 0 Then
-                    oConn = dicTrans.Keys.First()
-                End If
-            End If
-            If oConn IsNot Nothing Then dicTrans.TryGetValue(oConn, tr)
-        End SyncLock
-        If oConn Is Nothing Then
-            oConn = HostDb.NuovaConnessione()
-            bMia = True
-        ElseIf oConn.State <> ConnectionState.Open Then
-            oConn.Open()
-        End If
-        Try
-            Return EseguiBatch(strSQL, oConn, tr, dtRisultato)
-        Finally
-            If bMia Then oConn.Close()
-        End Try
-    End Function
-
-    Private Function EseguiBatch(ByVal strSQL As String, ByVal cn As DbConnection, ByVal tr As DbTransaction, ByVal dtRisultato As DataTable) As Integer
-        Dim nRighe As Integer = 0
-        For Each strIstr As String In HostSql.Istruzioni(strSQL)
-            Dim strMotivo As String = HostSql.NonEseguibile(strIstr)
-            If strMotivo IsNot Nothing Then
-                Throw New NTSException("SQLite non può eseguire questa istruzione (" & strMotivo & "): " & strIstr)
-            End If
-            Dim strEsiste As String = Nothing, strAllora As String = Nothing, strAltrimenti As String = Nothing
-            Dim bNot As Boolean
-            If HostSql.DividiIf(strIstr, strEsiste, bNot, strAllora, strAltrimenti) Then
-                Dim dtEsiste As New DataTable
-                EseguiBatch("SELECT EXISTS (" & strEsiste & ")", cn, tr, dtEsiste)
-                Dim bEsiste As Boolean = Convert.ToInt64(dtEsiste.Rows(0)(0)) <> 0
-                Dim strRamo As String = If(bEsiste Xor bNot, strAllora, strAltrimenti)
-                If strRamo <> "" Then nRighe += EseguiBatch(strRamo, cn, tr, dtRisultato)
-                Continue For
-            End If
-            Using cmd As DbCommand = cn.CreateCommand()
-                cmd.Transaction = tr
-                cmd.CommandText = HostSql.Adatta(strIstr)
-                If HostSql.IsQuery(cmd.CommandText) Then
-                    If dtRisultato IsNot Nothing Then
-                        dtRisultato.Clear()
-                        dtRisultato.Columns.Clear()
-                        Using da As DbDataAdapter = HostDb.NuovoAdapter(cmd)
-                            da.Fill(dtRisultato)
-                        End Using
-                    Else
-                        cmd.ExecuteNonQuery()
-                    End If
-                Else
-                    nRighe += cmd.ExecuteNonQuery()
-                End If
-            End Using
-        Next
-        Return nRighe
-    End Function
-
-    Public Function OpenRecordset(ByVal strSQL As String) As DataTable
-        Return OpenRecordset(strSQL, Nothing, CType(Nothing, DbConnection))
-    End Function
-
-    Public Function OpenRecordset(ByVal strSQL As String, ByVal tipoDb As CLE__APP.DBTIPO) As DataTable
-        Return OpenRecordset(strSQL, tipoDb, CType(Nothing, DbConnection))
-    End Function
-
     ''' <summary>The rows of strSQL as a DataTable.</summary>
-    Public Function OpenRecordset(ByVal strSQL As String, Optional ByVal tipoDb As CLE__APP.DBTIPO = Nothing, Optional ByVal oConn As DbConnection = Nothing) As DataTable
+    Public Overloads Function OpenRecordset(ByVal strSQL As String, Optional ByVal tipoDb As CLE__APP.DBTIPO = Nothing, Optional ByVal oConn As DbConnection = Nothing) As DataTable
         Dim dt As New DataTable
         EseguiSql(strSQL, oConn, dt)
         Return dt
-    End Function
-
-    ''' <summary>The rows of strSQL as table sTableName of ds (a new DataSet when ds is Nothing).</summary>
-    Public Function OpenRecordset(ByVal strSQL As String, Optional ByVal tipoDb As CLE__APP.DBTIPO = Nothing, Optional ByVal sTableName As Object = Nothing,
-                                  Optional ByRef ds As DataSet = Nothing, Optional ByVal oConnDs As DbConnection = Nothing) As DataSet
-        If ds Is Nothing Then ds = New DataSet
-        Dim strNome As String = CStr(sTableName)
-        If ds.Tables.Contains(strNome) Then ds.Tables.Remove(strNome)
-        Dim dt As DataTable = OpenRecordset(strSQL, tipoDb, oConnDs)
-        dt.TableName = strNome
-        ds.Tables.Add(dt)
-        Return ds
     End Function
 
     ''' <summary>Runs strSQL; returns the rows changed.</summary>
@@ -288,6 +198,33 @@ Public Class CLD__BASE
         End Try
     End Function
 
+    Private Shared Function ColonneInsert(ByVal dt As DataTable, ByVal strPrefisso As String) As List(Of DataColumn)
+        Dim l As New List(Of DataColumn)
+        For Each c As DataColumn In dt.Columns
+            If c.ColumnName.ToLowerInvariant() = "codditt" OrElse c.ColumnName.StartsWith(strPrefisso, StringComparison.OrdinalIgnoreCase) Then l.Add(c)
+        Next
+        Return l
+    End Function
+
+    ''' <summary>The column list of an INSERT from dt: codditt and the columns named strPrefisso...,
+    ''' with strPrefissoDb in place of strPrefisso: "(codditt, vs_conto, ...)".</summary>
+    Public Function GetQueryInsertField(ByVal dt As DataTable, ByVal strPrefisso As String, ByVal strFiller As String, ByVal strPrefissoDb As String) As String
+        Return "(" & String.Join(", ", ColonneInsert(dt, strPrefisso).ConvertAll(
+            Function(c) If(c.ColumnName.StartsWith(strPrefisso, StringComparison.OrdinalIgnoreCase), strPrefissoDb & c.ColumnName.Substring(strPrefisso.Length), c.ColumnName)).ToArray()) & ")"
+    End Function
+
+    ''' <summary>The values of row dr for GetQueryInsertField's columns: "('PROVA', 5, ...)".</summary>
+    Public Function GetQueryInsertValue(ByVal dt As DataTable, ByVal dr As DataRow, ByVal strPrefisso As String, ByVal strFiller As String, ByVal strPrefissoDb As String) As String
+        Return "(" & String.Join(", ", ColonneInsert(dt, strPrefisso).ConvertAll(
+            Function(c)
+                Dim o As Object = dr(c)
+                If o Is DBNull.Value Then Return "NULL"
+                If TypeOf o Is Date Then Return CDataSQL(CDate(o))
+                If TypeOf o Is String OrElse TypeOf o Is Char OrElse TypeOf o Is Boolean Then Return CStrSQL(o)
+                Return CDblSQL(o)
+            End Function).ToArray()) & ")"
+    End Function
+
     Private Shared Sub Parametro(ByVal cmd As DbCommand, ByVal strNome As String, ByVal oValore As Object)
         Dim p As DbParameter = cmd.CreateParameter()
         p.ParameterName = strNome
@@ -421,6 +358,12 @@ Public Class CLD__BASE
                     oConn, Nothing, {strDitta, strTipo, strSerie, nAnno, lNuovo})
         End If
         Return lNuovo
+    End Function
+
+    ''' <summary>The next registration number of company strDitta's accounts for the year of
+    ''' strData (TABNUMA type "RC"), advanced.</summary>
+    Public Function LegAggRegcDitt(ByVal strDitta As String, ByVal strData As String, Optional ByVal oConn As DbConnection = Nothing) As Integer
+        Return AggNuma(strDitta, "RC", " ", CLN__STD.NTSCDate(strData).Year, 0, False, False, "", oConn)
     End Function
 #End Region
 End Class

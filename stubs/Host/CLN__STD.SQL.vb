@@ -39,6 +39,11 @@ Partial Public Module CLN__STD
         Return "'" & dValore.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
     End Function
 
+    ''' <summary>A date and time literal: '2024-03-15 10:20:30'.</summary>
+    Public Function CDataOraSQL(ByVal dValore As Date) As String
+        Return CDataSQL(dValore)
+    End Function
+
     Public Function CDataSQL(ByVal strValore As String) As String
         Return CDataSQL(NTSCDate(strValore))
     End Function
