@@ -198,33 +198,6 @@ Public Class CLD__BASE
         End Try
     End Function
 
-    Private Shared Function ColonneInsert(ByVal dt As DataTable, ByVal strPrefisso As String) As List(Of DataColumn)
-        Dim l As New List(Of DataColumn)
-        For Each c As DataColumn In dt.Columns
-            If c.ColumnName.ToLowerInvariant() = "codditt" OrElse c.ColumnName.StartsWith(strPrefisso, StringComparison.OrdinalIgnoreCase) Then l.Add(c)
-        Next
-        Return l
-    End Function
-
-    ''' <summary>The column list of an INSERT from dt: codditt and the columns named strPrefisso...,
-    ''' with strPrefissoDb in place of strPrefisso: "(codditt, vs_conto, ...)".</summary>
-    Public Function GetQueryInsertField(ByVal dt As DataTable, ByVal strPrefisso As String, ByVal strFiller As String, ByVal strPrefissoDb As String) As String
-        Return "(" & String.Join(", ", ColonneInsert(dt, strPrefisso).ConvertAll(
-            Function(c) If(c.ColumnName.StartsWith(strPrefisso, StringComparison.OrdinalIgnoreCase), strPrefissoDb & c.ColumnName.Substring(strPrefisso.Length), c.ColumnName)).ToArray()) & ")"
-    End Function
-
-    ''' <summary>The values of row dr for GetQueryInsertField's columns: "('PROVA', 5, ...)".</summary>
-    Public Function GetQueryInsertValue(ByVal dt As DataTable, ByVal dr As DataRow, ByVal strPrefisso As String, ByVal strFiller As String, ByVal strPrefissoDb As String) As String
-        Return "(" & String.Join(", ", ColonneInsert(dt, strPrefisso).ConvertAll(
-            Function(c)
-                Dim o As Object = dr(c)
-                If o Is DBNull.Value Then Return "NULL"
-                If TypeOf o Is Date Then Return CDataSQL(CDate(o))
-                If TypeOf o Is String OrElse TypeOf o Is Char OrElse TypeOf o Is Boolean Then Return CStrSQL(o)
-                Return CDblSQL(o)
-            End Function).ToArray()) & ")"
-    End Function
-
     Private Shared Sub Parametro(ByVal cmd As DbCommand, ByVal strNome As String, ByVal oValore As Object)
         Dim p As DbParameter = cmd.CreateParameter()
         p.ParameterName = strNome
