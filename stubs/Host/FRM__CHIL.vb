@@ -84,6 +84,10 @@ Public Class FRM__CHIL
         End Try
     End Sub
 
+    ''' <summary>Puts the default values of the control rules in the controls (none in the stand-in).</summary>
+    Public Sub GctlApplicaDefaultValue(ByVal bFiller As Boolean)
+    End Sub
+
     ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
     Public Function GctlControllaOutNotEqual() As Boolean
         Return True
@@ -99,6 +103,15 @@ Public Class FRM__CHIL
         Dim mi As Reflection.MethodInfo = ctl.GetType.GetMethod("NTSZoom", Type.EmptyTypes)
         If mi IsNot Nothing Then mi.Invoke(ctl, Nothing)
     End Sub
+
+    ''' <summary>The innermost control of frm that has the focus, Nothing when none.</summary>
+    Public Function NTSFindControlFocused(ByVal frm As ContainerControl) As Control
+        Dim ctl As Control = frm.ActiveControl
+        While TypeOf ctl Is ContainerControl AndAlso CType(ctl, ContainerControl).ActiveControl IsNot Nothing
+            ctl = CType(ctl, ContainerControl).ActiveControl
+        End While
+        Return ctl
+    End Function
 
     Public Sub NTSScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
         ' the stand-in runs no scripts
