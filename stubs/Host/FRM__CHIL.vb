@@ -117,13 +117,14 @@ Public Class FRM__CHIL
         ' the stand-in runs no scripts
     End Sub
 
-    ''' <summary>BeginInit/EndInit on every control of the form that supports it.</summary>
-    Public Sub InitControlsBeginEndInit(ByVal ctlPadre As Control, ByVal bBegin As Boolean)
+    ''' <summary>BeginInit (bFine False, at the start of InitControls) or EndInit (bFine True, at its
+    ''' end) on every control of the form that supports it.</summary>
+    Public Sub InitControlsBeginEndInit(ByVal ctlPadre As Control, ByVal bFine As Boolean)
         For Each c As Control In ctlPadre.Controls
             If TypeOf c Is ComponentModel.ISupportInitialize Then
-                If bBegin Then CType(c, ComponentModel.ISupportInitialize).BeginInit() Else CType(c, ComponentModel.ISupportInitialize).EndInit()
+                If bFine Then CType(c, ComponentModel.ISupportInitialize).EndInit() Else CType(c, ComponentModel.ISupportInitialize).BeginInit()
             End If
-            InitControlsBeginEndInit(c, bBegin)
+            InitControlsBeginEndInit(c, bFine)
         Next
     End Sub
 
