@@ -42,6 +42,8 @@ Namespace DevExpress.XtraEditors
             MyBase.ApplyProperties()
             Dim c As ComboBox = Combo
             c.DropDownStyle = If(Properties.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+            ' HideTextEditor only stops typing: the list still shows its choice
+            c.Visible = True
             c.MaxDropDownItems = Math.Max(1, Math.Min(100, Properties.DropDownRows))
             c.Enabled = Not Properties.ReadOnly
             If c.DataSource IsNot Nothing Then Exit Sub
