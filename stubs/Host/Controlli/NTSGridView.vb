@@ -63,6 +63,9 @@ Partial Public Module CLN__STD
         ''' else the user's answer to "save?" (Yes, No or Cancel; Yes without asking when bNoDomanda).</summary>
         Public Function NTSSalvaRigaCorrente(ByVal dc As BindingSource, ByVal bModificato As Boolean, Optional ByVal bNoDomanda As Boolean = False) As DialogResult
             If Not bModificato Then Return DialogResult.Abort
+            ' the row being edited in the grid goes into the table first
+            CloseEditor()
+            If dc IsNot Nothing Then dc.EndEdit()
             If bNoDomanda Then Return DialogResult.Yes
             Return App.MsgBoxInfoYesNoCancel_DefYes(App.Tr(Me, 0, "Salvare le modifiche apportate?"))
         End Function
