@@ -2747,5 +2747,4 @@ ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
 ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
 ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
 ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
-ALTER TABLE tabanaz ADD COLUMN tb_escomp smallint;
 -- end of the 041/071/007/029 block
