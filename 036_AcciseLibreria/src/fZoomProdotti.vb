@@ -198,7 +198,7 @@ Public Class fZoomProdotti
             .Name = "DettaglioDenominazione"
             .ReadOnly = True
             .DataPropertyName = "DettaglioDenominazione"
-            .Width = 0
+            .Width = 5
             .Visible = False
         End With
 

@@ -8,6 +8,8 @@ Imports Org.BouncyCastle.Pkcs
 Imports Org.BouncyCastle.Security
 Imports Org.BouncyCastle.X509
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>What the tests share: a work folder, a .p12 they make, and answers to dialogs.</summary>
 Friend Module Aiuti
 
