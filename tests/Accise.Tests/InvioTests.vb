@@ -3,7 +3,18 @@ Imports Accise.Libreria
 ''' <summary>Starts the customs service stand-in at the address of the tests' config.</summary>
 Public Class ServizioDogane
     Implements IDisposable
-    Public ReadOnly Servizio As New CustomsService.Servizio("http://127.0.0.1:18095/", Aiuti.Cartella())
+    Public ReadOnly Servizio As CustomsService.Servizio
+    Public Sub New()
+        ' The port is the config's; another test run on this machine may hold it for a while.
+        For prova = 1 To 120
+            Try
+                Servizio = New CustomsService.Servizio("http://127.0.0.1:18095/", Aiuti.Cartella())
+                Exit For
+            Catch ex As Net.Sockets.SocketException When prova < 120
+                Threading.Thread.Sleep(1000)
+            End Try
+        Next
+    End Sub
     Public Sub Dispose() Implements IDisposable.Dispose
         Servizio.Dispose()
     End Sub
