@@ -67,4 +67,41 @@ Public Class HostStandardClassesTests
         Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 0))
         Assert.False(oCle.GeneraDocumento(False))
     End Sub
+    <Fact>
+    Public Sub ArticleCustomisationSavesItsLists()
+        Dim oCld As CLD__BASE = NuovoDb()
+        oCld.Execute("INSERT INTO tabhhvr (codditt, tb_codhhvr, tb_deshhvr) VALUES ('PROVA', 'SANG', 'Sangiovese')")
+        Dim oApp As New CLE__APP
+        oApp.Ditta = "PROVA"
+        Dim obj As Object = Nothing, strErr As String = ""
+        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BNMGARTI", "BEMGARTI", obj, strErr), strErr)
+        Dim oCle As CLFMGARTI = Assert.IsType(Of CLFMGARTI)(obj)
+        Assert.True(oCle.Init(oApp, Nothing, New CLELBMENU(oApp), "", False, "", ""))
+        Assert.IsType(Of CLHMGARTI)(oCle.ocldBase)
+
+        ' a new article: Apri gives the customisation's lists, Salva writes the article and its varieties
+        Dim ds As DataSet = Nothing
+        oCle.strCodart = "ROSSO1"
+        Assert.True(oCle.Apri("PROVA", ds))
+        Assert.True(oCle.bNew)
+        ds.Tables("ARTICO").Rows(0)!ar_descr = "Rosso della casa"
+        ds.Tables("TABHHVARI").Rows.Add(ds.Tables("TABHHVARI").NewRow)
+        ds.Tables("TABHHVARI").Rows(0)!codditt = "PROVA"
+        ds.Tables("TABHHVARI").Rows(0)!vr_codart = "ROSSO1"
+        ds.Tables("TABHHVARI").Rows(0)!vr_codhhvr = "SANG"
+        ds.Tables("TABHHVARI").Rows(0)!vr_percentuale = 100D
+        Assert.True(oCle.Salva(False))
+        Assert.Equal("Rosso della casa", oCld.OpenRecordset("SELECT ar_descr FROM artico WHERE ar_codart = 'ROSSO1'").Rows(0)(0))
+
+        ' opened again: the variety is read back with its description
+        Assert.True(oCle.Apri("PROVA", ds))
+        Assert.False(oCle.bNew)
+        Assert.Equal("Sangiovese", ds.Tables("TABHHVARI").Rows(0)!xx_deshhvr)
+
+        ' an article without a description is not saved
+        oCle.strCodart = "ROSSO2"
+        Assert.True(oCle.Apri("PROVA", ds))
+        Assert.False(oCle.Salva(False))
+        Assert.Equal(0, oCld.OpenRecordset("SELECT * FROM artico WHERE ar_codart = 'ROSSO2'").Rows.Count)
+    End Sub
 End Class
