@@ -97,6 +97,7 @@ Public Class CLE__APP
                               ByVal bottoni As MessageBoxButtons, ByVal icona As MessageBoxIcon,
                               Optional ByVal defBtn As MessageBoxDefaultButton = MessageBoxDefaultButton.Button1) As Object
         Messaggi.Add(strTipo & ": " & strMsg)
+        Console.Error.WriteLine(strTipo & ": " & strMsg)
         If Risposte.Count > 0 Then Return Risposte.Dequeue()
         If Not Interattivo Then Return oDefault
         Return MessageBox.Show(strMsg, "SytaVan", bottoni, icona, defBtn)
@@ -125,6 +126,7 @@ Public Class CLE__APP
     ''' <summary>Asks for a value; strTipo "N" wants a number. Returns the default when no answer.</summary>
     Public Function InputBoxNew(ByVal strPrompt As String, ByVal strDefault As String, ByVal strTipo As String, ByVal bPassword As Boolean) As String
         Messaggi.Add("INPUT: " & strPrompt)
+        Console.Error.WriteLine("INPUT: " & strPrompt)
         If Risposte.Count > 0 Then Return CStr(Risposte.Dequeue())
         If Not Interattivo Then Return strDefault
         Return Microsoft.VisualBasic.Interaction.InputBox(strPrompt, "SytaVan", strDefault)

@@ -60,14 +60,22 @@ Public Class FRM__CHIL
     '-------------------------------------------------------------------------------------------
     ' controls
     '-------------------------------------------------------------------------------------------
-    ''' <summary>Ends the edit of the focused control, so its value reaches the bound row.</summary>
+    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound
+    ''' controls write their values, the grids end the edit of their current row.</summary>
     Public Sub ValidaLastControl()
-        Me.Validate()
-        For Each b As BindingSource In Fonti()
-            Try
-                b.EndEdit()
-            Catch
-            End Try
+        ScriviValori(Me)
+    End Sub
+
+    Private Shared Sub ScriviValori(ByVal ctlPadre As Control)
+        For Each c As Control In ctlPadre.Controls
+            For Each b As Binding In c.DataBindings
+                If b.DataSourceUpdateMode <> DataSourceUpdateMode.Never Then b.WriteValue()
+            Next
+            Dim g As DevExpress.XtraGrid.GridControl = TryCast(c, DevExpress.XtraGrid.GridControl)
+            If g IsNot Nothing AndAlso TypeOf g.MainView Is DevExpress.XtraGrid.Views.Grid.GridView Then
+                CType(g.MainView, DevExpress.XtraGrid.Views.Grid.GridView).UpdateCurrentRow()
+            End If
+            ScriviValori(c)
         Next
     End Sub
 
@@ -79,7 +87,7 @@ Public Class FRM__CHIL
     ''' with no rules it is enabled.</summary>
     Public Sub GctlSetVisEnab(ByVal ctl As Object, ByVal bFiller As Boolean)
         Try
-            ctl.Enabled = True
+            If Not CBool(ctl.Enabled) Then ctl.Enabled = True
         Catch
         End Try
     End Sub
@@ -117,12 +125,6 @@ Public Class FRM__CHIL
     '-------------------------------------------------------------------------------------------
     ' data binding by NTSDbField ("table.column")
     '-------------------------------------------------------------------------------------------
-    Private ReadOnly lFonti As New List(Of BindingSource)
-
-    Private Function Fonti() As List(Of BindingSource)
-        Return lFonti
-    End Function
-
     Private Shared Function CampiDb(ByVal ctlPadre As Control, ByVal l As List(Of Control)) As List(Of Control)
         For Each c As Control In ctlPadre.Controls
             Dim p As Reflection.PropertyInfo = c.GetType.GetProperty("NTSDbField")
@@ -132,19 +134,27 @@ Public Class FRM__CHIL
         Return l
     End Function
 
-    ''' <summary>Binds each control whose NTSDbField names a column of the source's table to it.</summary>
+    ''' <summary>Binds to bs each control whose NTSDbField ("table.column") names a column of the
+    ''' source's table.</summary>
     Public Sub NTSFormAddDataBinding(ByVal bs As BindingSource, ByVal frm As Control)
-        If Not lFonti.Contains(bs) Then lFonti.Add(bs)
+        Dim dv As DataView = TryCast(bs.List, DataView)
         For Each c As Control In CampiDb(frm, New List(Of Control))
             Dim strCampo As String = CStr(CObj(c).NTSDbField)
-            If strCampo.Contains(".") Then strCampo = strCampo.Substring(strCampo.IndexOf("."c) + 1)
-            CObj(c).NTSAddDataBinding(bs, strCampo)
+            Dim strTab As String = ""
+            If strCampo.Contains(".") Then
+                strTab = strCampo.Substring(0, strCampo.IndexOf("."c))
+                strCampo = strCampo.Substring(strCampo.IndexOf("."c) + 1)
+            End If
+            If dv IsNot Nothing Then
+                If strTab <> "" AndAlso Not String.Equals(strTab, dv.Table.TableName, StringComparison.OrdinalIgnoreCase) Then Continue For
+                If Not dv.Table.Columns.Contains(strCampo) Then Continue For
+            End If
+            If c.GetType.GetMethod("NTSAddDataBinding") IsNot Nothing Then CObj(c).NTSAddDataBinding(bs, strCampo)
         Next
     End Sub
 
     ''' <summary>Removes the data bindings of every control of the form.</summary>
     Public Sub NTSFormClearDataBinding(ByVal frm As Control)
-        lFonti.Clear()
         For Each c As Control In CampiDb(frm, New List(Of Control))
             c.DataBindings.Clear()
         Next

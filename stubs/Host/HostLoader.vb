@@ -1,5 +1,5 @@
 ' Stand-in for the host's loading of classes by name (NTSIstanziaDll, strNomeDal, menu calls):
-' finds a class by its name in the loaded assemblies (and the *.dll of the host's folder) and
+' finds a class by its name in the loaded assemblies (and the SytaVan*.dll of the host's folder) and
 ' creates the project's customisation in its place where one exists (CLF for CLE, CLH for CLD,
 ' FRO for FRM).
 Imports System.IO
@@ -14,10 +14,10 @@ Public NotInheritable Class HostLoader
 
     ''' <summary>Folder of the host program (where SytaVan.dll and SytaVanCS.dll stand).</summary>
     Public Shared Function HostDir() As String
-        Return Path.GetDirectoryName(GetType(HostLoader).Assembly.Location)
+        Return HostDb.CartellaHost()
     End Function
 
-    ''' <summary>Loads every *.dll of the host's folder not loaded yet (once).</summary>
+    ''' <summary>Loads the customisation assemblies of the host's folder (SytaVan*.dll) not loaded yet (once).</summary>
     Public Shared Sub CaricaAssembly()
         SyncLock oLock
             If bCaricate Then Return
@@ -26,7 +26,7 @@ Public NotInheritable Class HostLoader
             For Each a As Assembly In AppDomain.CurrentDomain.GetAssemblies()
                 loaded.Add(a.GetName().Name)
             Next
-            For Each f As String In Directory.GetFiles(HostDir(), "*.dll")
+            For Each f As String In Directory.GetFiles(HostDir(), "SytaVan*.dll")
                 If loaded.Contains(Path.GetFileNameWithoutExtension(f)) Then Continue For
                 Try
                     Assembly.LoadFrom(f)

@@ -35,6 +35,18 @@ Partial Public Module CLN__STD
             End Get
         End Property
 
+        ''' <summary>The value of a cell of the focused row; DBNull for a row with no value yet
+        ''' (the new row).</summary>
+        Public Shadows Function GetFocusedRowCellValue(ByVal column As DevExpress.XtraGrid.Columns.GridColumn) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(column)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
+
+        Public Shadows Function GetFocusedRowCellValue(ByVal strCampo As String) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(strCampo)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
+
         ''' <summary>The data row of the focused grid row (Nothing when none).</summary>
         Public Function NTSGetCurrentDataRow() As DataRow
             Return GetFocusedDataRow()
