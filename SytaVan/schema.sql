@@ -471,6 +471,7 @@ CREATE TABLE hhprzgrado (
     gp_qualita varchar(255)
 );
 CREATE TABLE hhtestatafatture (
+    ID integer PRIMARY KEY,
     codditt varchar(12),
     ft_acconto varchar(255),
     ft_acconto1 decimal(19,4),
@@ -479,7 +480,7 @@ CREATE TABLE hhtestatafatture (
     ft_acconto4 decimal(19,4),
     ft_aliquota decimal(19,4),
     ft_anno int,
-    ft_assegno varchar(25),
+    ft_assegno varchar(25) DEFAULT '0',
     ft_capitalesociale decimal(19,4),
     ft_codana int,
     ft_codiva varchar(255),
@@ -1090,6 +1091,7 @@ CREATE TABLE tabanaz (
     tb_azrags1 varchar(255),
     tb_codanaz varchar(30),
     tb_desanaz varchar(255),
+    tb_escomp int,
     PRIMARY KEY (codditt)
 );
 CREATE TABLE tabcage (
@@ -1243,7 +1245,7 @@ CREATE TABLE tabhhas (
     tb_deshhcage varchar(255),
     tb_qtaasse decimal(19,4),
     tb_qtaord decimal(19,4),
-    PRIMARY KEY (codditt, tb_codhhas)
+    PRIMARY KEY (codditt, tb_anno, tb_codhhar, tb_codhhcage)
 );
 CREATE TABLE tabhhbi (
     codditt varchar(12),
@@ -1497,7 +1499,7 @@ CREATE TABLE tabhhsf (
 );
 CREATE TABLE tabhhsoci (
     codditt varchar(12),
-    an_assegno decimal(19,4),
+    an_assegno varchar(1),
     an_autofat varchar(255),
     an_capsoc varchar(255),
     an_cciaa varchar(255),
@@ -2308,3 +2310,442 @@ CREATE TABLE tthhstvuor (
     tt_valcons decimal(19,4),
     tt_valresi decimal(19,4)
 );
+
+-- ---------------------------------------------------------------------------------------------
+-- Host standard classes (stubs/Host: CLEMGDOCU/CLEVEBOLL/CLEORGSOR/CLEREGSRE/CLEORGNNP): the
+-- work table of the order generation and the document columns the customisations read and write
+-- through the entities' et_/ec_ rows (TESTMAG tm_, MOVMAG mm_, TESTORD td_, MOVORD mo_, and the
+-- 60 empties slots of TESTMAGC).
+-- ---------------------------------------------------------------------------------------------
+CREATE TABLE ttoltomo (
+    codditt varchar(12),
+    instid int,
+    tt_riga int,
+    tt_tipork varchar(1),
+    tt_anno smallint,
+    tt_serie varchar(3),
+    tt_numord int,
+    tt_stato int,
+    PRIMARY KEY (codditt, instid, tt_riga));
+ALTER TABLE testmag ADD COLUMN tm_flboll varchar(1);
+ALTER TABLE testmag ADD COLUMN tm_hhaggcontrop varchar(1);
+ALTER TABLE testmag ADD COLUMN tm_hhannodis smallint;
+ALTER TABLE testmag ADD COLUMN tm_hhprogdis int;
+ALTER TABLE testmag ADD COLUMN tm_hhseqdis int;
+ALTER TABLE movmag ADD COLUMN mm_hhflrigaconf varchar(1);
+ALTER TABLE movmag ADD COLUMN mm_hhrifrigatpbf int;
+ALTER TABLE testord ADD COLUMN td_abi int;
+ALTER TABLE testord ADD COLUMN td_annotco smallint;
+ALTER TABLE testord ADD COLUMN td_aspetto varchar(255);
+ALTER TABLE testord ADD COLUMN td_banc1 varchar(255);
+ALTER TABLE testord ADD COLUMN td_banc2 varchar(255);
+ALTER TABLE testord ADD COLUMN td_cab int;
+ALTER TABLE testord ADD COLUMN td_cambio decimal(19,6);
+ALTER TABLE testord ADD COLUMN td_caustra smallint;
+ALTER TABLE testord ADD COLUMN td_codagen2 smallint;
+ALTER TABLE testord ADD COLUMN td_codaspe varchar(3);
+ALTER TABLE testord ADD COLUMN td_codbanc smallint;
+ALTER TABLE testord ADD COLUMN td_codcena int;
+ALTER TABLE testord ADD COLUMN td_codcfam varchar(255);
+ALTER TABLE testord ADD COLUMN td_codcli int;
+ALTER TABLE testord ADD COLUMN td_coddest2 int;
+ALTER TABLE testord ADD COLUMN td_coddivi smallint;
+ALTER TABLE testord ADD COLUMN td_codese smallint;
+ALTER TABLE testord ADD COLUMN td_codpaga smallint;
+ALTER TABLE testord ADD COLUMN td_codstag smallint;
+ALTER TABLE testord ADD COLUMN td_commeca int;
+ALTER TABLE testord ADD COLUMN td_contfatt int;
+ALTER TABLE testord ADD COLUMN td_datapag datetime;
+ALTER TABLE testord ADD COLUMN td_datpar datetime;
+ALTER TABLE testord ADD COLUMN td_flboll varchar(1);
+ALTER TABLE testord ADD COLUMN td_flspinc varchar(1);
+ALTER TABLE testord ADD COLUMN td_listino smallint;
+ALTER TABLE testord ADD COLUMN td_magaz smallint;
+ALTER TABLE testord ADD COLUMN td_magaz2 smallint;
+ALTER TABLE testord ADD COLUMN td_note varchar(255);
+ALTER TABLE testord ADD COLUMN td_opnome varchar(255);
+ALTER TABLE testord ADD COLUMN td_porto varchar(1);
+ALTER TABLE testord ADD COLUMN td_riferim varchar(255);
+ALTER TABLE testord ADD COLUMN td_scont1 decimal(19,4);
+ALTER TABLE testord ADD COLUMN td_scont2 decimal(19,4);
+ALTER TABLE testord ADD COLUMN td_scopag decimal(19,4);
+ALTER TABLE testord ADD COLUMN td_scorpo varchar(1);
+ALTER TABLE testord ADD COLUMN td_subcommeca int;
+ALTER TABLE testord ADD COLUMN td_tipobf smallint;
+ALTER TABLE testord ADD COLUMN td_ultagg datetime;
+ALTER TABLE testord ADD COLUMN td_valuta smallint;
+ALTER TABLE testord ADD COLUMN td_vettor2 int;
+ALTER TABLE movord ADD COLUMN mo_controp int;
+ALTER TABLE movord ADD COLUMN mo_magaz2 smallint;
+ALTER TABLE movord ADD COLUMN mo_stasino varchar(1);
+ALTER TABLE movord ADD COLUMN mo_ultagg datetime;
+ALTER TABLE movord ADD COLUMN mo_unmis varchar(3);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto1 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto1 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto1 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto1 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto1 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto1 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto2 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto2 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto2 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto2 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto2 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto2 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto3 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto3 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto3 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto3 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto3 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto3 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto4 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto4 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto4 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto4 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto4 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto4 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto5 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto5 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto5 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto5 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto5 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto5 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto6 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto6 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto6 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto6 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto6 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto6 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto7 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto7 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto7 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto7 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto7 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto7 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto8 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto8 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto8 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto8 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto8 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto8 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto9 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto9 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto9 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto9 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto9 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto9 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto10 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto10 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto10 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto10 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto10 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto10 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto11 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto11 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto11 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto11 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto11 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto11 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto12 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto12 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto12 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto12 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto12 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto12 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto13 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto13 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto13 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto13 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto13 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto13 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto14 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto14 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto14 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto14 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto14 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto14 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto15 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto15 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto15 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto15 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto15 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto15 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto16 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto16 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto16 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto16 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto16 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto16 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto17 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto17 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto17 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto17 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto17 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto17 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto18 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto18 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto18 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto18 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto18 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto18 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto19 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto19 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto19 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto19 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto19 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto19 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto20 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto20 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto20 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto20 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto20 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto20 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto21 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto21 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto21 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto21 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto21 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto21 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto22 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto22 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto22 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto22 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto22 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto22 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto23 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto23 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto23 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto23 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto23 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto23 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto24 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto24 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto24 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto24 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto24 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto24 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto25 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto25 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto25 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto25 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto25 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto25 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto26 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto26 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto26 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto26 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto26 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto26 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto27 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto27 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto27 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto27 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto27 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto27 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto28 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto28 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto28 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto28 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto28 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto28 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto29 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto29 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto29 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto29 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto29 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto29 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto30 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto30 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto30 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto30 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto30 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto30 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto31 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto31 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto31 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto31 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto31 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto31 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto32 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto32 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto32 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto32 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto32 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto32 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto33 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto33 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto33 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto33 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto33 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto33 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto34 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto34 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto34 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto34 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto34 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto34 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto35 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto35 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto35 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto35 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto35 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto35 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto36 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto36 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto36 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto36 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto36 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto36 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto37 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto37 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto37 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto37 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto37 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto37 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto38 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto38 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto38 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto38 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto38 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto38 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto39 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto39 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto39 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto39 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto39 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto39 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto40 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto40 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto40 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto40 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto40 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto40 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto41 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto41 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto41 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto41 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto41 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto41 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto42 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto42 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto42 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto42 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto42 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto42 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto43 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto43 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto43 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto43 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto43 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto43 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto44 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto44 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto44 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto44 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto44 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto44 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto45 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto45 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto45 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto45 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto45 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto45 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto46 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto46 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto46 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto46 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto46 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto46 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto47 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto47 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto47 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto47 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto47 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto47 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto48 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto48 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto48 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto48 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto48 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto48 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto49 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto49 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto49 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto49 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto49 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto49 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto50 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto50 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto50 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto50 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto50 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto50 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto51 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto51 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto51 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto51 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto51 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto51 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto52 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto52 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto52 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto52 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto52 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto52 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto53 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto53 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto53 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto53 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto53 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto53 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto54 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto54 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto54 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto54 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto54 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto54 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto55 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto55 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto55 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto55 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto55 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto55 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto56 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto56 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto56 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto56 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto56 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto56 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto57 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto57 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto57 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto57 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto57 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto57 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto58 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto58 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto58 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto58 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto58 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto58 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto59 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto59 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto59 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto59 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto59 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto59 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhvuoto60 varchar(18);
+ALTER TABLE testmagc ADD COLUMN tm_hhdesvuoto60 varchar(40);
+ALTER TABLE testmagc ADD COLUMN tm_hhprzvuoto60 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto60 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto60 decimal(19,4);
+ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto60 decimal(19,4);
+-- end of the host standard classes' block
+
+-- 041+071 (TELE), 007+029 (MOCA, PAMC): columns their SQL and rows read that the tables above lack.
+ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
+ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
+ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
+ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
+ALTER TABLE tabanaz ADD COLUMN tb_escomp smallint;
+-- end of the 041/071/007/029 block

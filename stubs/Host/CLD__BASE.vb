@@ -94,13 +94,14 @@ Public Class CLD__BASE
                 Throw New NTSException("SQLite non può eseguire questa istruzione (" & strMotivo & "): " & strIstr)
             End If
             Dim strEsiste As String = Nothing, strAllora As String = Nothing, strAltrimenti As String = Nothing
-            Dim bNot As Boolean
-            If HostSql.DividiIf(strIstr, strEsiste, bNot, strAllora, strAltrimenti) Then
+            Dim bNot As Boolean, strDopo As String = Nothing
+            If HostSql.DividiIf(strIstr, strEsiste, bNot, strAllora, strAltrimenti, strDopo) Then
                 Dim dtEsiste As New DataTable
                 EseguiBatch("SELECT EXISTS (" & strEsiste & ")", cn, tr, dtEsiste)
                 Dim bEsiste As Boolean = Convert.ToInt64(dtEsiste.Rows(0)(0)) <> 0
                 Dim strRamo As String = If(bEsiste Xor bNot, strAllora, strAltrimenti)
                 If strRamo <> "" Then nRighe += EseguiBatch(strRamo, cn, tr, dtRisultato)
+                If strDopo <> "" Then nRighe += EseguiBatch(strDopo, cn, tr, dtRisultato)
                 Continue For
             End If
             Using cmd As DbCommand = cn.CreateCommand()
@@ -340,7 +341,7 @@ Public Class CLD__BASE
     ''' <summary>Looks up code strCodice in table strTabella ("N": numeric code, "S": text code):
     ''' True when found, with its description in strDescr and its row in dtRow.</summary>
     Public Function ValCodiceDb(ByVal strCodice As String, ByVal strDitta As String, ByVal strTabella As String, ByVal strTipo As String,
-                                ByRef strDescr As String, Optional ByRef dtRow As DataTable = Nothing,
+                                Optional ByRef strDescr As String = "", Optional ByRef dtRow As DataTable = Nothing,
                                 Optional ByVal strFiltro1 As String = "", Optional ByVal strFiltro2 As String = "",
                                 Optional ByVal strFiltro3 As String = "") As Boolean
         Dim strTab As String = strTabella.ToUpperInvariant()

@@ -14,7 +14,7 @@ Public NotInheritable Class HostLoader
 
     ''' <summary>Folder of the host program (where SytaVan.dll and SytaVanCS.dll stand).</summary>
     Public Shared Function HostDir() As String
-        Return HostDb.CartellaHost()
+        Return Path.GetDirectoryName(New Uri(GetType(HostLoader).Assembly.CodeBase).LocalPath)
     End Function
 
     ''' <summary>Loads the customisation assemblies of the host's folder (SytaVan*.dll) not loaded yet (once).</summary>

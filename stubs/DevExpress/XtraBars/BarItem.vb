@@ -79,8 +79,12 @@ Namespace DevExpress.XtraBars
             End Get
         End Property
 
+        ' The manager that shows the item (set when the bars are built).
+        Friend Manager As BarManager
+
         Public Sub PerformClick()
             If Not CanClick Then Exit Sub
+            If Manager IsNot Nothing Then Manager.EndCellEdit()
             RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
         End Sub
 
@@ -95,6 +99,7 @@ Namespace DevExpress.XtraBars
 
         Protected Sub Track(ByVal t As ToolStripItem)
             t.Name = Name
+            t.AutoToolTip = False
             Shown.Add(t)
             RefreshItem(t)
         End Sub
@@ -107,7 +112,6 @@ Namespace DevExpress.XtraBars
 
         Private Sub RefreshItem(ByVal t As ToolStripItem)
             t.Text = mCaption
-            t.ToolTipText = mCaption
             t.Image = mGlyph
             t.Enabled = mEnabled
             t.Visible = mVisible AndAlso mVisibility <> BarItemVisibility.Never
