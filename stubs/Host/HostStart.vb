@@ -18,10 +18,15 @@ Public Module HostStart
             End If
         Next
 
-        HostDb.Apri()
         Dim oApp As New CLE__APP
         oApp.Ditta = strDitta
         oApp.Interattivo = True
+        Try
+            HostDb.Apri()
+        Catch ex As Exception
+            oApp.MsgBoxErr("Database " & HostDb.FileDb & ": " & ex.Message)
+            Return
+        End Try
         Dim oMenu As New CLE__MENU(oApp)
         HostLoader.CaricaAssembly()
 
