@@ -124,7 +124,6 @@ Partial Public Module CLN__STD
     ''' <summary>Shows an error through the application's error box; returns its text.</summary>
     Public Function GestErr(ByVal ex As Object, ByRef obj As Object, Optional ByVal sStr As String = "") As String
         Dim strMsg As String = GestError(ex, obj, sStr)
-        Console.Error.WriteLine(ex.ToString) 'DEBUG
         If CLE__APP.AppCorrente IsNot Nothing Then CLE__APP.AppCorrente.MsgBoxErr(strMsg)
         Return strMsg
     End Function

@@ -23,6 +23,16 @@ Partial Public Module CLN__STD
             AddHandler InitNewRow, Sub(s, e) RaiseEvent NTSNewRow(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>Height of the rows: at least 20, as Mono's grid draws no text in lower rows.</summary>
+        Public Shadows Property RowHeight As Integer
+            Get
+                Return MyBase.RowHeight
+            End Get
+            Set(ByVal value As Integer)
+                MyBase.RowHeight = Math.Max(value, 20)
+            End Set
+        End Property
+
         Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strTit As String)
             oMenu = Menu
             strTitolo = strTit
