@@ -23,6 +23,16 @@ Partial Public Module CLN__STD
             AddHandler InitNewRow, Sub(s, e) RaiseEvent NTSNewRow(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>Height of the rows: at least 20, as Mono's grid draws no text in lower rows.</summary>
+        Public Shadows Property RowHeight As Integer
+            Get
+                Return MyBase.RowHeight
+            End Get
+            Set(ByVal value As Integer)
+                MyBase.RowHeight = Math.Max(value, 20)
+            End Set
+        End Property
+
         Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strTit As String)
             oMenu = Menu
             strTitolo = strTit
@@ -34,6 +44,18 @@ Partial Public Module CLN__STD
                 Return CLE__APP.AppCorrente
             End Get
         End Property
+
+        ''' <summary>The value of a cell of the focused row; DBNull for a row with no value yet
+        ''' (the new row).</summary>
+        Public Shadows Function GetFocusedRowCellValue(ByVal column As DevExpress.XtraGrid.Columns.GridColumn) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(column)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
+
+        Public Shadows Function GetFocusedRowCellValue(ByVal strCampo As String) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(strCampo)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
 
         ''' <summary>The data row of the focused grid row (Nothing when none).</summary>
         Public Function NTSGetCurrentDataRow() As DataRow
