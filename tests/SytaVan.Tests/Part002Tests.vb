@@ -17,7 +17,16 @@ Friend Module P1Prova
     End Function
 
     Public Function Valore(ByVal o As CLE__BASE, ByVal strSql As String) As Object
-        Return o.ocldBase.OpenRecordset(strSql).Rows(0)(0)
+        Return Valore(o.ocldBase, strSql)
+    End Function
+
+    Public Function Valore(ByVal o As CLD__BASE, ByVal strSql As String) As Object
+        Return o.OpenRecordset(strSql).Rows(0)(0)
+    End Function
+
+    ''' <summary>A control of a form (the designers declare them Friend).</summary>
+    Public Function Ctl(ByVal frm As Form, ByVal strNome As String) As Object
+        Return frm.GetType().GetProperty(strNome, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
     End Function
 End Module
 

@@ -1,21 +1,24 @@
+Imports System.IO
 Imports SytaVan
 Imports Xunit
 
 ''' <summary>003/068 CLD15ELFA + 068 CLE15ELFA: member invoices (HHTESTATAFATTURE), advances, balance, cheques.</summary>
 Public Class Part003Tests
+    Private Shared ReadOnly strDati As String() = {
+        "INSERT INTO tabanaz (codditt, tb_azrags1, tb_escomp) VALUES ('PROVA', 'Cantina Prova', 2026)",
+        "INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 101, 'Rossi Mario', 'F'), ('PROVA', 102, 'Bianchi Anna', 'F')",
+        "INSERT INTO tabhhsoci (codditt, an_conto, an_codiva, an_fattauto, an_assegno) VALUES ('PROVA', 101, '10', 'A', 'S'), ('PROVA', 102, '4', 'F', 'N')",
+        "INSERT INTO tabciva (codditt, tb_codciva, tb_aliq) VALUES ('PROVA', 10, 10), ('PROVA', 4, 4)",
+        "INSERT INTO movhhconf (codditt, cu_anno, cu_centro, cu_numreg, cu_conto, cu_netto, cu_totale1, cu_totale0, cu_flagcontolavoro) VALUES " &
+        "('PROVA', 2026, 1, 1, 101, 1000, 3000, 10000, 'N'), ('PROVA', 2026, 1, 2, 102, 500, 1000, 2500, 'N')",
+        "INSERT INTO hhpenalita (codditt, pe_anno, pe_conto, pe_importopenale) VALUES ('PROVA', 2026, 101, 50)",
+        "INSERT INTO hhtrattenute (codditt, tr_anno, tr_conto, tr_importo) VALUES ('PROVA', 2026, 101, 20)",
+        "INSERT INTO hhcapitalesociale (codditt, cs_anno, cs_conto, cs_quota) VALUES ('PROVA', 2026, 101, 30)"}
     Private strRisposta As String = ""
     Private ReadOnly lMsg As New List(Of String)
 
     Private Function Elfa() As CLE15ELFA
-        Dim o As CLE15ELFA = Entita(Of CLE15ELFA)("BE15ELFA", "HHTESTATAFATTURE",
-            "INSERT INTO anagra (codditt, an_conto, an_descr1, an_tipo) VALUES ('PROVA', 101, 'Rossi Mario', 'F'), ('PROVA', 102, 'Bianchi Anna', 'F')",
-            "INSERT INTO tabhhsoci (codditt, an_conto, an_codiva, an_fattauto, an_assegno) VALUES ('PROVA', 101, '10', 'A', 'S'), ('PROVA', 102, '4', 'F', 'N')",
-            "INSERT INTO tabciva (codditt, tb_codciva, tb_aliq) VALUES ('PROVA', 10, 10), ('PROVA', 4, 4)",
-            "INSERT INTO movhhconf (codditt, cu_anno, cu_centro, cu_numreg, cu_conto, cu_netto, cu_totale1, cu_totale0, cu_flagcontolavoro) VALUES " &
-            "('PROVA', 2026, 1, 1, 101, 1000, 3000, 10000, 'N'), ('PROVA', 2026, 1, 2, 102, 500, 1000, 2500, 'N')",
-            "INSERT INTO hhpenalita (codditt, pe_anno, pe_conto, pe_importopenale) VALUES ('PROVA', 2026, 101, 50)",
-            "INSERT INTO hhtrattenute (codditt, tr_anno, tr_conto, tr_importo) VALUES ('PROVA', 2026, 101, 20)",
-            "INSERT INTO hhcapitalesociale (codditt, cs_anno, cs_conto, cs_quota) VALUES ('PROVA', 2026, 101, 30)")
+        Dim o As CLE15ELFA = Entita(Of CLE15ELFA)("BE15ELFA", "HHTESTATAFATTURE", strDati)
         AddHandler o.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs)
                                       lMsg.Add(e.TipoEvento & ": " & e.Message)
                                       e.RetValue = strRisposta
@@ -71,5 +74,29 @@ Public Class Part003Tests
         Assert.True(o.edConto_Validated(0, strDes, strErr))
         ' nothing to print for another year
         Assert.False(o.LeggeFatture(2025, "1", 0, 999999999))
+    End Sub
+
+    <Fact>
+    Public Sub FormGeneraEStampa()
+        Dim oCld As CLD__BASE = NuovoDb()
+        For Each str As String In strDati
+            oCld.Execute(str)
+        Next
+        Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"})
+        Dim nLog As Long = If(File.Exists(oMenu.ReportLogFile), New FileInfo(oMenu.ReportLogFile).Length, 0)
+        Using frm As FRM15ELFA = CType(HostStart.ApriForm(oMenu, "FRM15ELFA"), FRM15ELFA)
+            frm.Show()
+            ' the year comes from the company (TABANAZ); first advance, all members
+            Assert.Equal("2026", Ctl(frm, "edAnno").Text)
+            frm.tlbElabora_ItemClick(Nothing, Nothing)
+            Assert.Equal("2", Ctl(frm, "edNumeroFatture").Text)
+            frm.Stampa(0)
+        End Using
+        Assert.Contains("INFO: Elaborazione completata", oMenu.App.Messaggi)
+        ' one report per invoice: self-invoice for the member with an_fattauto 'A', invoice for 'F'
+        Dim strLog As String = File.ReadAllText(oMenu.ReportLogFile).Substring(CInt(nLog))
+        Assert.Contains("report AUTOFATTURA001.RPT", strLog)
+        Assert.Contains("report FATTURA001.RPT", strLog)
+        Assert.Contains("{hhTestataFatture.ft_codana}=102", strLog)
     End Sub
 End Class
