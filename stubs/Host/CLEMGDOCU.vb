@@ -116,6 +116,7 @@ Public Class CLEMGDOCU
         For Each dtt As DataTable In dsShared.Tables
             dtt.Clear()
         Next
+        bNoEventi = True
         Dim dtr As DataRow = dttET.NewRow
         ValoriVuoti(dtr)
         dtr!codditt = strDitta
@@ -135,6 +136,7 @@ Public Class CLEMGDOCU
             dtrC!tm_numdoc = lNumdoc
             dttETC.Rows.Add(dtrC)
         End If
+        bNoEventi = False
         dsShared.AcceptChanges()
         bHasChanges = False
         Return True
@@ -327,7 +329,10 @@ Public Class CLEMGDOCU
         Chiama("AfterColUpdate_", sender, e)
     End Sub
 
+    Private bNoEventi As Boolean = False
+
     Private Sub Chiama(ByVal strPre As String, ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        If bNoEventi Then Return
         Dim mi As MethodInfo = Me.GetType.GetMethod(strPre & e.Column.Table.TableName & "_" & e.Column.ColumnName,
                                                     BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
         If mi IsNot Nothing AndAlso mi.GetParameters.Length = 2 Then mi.Invoke(Me, New Object() {sender, e})

@@ -104,4 +104,36 @@ Public Class HostStandardClassesTests
         Assert.False(oCle.Salva(False))
         Assert.Equal(0, oCld.OpenRecordset("SELECT * FROM artico WHERE ar_codart = 'ROSSO2'").Rows.Count)
     End Sub
+    <Fact>
+    Public Sub OrderCustomisationChecksTheAgentsAllocation()
+        Dim oCld As CLD__BASE = NuovoDb()
+        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage, tb_qtaasse, tb_qtaord, tb_controllo) VALUES ('PROVA', 0, 'ROSSO1', 3, 100, 20, 'B')")
+        Dim oApp As New CLE__APP
+        oApp.Ditta = "PROVA"
+        Dim obj As Object = Nothing, strErr As String = ""
+        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BNORGSOR", "BEORGSOR", obj, strErr), strErr)
+        Dim oCle As CLFORGSOR = Assert.IsType(Of CLFORGSOR)(obj)
+        Dim lMsg As New List(Of String)
+        AddHandler oCle.RemoteEvent, Sub(sender As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
+        Assert.True(oCle.Init(oApp, Nothing, New CLELBMENU(oApp)))
+        Assert.True(oCle.InitExt())
+        Dim ds As DataSet = Nothing
+        Assert.True(oCle.ApriOrdine("PROVA", True, "R", 2026, " ", 0, ds))
+        Assert.True(oCle.NuovoDocumento("PROVA", "R", 2026, " ", 1, ""))
+        oCle.dttET.Rows(0)!et_codagen = 3
+        oCle.dttET.Rows(0)!et_conto = 100
+        Assert.True(oCle.AggiungiRigaCorpo(False, "ROSSO1", 0, 0, 0, 1))
+        Dim dtr As DataRow = oCle.dttEC.Rows(0)
+        dtr!ec_datcons = New Date(2026, 12, 20)
+
+        ' 90 more than the 80 still free: the customisation's hook refuses the quantity
+        dtr!ec_quant = 90D
+        Assert.Equal(0D, CDec(dtr!ec_quant))
+        Assert.Contains(lMsg, Function(m) m.Contains("superato l'assegnato"))
+        dtr!ec_quant = 50D
+        Assert.True(oCle.RecordSalva(0))
+        Assert.True(oCle.SalvaOrdine("N"))
+        Assert.Equal(50D, CDec(oCld.OpenRecordset("SELECT mo_quant FROM movord WHERE mo_tipork = 'R' AND mo_numord = 1 AND mo_codart = 'ROSSO1'").Rows(0)(0)))
+        Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testord WHERE td_tipork = 'R' AND td_numord = 1 AND td_conto = 100").Rows.Count)
+    End Sub
 End Class
