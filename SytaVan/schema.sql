@@ -1429,7 +1429,7 @@ CREATE TABLE tabhhpamc (
     pmc_mostogiorni varchar(255),
     pmc_mostokgcausale decimal(19,4),
     pmc_mostokgcausalecar decimal(19,4),
-    pmc_mostokgcod decimal(19,4),
+    pmc_mostokgcod varchar(50),
     pmc_pigiatocausale varchar(255),
     pmc_pigiatocausalecar varchar(255),
     pmc_pigiatocod varchar(255),
