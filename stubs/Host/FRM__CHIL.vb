@@ -12,6 +12,10 @@ Public Class FRM__CHIL
     Public NTSLastControlFocussed As Control
     Public dttSmartArt As New DataTable("SmartArt")
     Public NTSZOOM As New CLN__ZOOM
+    ' The form's pop-up and automatic message panels (not shown here; designers set their look) and its help topic.
+    Public frmPopup As New DevExpress.XtraEditors.PanelControl
+    Public frmAuto As New DevExpress.XtraEditors.PanelControl
+    Public HelpContext As String = ""
 
     ''' <summary>Raised once, the first time the form is activated.</summary>
     Public Event ActivatedFirst(ByVal sender As Object, ByVal e As EventArgs)

@@ -20,6 +20,7 @@ Partial Public Module CLN__STD
             Rilievo
             Sunken
             BOTTONE
+            [Default]
         End Enum
 
         Public Property NTSDbField As String = ""
