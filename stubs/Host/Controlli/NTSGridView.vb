@@ -23,6 +23,16 @@ Partial Public Module CLN__STD
             AddHandler InitNewRow, Sub(s, e) RaiseEvent NTSNewRow(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>Height of the rows: at least 20, as Mono's grid draws no text in lower rows.</summary>
+        Public Shadows Property RowHeight As Integer
+            Get
+                Return MyBase.RowHeight
+            End Get
+            Set(ByVal value As Integer)
+                MyBase.RowHeight = Math.Max(value, 20)
+            End Set
+        End Property
+
         Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strTit As String)
             oMenu = Menu
             strTitolo = strTit
@@ -34,6 +44,18 @@ Partial Public Module CLN__STD
                 Return CLE__APP.AppCorrente
             End Get
         End Property
+
+        ''' <summary>The value of a cell of the focused row; DBNull for a row with no value yet
+        ''' (the new row).</summary>
+        Public Shadows Function GetFocusedRowCellValue(ByVal column As DevExpress.XtraGrid.Columns.GridColumn) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(column)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
+
+        Public Shadows Function GetFocusedRowCellValue(ByVal strCampo As String) As Object
+            Dim o As Object = MyBase.GetFocusedRowCellValue(strCampo)
+            Return If(o Is Nothing, DBNull.Value, o)
+        End Function
 
         ''' <summary>The data row of the focused grid row (Nothing when none).</summary>
         Public Function NTSGetCurrentDataRow() As DataRow
@@ -63,6 +85,9 @@ Partial Public Module CLN__STD
         ''' else the user's answer to "save?" (Yes, No or Cancel; Yes without asking when bNoDomanda).</summary>
         Public Function NTSSalvaRigaCorrente(ByVal dc As BindingSource, ByVal bModificato As Boolean, Optional ByVal bNoDomanda As Boolean = False) As DialogResult
             If Not bModificato Then Return DialogResult.Abort
+            ' the row being edited in the grid goes into the table first
+            CloseEditor()
+            If dc IsNot Nothing Then dc.EndEdit()
             If bNoDomanda Then Return DialogResult.Yes
             Return App.MsgBoxInfoYesNoCancel_DefYes(App.Tr(Me, 0, "Salvare le modifiche apportate?"))
         End Function
