@@ -1,12 +1,13 @@
 Imports System.Data.Common
 
 ''' <summary>
-''' Data class of the article duplication (BD15DUAR, used by CLE15DUAR): the grid of an article and
+''' Data class of the article duplication (BD15DUAR, used by CLE15DUAR; an article data class, as its
+''' entity is an article entity): the grid of an article and
 ''' the components of its bill of materials (DUPARTICO), the copy of a grape variety (TABHHVI) and
 ''' of a bill of materials (MOVDIS) under new codes, and the members' invoice headers.
 ''' </summary>
 Public Class CLD15DUAR
-    Inherits CLD__BASE
+    Inherits CLDMGARTI
 
     ' Deepest bill of materials level read into the grid.
     Private Const MAX_LIVELLO As Integer = 10

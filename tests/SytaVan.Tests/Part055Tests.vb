@@ -1,0 +1,44 @@
+Imports SytaVan
+Imports Xunit
+
+''' <summary>055 (+ 011 left out): duplication of articles with their variety and bill of materials (FRM15DUAR, CLE15DUAR, CLD15DUAR).</summary>
+Public Class Part055Tests
+    Private Shared Sub Articoli(ByVal oCld As CLD__BASE)
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_desint, ar_coddb, ar_hhcodviti, ar_unmis) VALUES ('PROVA', 'VINO75', 'Vino rosso 0,75', 'Bottiglia', 'DB-VINO75', 1, 'PZ')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_desint, ar_coddb, ar_hhcodviti, ar_unmis) VALUES ('PROVA', 'VINOSF', 'Vino rosso sfuso', '', '', 1, 'LT')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_desint, ar_coddb, ar_hhcodviti, ar_unmis) VALUES ('PROVA', 'BOTT75', 'Bottiglia 0,75', '', '', 0, 'PZ')")
+        oCld.Execute("INSERT INTO movdis (codditt, md_coddb, md_codfigli, md_quant) VALUES ('PROVA', 'DB-VINO75', 'VINOSF', 0.75); INSERT INTO movdis (codditt, md_coddb, md_codfigli, md_quant) VALUES ('PROVA', 'DB-VINO75', 'BOTT75', 1)")
+        oCld.Execute("INSERT INTO tabhhvi (codditt, tb_codhhvi, tb_codmaga, tb_deshhvi, tb_descr2) VALUES ('PROVA', 1, 0, 'Sangiovese', 'Rosso')")
+    End Sub
+
+    <Fact>
+    Public Sub FormDuplicatesArticleVarietyAndBillOfMaterials()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Articoli(oCld)
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15DUAR")
+        CType(frm, Form).Show()
+        frm.edCodart.Text = "VINO75"
+        Dim dtt As DataTable = Nothing
+        frm.oCleTabe.ApriTabella("VINO75", frm.dsTabe)
+        dtt = frm.oCleTabe.dsShared.Tables("DUPARTICO")
+        Assert.Equal("VINO75|BOTT75|VINOSF", String.Join("|", dtt.Select().Select(Function(r) CStr(r!ar_codart))))
+        Assert.Equal("Sangiovese", dtt.Rows(0)!tb_deshhvi)
+        dtt.Rows(0)!new_codart = "vino75b"                      ' upper-cased by the column check
+        dtt.Rows(0)!new_descr = "Vino rosso 0,75 bis"
+        dtt.Rows(0)!new_coddb = "db-vino75b"
+        dtt.Rows(0)!new_hhcodviti = 2
+        dtt.Rows(0)!new_deshhvi = "Sangiovese bis"
+        dtt.Rows(2)!new_codart = "VINOSFB"
+        dtt.Rows(2)!new_descr = "Vino sfuso bis"
+        Assert.True(frm.Elabora())
+        Assert.Equal(String.Join("|", oApp.Messaggi), "")
+        Dim dttArt As DataTable = oCld.OpenRecordset("SELECT ar_codart, ar_descr, ar_coddb, ar_hhcodviti, ar_unmis FROM artico WHERE ar_codart LIKE '%B' ORDER BY ar_codart")
+        Assert.Equal(2, dttArt.Rows.Count)
+        Assert.Equal("Vino rosso 0,75 bis|DB-VINO75B|2|PZ", String.Join("|", dttArt.Rows(0).ItemArray.Skip(1)))
+        Assert.Equal("VINOSFB", dttArt.Rows(1)!ar_codart)
+        Assert.Equal("Sangiovese bis|Rosso", String.Join("|", oCld.OpenRecordset("SELECT tb_deshhvi, tb_descr2 FROM tabhhvi WHERE tb_codhhvi = 2").Rows(0).ItemArray))
+        Assert.Equal("BOTT75|VINOSFB", String.Join("|", oCld.OpenRecordset("SELECT md_codfigli FROM movdis WHERE md_coddb = 'DB-VINO75B' ORDER BY md_codfigli").Select().Select(Function(r) CStr(r(0)))))
+        CType(frm, Form).Close()
+    End Sub
+End Class
