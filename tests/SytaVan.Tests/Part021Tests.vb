@@ -71,4 +71,24 @@ Public Class Part021Tests
         Assert.False(oRvuo.edCodart_Validated("NOPE", strDescr, strErr))
         Assert.Equal("Codice articolo non corretto", strErr)
     End Sub
+    <Fact>
+    Public Sub RegistroDefinitivoDalFormStampaERegistraIReport()
+        Dim oMenu As New CLE__MENU(oRvuo.oApp)
+        Dim frm As FRM15RVUO = Assert.IsType(Of FRM15RVUO)(HostStart.ApriForm(oMenu, "FRM15RVUO"))
+        frm.Show()
+        Application.DoEvents()
+        frm.cbTipoStampa.SelectedIndex = 3
+        frm.opStampa1.Checked = True
+        frm.edDatini.Text = "01/12/2026"
+        frm.edDatfin.Text = "31/12/2026"
+        Dim strFile As String = IO.Path.Combine(oRvuo.oApp.RptDir, "reports.txt")
+        If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
+        frm.tlbStampa.PerformClick()
+        Dim strRep As String = IO.File.ReadAllText(strFile)
+        Assert.Contains("bsvirevu.rpt", strRep)
+        Assert.Contains("bsvirevr.rpt", strRep)
+        Assert.Contains("PROVADEF = 'DEF'", strRep)
+        Assert.Equal(2L, Conta("SELECT COUNT(*) FROM movhhvuo WHERE mvv_conto = 1001 AND mvv_flreg = 'S'"))
+        frm.Dispose()
+    End Sub
 End Class
