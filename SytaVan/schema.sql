@@ -1515,7 +1515,7 @@ CREATE TABLE tabhhsoci (
     an_note3 varchar(255),
     an_note4 varchar(255),
     an_note5 varchar(255),
-    an_penali decimal(19,4),
+    an_penali varchar(1),
     an_perc1 decimal(19,4),
     an_perc2 decimal(19,4),
     an_pivaver varchar(255),
@@ -1532,7 +1532,7 @@ CREATE TABLE tabhhsoci (
     an_suptot decimal(19,4),
     an_tipcon varchar(255),
     an_tipoconf varchar(255),
-    an_tipsup decimal(19,4)
+    an_tipsup varchar(1)
 );
 CREATE TABLE tabhhsz (
     codditt varchar(12),

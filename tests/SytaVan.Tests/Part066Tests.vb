@@ -1,0 +1,79 @@
+Imports SytaVan
+Imports Xunit
+
+''' <summary>018 + 023 + 066: members' master with vineyards (CLE15ANCO / CLD15ANCO, FRM15ANST).</summary>
+Public Class Part066Tests
+    Friend Shared Function Anco(ByVal oCld As CLD__BASE, ByVal oApp As CLE__APP) As CLE15ANCO
+        oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_indir, an_citta, an_tipo, an_tpsogiva, an_omocodice) VALUES ('PROVA', 101, 'Rossi Mario', 'Via Roma 1', 'Asti', 'F', 'N', 'N')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_hhresa) VALUES ('PROVA', 'UVA1', 'Barbera', 120); INSERT INTO artico (codditt, ar_codart, ar_descr, ar_hhresa) VALUES ('PROVA', 'UVA2', 'Nebbiolo', 80)")
+        oCld.Execute("INSERT INTO comuni (co_codistat, co_denom) VALUES ('005005', 'Asti')")
+        Dim o As Object = Nothing, strErr As String = ""
+        Assert.True(NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15ANCO", "BE15ANCO", o, strErr), strErr)
+        Dim oCle As CLE15ANCO = CType(o, CLE15ANCO)
+        Assert.True(oCle.Init(oApp, Nothing, Nothing, "TABHHSOCI", False, "", ""))
+        Return oCle
+    End Function
+
+    <Fact>
+    Public Sub MemberWithVineyardsOpenedEditedSaved()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim oCle As CLE15ANCO = Anco(oCld, oApp)
+        Dim lMsg As New List(Of String)
+        AddHandler oCle.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
+        oCle.iConto = 101
+        Dim ds As DataSet = Nothing
+        Assert.True(oCle.Apri("PROVA", ds))                      ' a member without record gets one
+        Assert.Equal("Rossi Mario", ds.Tables("TABHHSOCI").Rows(0)!xx_descr1)
+        ds.Tables("TABHHSOCI").Rows(0)!an_cciaa = "AT-123"
+
+        Dim dtt As DataTable = ds.Tables("TABHHVISO")
+        Dim dtr As DataRow = dtt.NewRow
+        dtt.Rows.Add(dtr)
+        dtr!vs_codiceuva = "nessuna"                            ' unknown grape: refused
+        Assert.Contains("Codice articolo inesistente", lMsg)
+        dtr!vs_codiceuva = "uva1"
+        Assert.Equal("Barbera", dtr!xx_desuva)
+        Assert.Equal(1, CInt(dtr!vs_progr))
+        dtr!vs_istat = "005005"
+        Assert.Equal("Asti", dtr!vs_comune)
+        dtr!vs_supvitata = 5000                                  ' more than the total surface: refused
+        Assert.Contains("La superficie vitata non può essere maggiore della superficie totale.", lMsg)
+        Assert.Equal(0, CInt(dtr!vs_supvitata))
+        dtr!vs_suptotale = 6000
+        dtr!vs_supvitata = 5000
+        dtr!vs_supdoc = 5000
+        Assert.Equal(60D, CDec(dtr!vs_qlidoc))                   ' 120 q/ha x 5000 m2 / 10000
+        dtr!vs_produttivo = "S"
+        Assert.Equal(5000, CInt(ds.Tables("TABUVA").Rows(0)!tb_supdoc))
+
+        Assert.True(oCle.Salva(False))
+        Assert.Equal("AT-123", oCld.OpenRecordset("SELECT an_cciaa FROM tabhhsoci WHERE an_conto = 101").Rows(0)(0))
+        ds = Nothing
+        Assert.True(oCle.Apri("PROVA", ds))
+        Assert.Equal(1, ds.Tables("TABHHVISO").Rows.Count)
+        Assert.Equal("UVA1", ds.Tables("TABUVA").Rows(0)!tb_coduva)
+        Assert.Equal(60D, CDec(ds.Tables("TABHHVISO").Rows(0)!vs_qlidoc))
+    End Sub
+
+    <Fact>
+    Public Sub LookupsOfThePrintDialog()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim oCle As CLE15ANCO = Anco(oCld, oApp)
+        oCle.strDittaCorrente = "PROVA"
+        Dim lMsg As New List(Of String)
+        AddHandler oCle.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
+        Dim n As Integer = 101
+        Assert.Equal("Rossi Mario", oCle.ValConferente(n))
+        n = 999999999
+        Assert.Equal("", oCle.ValConferente(n))                  ' "to the last member": no lookup
+        n = 555
+        Assert.Equal("", oCle.ValConferente(n))
+        Assert.Equal(0, n)
+        Assert.Contains("Codice conferente inesistente", lMsg)
+        Assert.Equal("Nebbiolo", oCle.ValCoduva("UVA2"))
+        Assert.Equal("", oCle.ValCoduva("XX"))
+        Assert.Contains("Codice articolo inesistente", lMsg)
+    End Sub
+End Class
