@@ -2748,3 +2748,30 @@ ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
 ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
 ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
 -- end of the 041/071/007/029 block
+
+-- P5: 060 (HHVI), 061 (HHCN), 069 (RECS), 070+072 (HHRI), 074 (DIBE), 044+062 (HHLC): columns their
+-- SQL and rows read that the tables above lack.
+ALTER TABLE tabhhcn ADD COLUMN tb_pezzi int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codfiem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codfiri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codddtem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codddtri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codcorem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnadem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnacem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnacri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codcp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codsp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codbmi int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codop int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codof int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codic int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codit int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codip int;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatdoc datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
+-- end of the P5 block

@@ -134,7 +134,7 @@ Public Class CLE15HHLC
         Try
 
             If Not dsShared Is Nothing Then
-                dsShared.Tables(strNomeTabella).Select(strFilter).Item(nRow).RejectChanges()
+                dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
             End If
             ' The change flag is cleared for the whole table, even if other rows still hold edits.
             bHasChanges = False
