@@ -12,6 +12,10 @@ Public Class FRM__CHIL
     Public NTSLastControlFocussed As Control
     Public dttSmartArt As New DataTable("SmartArt")
     Public NTSZOOM As New CLN__ZOOM
+    ' The form's pop-up and automatic message panels (not shown here; designers set their look) and its help topic.
+    Public frmPopup As New DevExpress.XtraEditors.PanelControl
+    Public frmAuto As New DevExpress.XtraEditors.PanelControl
+    Public HelpContext As String = ""
 
     ''' <summary>Raised once, the first time the form is activated.</summary>
     Public Event ActivatedFirst(ByVal sender As Object, ByVal e As EventArgs)
@@ -125,6 +129,10 @@ Public Class FRM__CHIL
         ' the stand-in runs no scripts
     End Sub
 
+    Public Sub SOLNONEXScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
+        NTSScriptExec(strNome, frm, oArgs)
+    End Sub
+
     ''' <summary>BeginInit (bFine False, at the start of InitControls) or EndInit (bFine True, at its
     ''' end) on every control of the form that supports it.</summary>
     Public Sub InitControlsBeginEndInit(ByVal ctlPadre As Control, ByVal bFine As Boolean)
@@ -184,6 +192,10 @@ Public Class FRM__CHIL
 
     Public Sub NTSProcessStart(ByVal strProgramma As String, Optional ByVal strArgomenti As String = "")
         Process.Start(strProgramma, strArgomenti)
+    End Sub
+
+    Public Sub SOLNONEXProcessStart(ByVal strProgramma As String, Optional ByVal strArgomenti As String = "")
+        NTSProcessStart(strProgramma, strArgomenti)
     End Sub
 
     '-------------------------------------------------------------------------------------------
