@@ -7,7 +7,6 @@ Imports System.IO
 Public Class CLE__MENU
     Public App As CLE__APP
     Public oCleComm As Object = Nothing
-    Public Remoting As Boolean = False
     Public ReportSetprinter As Boolean = False
     Public ReportUseLastPrinter As Boolean = True
 
@@ -30,6 +29,11 @@ Public Class CLE__MENU
             Return oCld
         End Get
     End Property
+
+    ''' <summary>Whether module strNome runs on a remote server (never here: everything is local).</summary>
+    Public Function Remoting(ByVal strNome As String, ByRef strServer As String, ByRef strPort As String) As Boolean
+        Return False
+    End Function
 
     '-------------------------------------------------------------------------------------------
     ' children
@@ -110,7 +114,7 @@ Public Class CLE__MENU
     ''' row 0 = job number, row 1 = report file, row 2 = the report's stored selection formula).</summary>
     Public Function ReportPEInit(ByVal strDitta As String, ByVal frm As Object, ByVal strProg As String, ByVal strSezione As String,
                                  ByVal strFiller As String, ByVal nFiller As Integer, ByVal nDestin As Integer, ByVal strReport As String,
-                                 ByVal bFiller1 As Boolean, ByVal strTitolo As String, ByVal bFiller2 As Boolean) As Object
+                                 ByVal bFiller1 As Boolean, ByVal strTitolo As String, Optional ByVal bFiller2 As Boolean = False) As Object
         nUltimoJob += 1
         dicJob(nUltimoJob) = New List(Of String) From {
             "report " & strReport & " (" & strProg & "/" & strSezione & ") ditta " & strDitta & " titolo """ & strTitolo & """ destinazione " & If(nDestin = 0, "video", "stampante")}

@@ -9,6 +9,14 @@ Public Class FRM__CHIL
     Public GctlTipoDoc As String = ""
     Public oScript As INT__SCRIPT
     Public SerieMaxLen As Integer = 3
+    Public CodartMaxLen As Integer = 18
+    Public HelpContext As String = ""
+    Public bRemoting As Boolean = False
+    Public strRemoteServer As String = ""
+    Public strRemotePort As String = ""
+    ''' <summary>Appearance of the form's popup and automatic windows (set by some designers).</summary>
+    Public frmPopup As New DevExpress.XtraEditors.PanelControl
+    Public frmAuto As New DevExpress.XtraEditors.PanelControl
     Public NTSLastControlFocussed As Control
     Public dttSmartArt As New DataTable("SmartArt")
     Public NTSZOOM As New CLN__ZOOM
@@ -96,6 +104,10 @@ Public Class FRM__CHIL
     Public Sub GctlApplicaDefaultValue(ByVal bFiller As Boolean)
     End Sub
 
+    ''' <summary>Applies the control rules' default values to a grid's new rows (none in the stand-in).</summary>
+    Public Sub GctlApplicaDefaultValueGrid(ByVal grv As Object)
+    End Sub
+
     ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
     Public Function GctlControllaOutNotEqual() As Boolean
         Return True
@@ -123,6 +135,10 @@ Public Class FRM__CHIL
 
     Public Sub NTSScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
         ' the stand-in runs no scripts
+    End Sub
+
+    Public Sub SOLNONEXScriptExec(ByVal strNome As String, ByVal frm As Object, Optional ByVal oArgs As Object = Nothing)
+        NTSScriptExec(strNome, frm, oArgs)
     End Sub
 
     ''' <summary>BeginInit (bFine False, at the start of InitControls) or EndInit (bFine True, at its
@@ -184,6 +200,10 @@ Public Class FRM__CHIL
 
     Public Sub NTSProcessStart(ByVal strProgramma As String, Optional ByVal strArgomenti As String = "")
         Process.Start(strProgramma, strArgomenti)
+    End Sub
+
+    Public Sub SOLNONEXProcessStart(ByVal strProgramma As String, Optional ByVal strArgomenti As String = "")
+        NTSProcessStart(strProgramma, strArgomenti)
     End Sub
 
     '-------------------------------------------------------------------------------------------
