@@ -10,13 +10,9 @@ Public Class FRM__CHIL
     Public oScript As INT__SCRIPT
     Public SerieMaxLen As Integer = 3
     Public CodartMaxLen As Integer = 18
-    Public HelpContext As String = ""
     Public bRemoting As Boolean = False
     Public strRemoteServer As String = ""
     Public strRemotePort As String = ""
-    ''' <summary>Appearance of the form's popup and automatic windows (set by some designers).</summary>
-    Public frmPopup As New DevExpress.XtraEditors.PanelControl
-    Public frmAuto As New DevExpress.XtraEditors.PanelControl
     Public NTSLastControlFocussed As Control
     Public dttSmartArt As New DataTable("SmartArt")
     Public NTSZOOM As New CLN__ZOOM
