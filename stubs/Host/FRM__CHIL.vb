@@ -9,6 +9,10 @@ Public Class FRM__CHIL
     Public GctlTipoDoc As String = ""
     Public oScript As INT__SCRIPT
     Public SerieMaxLen As Integer = 3
+    Public CodartMaxLen As Integer = 18
+    Public bRemoting As Boolean = False
+    Public strRemoteServer As String = ""
+    Public strRemotePort As String = ""
     Public NTSLastControlFocussed As Control
     Public dttSmartArt As New DataTable("SmartArt")
     Public NTSZOOM As New CLN__ZOOM
@@ -98,6 +102,10 @@ Public Class FRM__CHIL
 
     ''' <summary>Puts the default values of the control rules in the controls (none in the stand-in).</summary>
     Public Sub GctlApplicaDefaultValue(ByVal bFiller As Boolean)
+    End Sub
+
+    ''' <summary>Applies the control rules' default values to a grid's new rows (none in the stand-in).</summary>
+    Public Sub GctlApplicaDefaultValueGrid(ByVal grv As Object)
     End Sub
 
     ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
