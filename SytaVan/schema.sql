@@ -1484,12 +1484,12 @@ CREATE TABLE tabhhra (
 );
 CREATE TABLE tabhhrm (
     codditt varchar(12),
-    tb_codhhrm varchar(255),
-    tb_codmaga varchar(255),
+    tb_codhhrm int,
+    tb_codmaga int,
     tb_deshhrm varchar(255),
     tb_progdata datetime,
     tb_progreg int,
-    PRIMARY KEY (codditt, tb_codhhrm)
+    PRIMARY KEY (codditt, tb_codhhrm, tb_codmaga)
 );
 CREATE TABLE tabhhsf (
     codditt varchar(12),

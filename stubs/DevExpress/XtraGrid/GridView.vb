@@ -21,6 +21,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' The row added by AddNewRow until the grid leaves it, and whether the user edited it.
         Private mNewRow As Object
         Private mNewRowEdited As Boolean
+        Private mAdding As Boolean
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event BeforeRowUpdate As RowAllowEventHandler
@@ -229,8 +230,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
             CloseEditor()
             mSource.EndEdit()
             mNewRowEdited = False
-            mNewRow = mSource.AddNew()
+            mAdding = True
+            Try
+                mNewRow = mSource.AddNew()
+            Finally
+                mAdding = False
+            End Try
             FocusedRowHandle = mSource.IndexOf(mNewRow)
+            ' Raised once the new row is the focused one, as its handlers read and set the focused row.
+            RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(FocusedRowHandle))
         End Sub
 
         Public Sub DeleteRow(ByVal rowHandle As Integer)
@@ -400,7 +408,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Private Sub SourceListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
-            If e.ListChangedType <> ListChangedType.ItemAdded OrElse mSource Is Nothing Then Exit Sub
+            If mAdding OrElse e.ListChangedType <> ListChangedType.ItemAdded OrElse mSource Is Nothing Then Exit Sub
             If e.NewIndex < 0 OrElse e.NewIndex >= mSource.Count Then Exit Sub
             Dim drv As DataRowView = TryCast(mSource(e.NewIndex), DataRowView)
             If drv Is Nothing OrElse Not drv.IsNew Then Exit Sub
