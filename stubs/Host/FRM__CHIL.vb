@@ -49,6 +49,8 @@ Public Class FRM__CHIL
                 If e.Message <> "" Then oApp.MsgBoxInfo(e.Message)
             Case "MSG_YESNO"
                 e.RetValue = If(oApp.MsgBoxInfoYesNo_DefYes(e.Message) = DialogResult.Yes, "YES", "NO")
+            Case "INPUTBOX"
+                e.RetValue = oApp.InputBoxNew(e.Message, "", "S", False)
         End Select
     End Sub
 

@@ -1,5 +1,5 @@
 ' Stand-in for the host's entity-to-form event arguments (NTSEventArgs): an event type (e.g.
-' "GRIAGG", "MSG_YESNO", "" for a message) and its text; RetValue carries the form's answer back.
+' "GRIAGG", "MSG_YESNO", "INPUTBOX", "" for a message) and its text; RetValue carries the form's answer back.
 Public Class NTSEventArgs
     Inherits EventArgs
 

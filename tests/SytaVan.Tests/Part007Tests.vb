@@ -77,8 +77,13 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
             r!tt_selezionato = "S"
         Next
         oApp.Risposte.Enqueue(DialogResult.Yes)
+        ' VINO01 is kept by location: each step that loads it asks where it goes (the next step
+        ' unloads it from there)
+        oApp.Risposte.Enqueue("VASCA-1")
+        oApp.Risposte.Enqueue("VASCA-2")
         frm.tlbElabora.PerformClick()
         Assert.Contains("INFO: Elaborazione completata. Generati 7 documenti.", oApp.Messaggi)
+        Assert.Equal({"VASCA-1", "VASCA-1", "VASCA-2"}, Valori("SELECT mm_ubicaz FROM movmag WHERE mm_codart = 'VINO01' ORDER BY mm_numdoc, mm_riga"))
         ' one loading document per delivery, then the production chain in series P
         Assert.Equal({"1|S|Z|100", "2|S|Z|101", "3|N||0"}, Valori("SELECT cu_numreg, cu_vinificato, cu_riftipork, cu_rifnumdoc FROM movhhconf WHERE cu_centro = 1 ORDER BY cu_numreg"))
         Assert.Equal({"100|UVA01|1000", "101|UVA01|800"}, Valori("SELECT mm_numdoc, mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = ' ' ORDER BY mm_numdoc"))
