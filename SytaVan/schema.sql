@@ -562,7 +562,15 @@ CREATE TABLE movhhcant (
     mc_codart varchar(255),
     mc_datareg datetime,
     mc_quant decimal(19,4),
-    mc_stampato varchar(255)
+    mc_stampato varchar(255),
+    mc_numreg int,
+    mc_numpar int,
+    mc_causale int,
+    mc_tipodoc varchar(255),
+    mc_datadoc datetime,
+    mc_numdoc int,
+    mc_massavol decimal(19,4),
+    mc_coduva varchar(255)
 );
 CREATE TABLE movhhconf (
     codditt varchar(12),
