@@ -57,33 +57,6 @@ Public Class CLE__BASE
         End If
     End Sub
 
-#Region "Log of a job"
-    ''' <summary>True when a line written since LogStart was an error.</summary>
-    Public LogError As Boolean = False
-    ''' <summary>The file of the log opened by LogStart (in the folder Log of the host).</summary>
-    Public LogFileName As String = ""
-
-    ''' <summary>Opens a new log for program strProg with the heading strTitolo.</summary>
-    Public Function LogStart(ByVal strProg As String, ByVal strTitolo As String) As Boolean
-        Dim strDir As String = IO.Path.Combine(oApp.Dir, "Log")
-        IO.Directory.CreateDirectory(strDir)
-        LogFileName = IO.Path.Combine(strDir, strProg & "_" & DateTime.Now.ToString("yyyyMMdd_HHmmss") & ".log")
-        LogError = False
-        IO.File.WriteAllText(LogFileName, strTitolo & vbCrLf)
-        Return True
-    End Function
-
-    ''' <summary>Adds the line strTesto to the log; bErrore marks it as an error.</summary>
-    Public Sub LogWrite(ByVal strTesto As String, ByVal bErrore As Boolean)
-        If bErrore Then LogError = True
-        If LogFileName <> "" Then IO.File.AppendAllText(LogFileName, strTesto & vbCrLf)
-    End Sub
-
-    ''' <summary>Closes the log (the file stays; LogFileName and LogError keep their values).</summary>
-    Public Sub LogStop()
-    End Sub
-#End Region
-
 #Region "Table strNomeTabella"
     ''' <summary>Loads the rows of strNomeTabella of company strDitta into ds (dsShared), with the
     ''' database's and SetDefaultValue's defaults, and hooks the column-update handlers.</summary>
