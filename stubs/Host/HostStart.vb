@@ -42,13 +42,14 @@ Public Module HostStart
         Dim frm As Object
         Try
             frm = HostLoader.CreaOggetto(strForm)
+            Dim oPar As New CLE__CLDP
+            oPar.strParam = strParam
+            If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
         Catch ex As Exception
-            oMenu.App.MsgBoxErr(ex.Message)
+            If TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing Then ex = ex.InnerException
+            oMenu.App.MsgBoxErr(strForm & ": " & ex.Message)
             Return Nothing
         End Try
-        Dim oPar As New CLE__CLDP
-        oPar.strParam = strParam
-        If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
         Return CType(frm, Form)
     End Function
 
