@@ -77,3 +77,32 @@ Public Class Part066Tests
         Assert.Contains("Codice articolo inesistente", lMsg)
     End Sub
 End Class
+
+Public Class Part066FormTests
+    <Fact>
+    Public Sub AncoFormOpensMemberAndSaves()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Part066Tests.Anco(oCld, oApp)
+        Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ANCO")
+        CType(frm, Form).Show()
+        frm.edAn_conto.Text = "555"
+        Assert.False(frm.ApriConferente())                       ' no such member
+        Assert.Equal("ERR: Codice conferente inesistente", oApp.Messaggi.Last)
+        frm.edAn_conto.Text = "101"
+        Assert.True(frm.ApriConferente())
+        Assert.Equal("Rossi Mario", frm.edXx_descr1.Text)
+        frm.edAn_cciaa.Text = "AT-123"
+        For Each b As Binding In frm.edAn_cciaa.DataBindings : b.WriteValue() : Next   ' as leaving the box does
+        frm.cbAn_codselez.SelectedIndex = 1                      ' SOSP
+        frm.ValidaLastControl()
+        Dim dtr As DataRow = frm.dsAnco.Tables("TABHHVISO").NewRow
+        frm.dsAnco.Tables("TABHHVISO").Rows.Add(dtr)
+        dtr!vs_codiceuva = "UVA2"
+        Assert.True(frm.Salva(False))
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT an_cciaa, an_codselez FROM tabhhsoci WHERE an_conto = 101")
+        Assert.Equal("AT-123|SOSP", String.Join("|", dtt.Rows(0).ItemArray))
+        Assert.Equal("UVA2", oCld.OpenRecordset("SELECT vs_codiceuva FROM tabhhviso WHERE vs_conto = 101").Rows(0)(0))
+        CType(frm, Form).Close()
+    End Sub
+End Class

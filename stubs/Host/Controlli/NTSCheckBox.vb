@@ -7,6 +7,14 @@ Partial Public Module CLN__STD
         Public Property NTSDbField As String = ""
         Public Property NTSCheckValue As String = "S"
         Public Property NTSUnCheckValue As String = "N"
+        ' Border and pictures of the box (designer settings; the stand-in draws the plain box).
+        Public Enum NTSBorderStyle
+            None = 0
+            [Default] = 1
+        End Enum
+        Public Property NTSBordeStyle As NTSBorderStyle = NTSBorderStyle.None
+        Public Property NTSPictureChecked As String = ""
+        Public Property NTSPictureUnchecked As String = ""
         Public strTitolo As String = ""
 
         Public Property SOLNONEXCheckValue As String

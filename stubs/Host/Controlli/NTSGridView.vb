@@ -7,6 +7,9 @@ Partial Public Module CLN__STD
 
         Public Property NTSAllowInsert As Boolean = True
         Public Property NTSAllowDelete As Boolean = True
+        ' Pictures of the check-box cells (designer settings; the stand-in draws plain boxes).
+        Public Property NTSPictureChecked As String = ""
+        Public Property NTSPictureUnchecked As String = ""
         Public Property NTSAllowUpdate As Boolean = True
         Public Property NTSMenuContext As Object
         Public oMenu As CLE__MENU

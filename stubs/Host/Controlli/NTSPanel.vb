@@ -4,6 +4,9 @@ Partial Public Module CLN__STD
         Inherits DevExpress.XtraEditors.PanelControl
 
         Public Property NTSActiveTrasparency As Boolean = False
+        ' Free layout of the children and the bar manager the panel belongs to (designer settings).
+        Public Property FreeLayout As Boolean = False
+        Public Property Manager As Object
 
         Public Property NTSAutoScroll As Boolean
             Get
