@@ -19,13 +19,14 @@ Public Class CLD__BASE
         Return HostDb.NuovaConnessione()
     End Function
 
-    Public Overridable Sub ApriTrans(ByVal oConn As DbConnection)
+    Public Overridable Function ApriTrans(ByVal oConn As DbConnection) As Boolean
         If oConn.State <> ConnectionState.Open Then oConn.Open()
         SyncLock dicTrans
             dicTrans(oConn) = oConn.BeginTransaction()
         End SyncLock
         cnTrans = oConn
-    End Sub
+        Return True
+    End Function
 
     Public Overridable Sub ChiudiTrans()
         FineTrans(True)
@@ -374,6 +375,13 @@ Public Class CLD__BASE
     ''' strData (TABNUMA type "RC"), advanced.</summary>
     Public Function LegAggRegcDitt(ByVal strDitta As String, ByVal strData As String, Optional ByVal oConn As DbConnection = Nothing) As Integer
         Return AggNuma(strDitta, "RC", " ", CLN__STD.NTSCDate(strData).Year, 0, False, False, "", oConn)
+    End Function
+
+    ''' <summary>The rate of VAT code nCodIva (TABCIVA tb_aliq), 0 when there is no such code.</summary>
+    Public Function AliquotaIva(ByVal nCodIva As Integer) As Decimal
+        Dim dt As DataTable = Leggi("SELECT tb_aliq FROM tabciva WHERE tb_codciva = @p0", Nothing, nCodIva)
+        If dt.Rows.Count = 0 Then Return 0
+        Return CLN__STD.NTSCDec(dt.Rows(0)(0))
     End Function
 #End Region
 End Class
