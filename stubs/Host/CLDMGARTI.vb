@@ -18,7 +18,7 @@ Public Class CLDMGARTI
         If strOrderBy.Trim <> "" Then strSQL &= " ORDER BY " & strOrderBy
         If ds Is Nothing Then ds = New DataSet
         If ds.Tables.Contains("ARTICO") Then ds.Tables.Remove("ARTICO")
-        Dim dtt As DataTable = HostDati.Leggi(Me, strSQL, strDitta, strCodArt)
+        Dim dtt As DataTable = HostDati.Leggi(strSQL, strDitta, strCodArt)
         dtt.TableName = "ARTICO"
         ds.Tables.Add(dtt)
         Return True

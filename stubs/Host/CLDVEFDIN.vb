@@ -17,8 +17,8 @@ Public Class CLDVEFDIN
     Public Overridable Function CancellaDocumento(ByVal strDitta As String, ByVal strTipoDoc As String, ByVal nAnno As Integer, ByVal strSerie As String,
                                                   ByVal lNumdoc As Integer, ByVal strState As String, ByRef dbConn As DbConnection, ByVal bCa2 As Boolean,
                                                   ByVal lIITtkeys As Integer, ByRef ds As DataSet) As Boolean
-        HostDati.Cancella(Me, "TESTMAG", "tm_", "numdoc", strDitta, strTipoDoc, nAnno, strSerie, lNumdoc)
-        HostDati.Cancella(Me, "MOVMAG", "mm_", "numdoc", strDitta, strTipoDoc, nAnno, strSerie, lNumdoc)
+        HostDati.Cancella("TESTMAG", "tm_", "numdoc", strDitta, strTipoDoc, nAnno, strSerie, lNumdoc)
+        HostDati.Cancella("MOVMAG", "mm_", "numdoc", strDitta, strTipoDoc, nAnno, strSerie, lNumdoc)
         Return True
     End Function
 End Class

@@ -30,10 +30,10 @@ Public Class CLELBMENU
             strErr = oApp.Tr(Me, 0, "Articolo non indicato: lotto non creato")
             Return False
         End If
-        Dim dtt As DataTable = HostDati.Leggi(ocldBase, "SELECT MAX(alo_lotto) FROM analotti WHERE codditt = @p0 AND alo_codart = @p1", strDitta, strCodart)
+        Dim dtt As DataTable = HostDati.Leggi("SELECT MAX(alo_lotto) FROM analotti WHERE codditt = @p0 AND alo_codart = @p1", strDitta, strCodart)
         Dim lLotto As Integer = CLN__STD.NTSCInt(dtt.Rows(0)(0)) + 1
         Dim dtData As Date = If(dtrET.Table.Columns.Contains("et_datdoc"), CLN__STD.NTSCDate(dtrET!et_datdoc), Date.Today)
-        HostDati.Esegui(ocldBase, "INSERT INTO analotti (codditt, alo_codart, alo_lotto, alo_lottox, alo_descr, alo_dtprep, alo_ultagg)" &
+        HostDati.Esegui("INSERT INTO analotti (codditt, alo_codart, alo_lotto, alo_lottox, alo_descr, alo_dtprep, alo_ultagg)" &
                         " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", strDitta, strCodart, lLotto, lLotto.ToString, "", dtData, Date.Now)
         strCodOut = lLotto.ToString
         Return True
@@ -43,7 +43,7 @@ Public Class CLELBMENU
     ''' oCond.Input.nListino valid at oCond.Input.dtDatdoc (LISTINI); False when none.</summary>
     Public Function CercaCondCommerciali(ByRef oCond As NTSCondCommerciali) As Boolean
         With oCond.Input
-            Dim dtt As DataTable = HostDati.Leggi(ocldBase, "SELECT lc_prezzo FROM listini WHERE lc_codart = @p0 AND lc_listino = @p1" &
+            Dim dtt As DataTable = HostDati.Leggi("SELECT lc_prezzo FROM listini WHERE lc_codart = @p0 AND lc_listino = @p1" &
                                                   " AND lc_conto IN (@p2, 0) AND lc_datagg <= @p3 AND lc_datscad >= @p3 ORDER BY lc_conto DESC",
                                                   .strCodart, .nListino, .lConto, .dtDatdoc)
             oCond.OutputPrezzo.dPrezzo = 0
@@ -72,7 +72,7 @@ Public Class CLELBMENU
                                                Optional ByVal strFiller11 As String = "", Optional ByVal strFiller12 As String = "",
                                                Optional ByVal strFiller13 As String = "", Optional ByVal nCodStab As Integer = 0) As Boolean
         strMsg = ""
-        dtt = HostDati.Leggi(ocldBase, "SELECT md_codfigli, md_quant * @p2 AS md_quant FROM movdis WHERE codditt = @p0 AND md_coddb = @p1" &
+        dtt = HostDati.Leggi("SELECT md_codfigli, md_quant * @p2 AS md_quant FROM movdis WHERE codditt = @p0 AND md_coddb = @p1" &
                              " AND md_dtinval <= @p3 AND md_dtfival >= @p3 ORDER BY md_riga", strDitta, strCodart, dQta, dtData)
         dtt2 = dtt.Clone
         dQtaRis = dQta

@@ -16,12 +16,12 @@ Public Class CLEMGANLO
         strCodart = strCod
         lLotto = lLot
         ds = New DataSet
-        Dim dtt As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM analotti WHERE codditt = @p0 AND alo_codart = @p1 ORDER BY alo_lotto",
+        Dim dtt As DataTable = HostDati.Leggi("SELECT * FROM analotti WHERE codditt = @p0 AND alo_codart = @p1 ORDER BY alo_lotto",
                                               strDittaCorrente, strCod)
         dtt.TableName = strNomeTabella
         ds.Tables.Add(dtt)
         ocldBase.SetTableDefaultValueFromDB(strNomeTabella, ds)
-        Dim dttArt As DataTable = HostDati.Leggi(ocldBase, "SELECT ar_descr FROM artico WHERE codditt = @p0 AND ar_codart = @p1", strDittaCorrente, strCod)
+        Dim dttArt As DataTable = HostDati.Leggi("SELECT ar_descr FROM artico WHERE codditt = @p0 AND ar_codart = @p1", strDittaCorrente, strCod)
         strDescodart = If(dttArt.Rows.Count > 0, CLN__STD.NTSCStr(dttArt.Rows(0)!ar_descr), "")
         If dsShared IsNot Nothing AndAlso dsShared.Tables.Contains(strNomeTabella) Then
             RemoveHandler dsShared.Tables(strNomeTabella).ColumnChanged, AddressOf Cambiata
@@ -65,7 +65,7 @@ Public Class CLEMGANLO
 
     ''' <summary>Deletes the lots of the company that no warehouse line (MOVMAG) uses.</summary>
     Public Sub DeleteAnalotti()
-        HostDati.Esegui(ocldBase, "DELETE FROM analotti WHERE codditt = @p0 AND NOT EXISTS (SELECT 1 FROM movmag WHERE movmag.codditt = analotti.codditt" &
+        HostDati.Esegui("DELETE FROM analotti WHERE codditt = @p0 AND NOT EXISTS (SELECT 1 FROM movmag WHERE movmag.codditt = analotti.codditt" &
                         " AND movmag.mm_codart = analotti.alo_codart AND movmag.mm_lotto = analotti.alo_lotto)", strDittaCorrente)
     End Sub
 

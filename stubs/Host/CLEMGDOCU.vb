@@ -172,7 +172,7 @@ Public Class CLEMGDOCU
         Dim strSerie As String = CLN__STD.NTSCStr(dtrT!et_serie)
         Dim lNum As Integer = CLN__STD.NTSCInt(dtrT("et_" & strColNum))
         CancellaRighe(strDittaCorrente, strTipo, nAnno, strSerie, lNum)
-        HostDati.Inserisci(ocldBase, strTabTesta, dtrT, "et_", strPreTesta)
+        HostDati.Inserisci(strTabTesta, dtrT, "et_", strPreTesta)
         For Each dtr As DataRow In dttEC.Rows
             If dtr.RowState = DataRowState.Deleted Then Continue For
             dtr!codditt = strDittaCorrente
@@ -180,7 +180,7 @@ Public Class CLEMGDOCU
             dtr!ec_anno = nAnno
             dtr!ec_serie = strSerie
             dtr("ec_" & strColNum) = lNum
-            HostDati.Inserisci(ocldBase, strTabCorpo, dtr, "ec_", strPreCorpo)
+            HostDati.Inserisci(strTabCorpo, dtr, "ec_", strPreCorpo)
         Next
         If dttETC IsNot Nothing AndAlso dttETC.Rows.Count > 0 Then
             Dim dtrC As DataRow = dttETC.Rows(0)
@@ -189,7 +189,7 @@ Public Class CLEMGDOCU
             dtrC!tm_anno = nAnno
             dtrC!tm_serie = strSerie
             dtrC!tm_numdoc = lNum
-            HostDati.Inserisci(ocldBase, strTabTestaC, dtrC, "tm_", "tm_")
+            HostDati.Inserisci(strTabTestaC, dtrC, "tm_", "tm_")
         End If
         dsShared.AcceptChanges()
         bNew = False
@@ -209,9 +209,9 @@ Public Class CLEMGDOCU
     End Function
 
     Private Sub CancellaRighe(ByVal strDitta As String, ByVal strTipo As String, ByVal nAnno As Integer, ByVal strSerie As String, ByVal lNum As Integer)
-        HostDati.Cancella(ocldBase, strTabTesta, strPreTesta, strColNum, strDitta, strTipo, nAnno, strSerie, lNum)
-        HostDati.Cancella(ocldBase, strTabCorpo, strPreCorpo, strColNum, strDitta, strTipo, nAnno, strSerie, lNum)
-        If strTabTestaC <> "" Then HostDati.Cancella(ocldBase, strTabTestaC, "tm_", "numdoc", strDitta, strTipo, nAnno, strSerie, lNum)
+        HostDati.Cancella(strTabTesta, strPreTesta, strColNum, strDitta, strTipo, nAnno, strSerie, lNum)
+        HostDati.Cancella(strTabCorpo, strPreCorpo, strColNum, strDitta, strTipo, nAnno, strSerie, lNum)
+        If strTabTestaC <> "" Then HostDati.Cancella(strTabTestaC, "tm_", "numdoc", strDitta, strTipo, nAnno, strSerie, lNum)
     End Sub
 
     '-------------------------------------------------------------------------------------------
@@ -344,7 +344,7 @@ Public Class CLEMGDOCU
     Private Function LeggiTabella(ByVal strTab As String, ByVal strPreDb As String, ByVal strPreDs As String, ByVal strNome As String,
                                   ByVal strDitta As String, ByVal strTipo As String, ByVal nAnno As Integer,
                                   ByVal strSerie As String, ByVal lNum As Integer) As DataTable
-        Dim dtt As DataTable = HostDati.LeggiDoc(ocldBase, strTab, strPreDb, If(strNome = "TESTAC", "numdoc", strColNum),
+        Dim dtt As DataTable = HostDati.LeggiDoc(strTab, strPreDb, If(strNome = "TESTAC", "numdoc", strColNum),
                                                  strDitta, strTipo, nAnno, strSerie, lNum)
         HostDati.Rinomina(dtt, strPreDb, strPreDs)
         dtt.TableName = strNome

@@ -40,10 +40,10 @@ Public Class CLEORGNNP
     ''' of notes written.</summary>
     Public Overridable Function GeneraDocumenti(ByVal strTipoDoc As String, ByVal nAnno As Integer, ByVal strSerie As String) As Integer
         Dim nDoc As Integer = 0
-        Dim dttOrd As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM ttoltomo WHERE codditt = @p0 AND instid = @p1 ORDER BY tt_riga",
+        Dim dttOrd As DataTable = HostDati.Leggi("SELECT * FROM ttoltomo WHERE codditt = @p0 AND instid = @p1 ORDER BY tt_riga",
                                                  strDittaCorrente, lIITTOltomo)
         For Each dtrOrd As DataRow In dttOrd.Rows
-            Dim dttRighe As DataTable = HostDati.Leggi(ocldBase, "SELECT * FROM movord WHERE codditt = @p0 AND mo_tipork = @p1 AND mo_anno = @p2" &
+            Dim dttRighe As DataTable = HostDati.Leggi("SELECT * FROM movord WHERE codditt = @p0 AND mo_tipork = @p1 AND mo_anno = @p2" &
                                                        " AND mo_serie = @p3 AND mo_numord = @p4 ORDER BY mo_riga", strDittaCorrente,
                                                        dtrOrd!tt_tipork, dtrOrd!tt_anno, dtrOrd!tt_serie, dtrOrd!tt_numord)
             If dttRighe.Rows.Count = 0 Then Continue For
@@ -68,7 +68,7 @@ Public Class CLEORGNNP
 
     ''' <summary>Header of the new note from the order of dtrImpCli (customer).</summary>
     Public Overridable Function SettaTestata(ByVal dtrImpCli As DataRow) As Boolean
-        Dim dtt As DataTable = HostDati.Leggi(ocldBase, "SELECT td_conto FROM testord WHERE codditt = @p0 AND td_tipork = @p1 AND td_anno = @p2" &
+        Dim dtt As DataTable = HostDati.Leggi("SELECT td_conto FROM testord WHERE codditt = @p0 AND td_tipork = @p1 AND td_anno = @p2" &
                                               " AND td_serie = @p3 AND td_numord = @p4", strDittaCorrente, dtrImpCli!mn_tipork,
                                               dtrImpCli!mn_anno, dtrImpCli!mn_serie, dtrImpCli!mn_numord)
         If dtt.Rows.Count = 0 Then Return False

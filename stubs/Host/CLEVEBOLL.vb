@@ -18,7 +18,7 @@ Public Class CLEVEBOLL
     ''' <summary>Also reads the customer of the header into dttEt_conto.</summary>
     Public Overrides Function OkTestata() As Boolean
         If Not MyBase.OkTestata() Then Return False
-        dttEt_conto = HostDati.Leggi(ocldBase, "SELECT * FROM anagra WHERE codditt = @p0 AND an_conto = @p1",
+        dttEt_conto = HostDati.Leggi("SELECT * FROM anagra WHERE codditt = @p0 AND an_conto = @p1",
                                      strDittaCorrente, CLN__STD.NTSCInt(dttET.Rows(0)!et_conto))
         Return True
     End Function

@@ -105,7 +105,7 @@ Public Class FRMMGHLAR
         Try
             Dim strQuery As String = ""
             If Not CreaQuery(strQuery) Then Return
-            Dim dtt As DataTable = HostDati.Leggi(oCldArti, "SELECT * FROM artico WHERE " & String.Join(" AND ", strQuery.Split("§"c)) &
+            Dim dtt As DataTable = HostDati.Leggi("SELECT * FROM artico WHERE " & String.Join(" AND ", strQuery.Split("§"c)) &
                                                   " ORDER BY ar_codart", DittaCorrente, "%" & edCerca.Text.Trim & "%")
             dtt.TableName = "ARTICO"
             If dsArti.Tables.Contains("ARTICO") Then dsArti.Tables.Remove("ARTICO")

@@ -91,7 +91,7 @@ Public Class FRMVEFIDO
     Public Overridable Sub cmdRicerca_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdRicerca.Click
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim dtt As DataTable = HostDati.Leggi(oCldDocu, "SELECT * FROM testmag WHERE codditt = @p0 AND IFNULL(tm_riferim, '') LIKE @p1" &
+            Dim dtt As DataTable = HostDati.Leggi("SELECT * FROM testmag WHERE codditt = @p0 AND IFNULL(tm_riferim, '') LIKE @p1" &
                                                   " ORDER BY tm_anno, tm_tipork, tm_serie, tm_numdoc", DittaCorrente, edRiferim.Text.Trim & "%")
             dtt.TableName = "SEDOC"
             If dsSedo.Tables.Contains("SEDOC") Then dsSedo.Tables.Remove("SEDOC")
