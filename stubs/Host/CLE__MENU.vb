@@ -7,7 +7,6 @@ Imports System.IO
 Public Class CLE__MENU
     Public App As CLE__APP
     Public oCleComm As Object = Nothing
-    Public Remoting As Boolean = False
     Public ReportSetprinter As Boolean = False
     Public ReportUseLastPrinter As Boolean = True
 
@@ -30,6 +29,11 @@ Public Class CLE__MENU
             Return oCld
         End Get
     End Property
+
+    ''' <summary>Whether module strNome runs on a remote server (never here: everything is local).</summary>
+    Public Function Remoting(ByVal strNome As String, ByRef strServer As String, ByRef strPort As String) As Boolean
+        Return False
+    End Function
 
     '-------------------------------------------------------------------------------------------
     ' children
