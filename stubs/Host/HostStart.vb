@@ -41,7 +41,10 @@ Public Module HostStart
     Public Function ApriForm(ByVal oMenu As CLE__MENU, ByVal strForm As String, Optional ByVal strParam As String = "") As Form
         Dim frm As Object
         Try
-            frm = HostLoader.CreaOggetto(strForm)
+            ' a program name (BNxxxx, BSxxxx) opens its form FRMxxxx
+            Dim strClasse As String = strForm
+            If strForm.StartsWith("BN", StringComparison.OrdinalIgnoreCase) OrElse strForm.StartsWith("BS", StringComparison.OrdinalIgnoreCase) Then strClasse = "FRM" & strForm.Substring(2)
+            frm = HostLoader.CreaOggetto(strClasse)
             Dim oPar As New CLE__CLDP
             oPar.strParam = strParam
             If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
