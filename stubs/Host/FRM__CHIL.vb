@@ -79,7 +79,9 @@ Public Class FRM__CHIL
     Private Shared Sub ScriviValori(ByVal ctlPadre As Control)
         For Each c As Control In ctlPadre.Controls
             For Each b As Binding In c.DataBindings
-                If b.DataSourceUpdateMode <> DataSourceUpdateMode.Never Then b.WriteValue()
+                If b.DataSourceUpdateMode = DataSourceUpdateMode.Never Then Continue For
+                b.WriteValue()
+                If TypeOf b.DataSource Is BindingSource Then CType(b.DataSource, BindingSource).EndEdit()
             Next
             Dim g As DevExpress.XtraGrid.GridControl = TryCast(c, DevExpress.XtraGrid.GridControl)
             If g IsNot Nothing AndAlso TypeOf g.MainView Is DevExpress.XtraGrid.Views.Grid.GridView Then

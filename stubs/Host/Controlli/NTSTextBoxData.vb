@@ -29,9 +29,12 @@ Partial Public Module CLN__STD
             End Set
         End Property
 
-        ''' <summary>Binds the text to a date column, shown as dd/MM/yyyy.</summary>
+        ''' <summary>Binds the text to a date column, shown and read as dd/MM/yyyy.</summary>
         Public Overrides Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
-            DataBindings.Add("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "", "dd/MM/yyyy")
+            Dim b As New Binding("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "")
+            AddHandler b.Format, Sub(s, e) If TypeOf e.Value Is Date Then e.Value = CDate(e.Value).ToString("dd/MM/yyyy")
+            AddHandler b.Parse, Sub(s, e) e.Value = If(NTSCStr(e.Value).Trim = "", CObj(DBNull.Value), CObj(NTSCDate(e.Value)))
+            DataBindings.Add(b)
         End Sub
     End Class
 End Module
