@@ -111,7 +111,8 @@ Public Class CLE__BASE
     End Sub
 
     Private Sub ColonnaCambiata(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-        bHasChanges = True
+        ' A bound control writing back the value the row already holds is no change.
+        If Not e.Row.HasVersion(DataRowVersion.Original) OrElse Not Equals(e.Row(e.Column, DataRowVersion.Original), e.Row(e.Column)) Then bHasChanges = True
         AfterColUpdate(sender, e)
     End Sub
 
