@@ -31,7 +31,9 @@ Partial Public Module CLN__STD
 
         ''' <summary>Binds the text to a date column, shown as dd/MM/yyyy.</summary>
         Public Overrides Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
-            DataBindings.Add("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "", "dd/MM/yyyy")
+            Dim b As Binding = DataBindings.Add("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "", "dd/MM/yyyy")
+            ' An empty box leaves the column empty (Mono would write 01/01/0001).
+            AddHandler b.Parse, Sub(s, e) If CStr(e.Value) = "" Then e.Value = DBNull.Value
         End Sub
     End Class
 End Module
