@@ -29,11 +29,12 @@ Partial Public Module CLN__STD
             End Set
         End Property
 
-        ''' <summary>Binds the text to a date column, shown as dd/MM/yyyy.</summary>
+        ''' <summary>Binds the text to a date column, shown and read as dd/MM/yyyy.</summary>
         Public Overrides Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
-            Dim b As Binding = DataBindings.Add("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "", "dd/MM/yyyy")
-            ' An empty box leaves the column empty (Mono would write 01/01/0001).
-            AddHandler b.Parse, Sub(s, e) If CStr(e.Value) = "" Then e.Value = DBNull.Value
+            Dim b As New Binding("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "")
+            AddHandler b.Format, Sub(s, e) If TypeOf e.Value Is Date Then e.Value = CDate(e.Value).ToString("dd/MM/yyyy")
+            AddHandler b.Parse, Sub(s, e) e.Value = If(NTSCStr(e.Value).Trim = "", CObj(DBNull.Value), CObj(NTSCDate(e.Value)))
+            DataBindings.Add(b)
         End Sub
     End Class
 End Module
