@@ -88,8 +88,7 @@ Public Class CLE__MENU
 
     ''' <summary>Removes the rows of one instance from a work table.</summary>
     Public Sub ResetTblInstId(ByVal strTabella As String, ByVal bFiller As Boolean, ByVal lInstId As Integer)
-        Dim conn As System.Data.Common.DbConnection = oCldMenu.ApriDB()
-        Using cmd As System.Data.Common.DbCommand = conn.CreateCommand()
+        Using conn As System.Data.Common.DbConnection = oCldMenu.ApriDB(), cmd As System.Data.Common.DbCommand = conn.CreateCommand()
             cmd.CommandText = "DELETE FROM " & strTabella & " WHERE instid = @instid"
             Dim p As System.Data.Common.DbParameter = cmd.CreateParameter()
             p.ParameterName = "@instid"
