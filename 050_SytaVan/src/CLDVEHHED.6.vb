@@ -271,7 +271,7 @@ Partial Public Class CLDVEHHED
                     strOut &= NTSCInt(rw("tm_numdoc")).ToString("N0").Replace(".", "").PadRight(35)
                 End If
                 ' The date is written as yyyyMMdd, eight characters.
-                strOut &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(Day(NTSCDate(rw("tm_datdoc"))), "00")
+                strOut &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("tm_datdoc"))), "00")
             End If
             strOut &= Space(4)
             strOut &= Space(6)
@@ -297,7 +297,7 @@ Partial Public Class CLDVEHHED
             strOut &= Space(14)
             strOut &= "DESADV"
             strOut &= NTSCStr(rw("tm_numdoc")).PadRight(35)
-            strOut &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(Day(NTSCDate(rw("tm_datdoc"))), "00")
+            strOut &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("tm_datdoc"))), "00")
             strOut &= Space(4)
             Return strOut
         Catch ex As Exception
@@ -321,7 +321,7 @@ Partial Public Class CLDVEHHED
             strOut &= Space(14)
             strOut &= "ORDRSP"
             strOut &= NTSCStr(rw("td_numord")).PadRight(35)
-            strOut &= Format(Year(NTSCDate(rw("td_datord"))), "0000") & Format(Month(NTSCDate(rw("td_datord"))), "00") & Format(Day(NTSCDate(rw("td_datord"))), "00")
+            strOut &= Format(Year(NTSCDate(rw("td_datord"))), "0000") & Format(Month(NTSCDate(rw("td_datord"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("td_datord"))), "00")
             strOut &= Space(4)
             strOut &= Space(9)
             Return strOut

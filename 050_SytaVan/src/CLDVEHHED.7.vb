@@ -56,7 +56,7 @@ Partial Public Class CLDVEHHED
       ' 0305.
       TmpStr &= Format(Year(NTSCDate(rw("tm_datsca_1"))), "0000") & _
                 Format(Month(NTSCDate(rw("tm_datsca_1"))), "00") & _
-                Format(Day(NTSCDate(rw("tm_datsca_1"))), "00")
+                Format(DateAndTime.Day(NTSCDate(rw("tm_datsca_1"))), "00")
       ' CodPaga is appended unpadded, so its length moves all later columns.
       TmpStr &= CodPaga
       TmpStr &= "+" & TogliVirgola(Left(Format(NTSCDec(rw("tm_impsca_1")), "000000000000.000"), 16), 12, 3)

@@ -115,7 +115,7 @@ Partial Public Class CLDVEHHED
             ' gets 35 + 8 blanks so the record width stays the same.
             If NTSCStr(rw("tm_tipork")) = "B" Then
                 strRiga &= NTSCStr(rw("tm_numdoc")).PadRight(35)
-                strRiga &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(Day(NTSCDate(rw("tm_datdoc"))), "00")
+                strRiga &= Format(Year(NTSCDate(rw("tm_datdoc"))), "0000") & Format(Month(NTSCDate(rw("tm_datdoc"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("tm_datdoc"))), "00")
             Else
                 strRiga &= Space(35)
                 strRiga &= Space(8)
@@ -166,7 +166,7 @@ Partial Public Class CLDVEHHED
         Try
             strRiga = "DTM"
             ' Date written as yyyyMMdd, e.g. 14 April 2011 gives "20110414".
-            strRiga &= Format(Year(NTSCDate(rw("td_datcons"))), "0000") & Format(Month(NTSCDate(rw("td_datcons"))), "00") & Format(Day(NTSCDate(rw("td_datcons"))), "00")
+            strRiga &= Format(Year(NTSCDate(rw("td_datcons"))), "0000") & Format(Month(NTSCDate(rw("td_datcons"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("td_datcons"))), "00")
             strRiga &= "0000"
             strRiga &= "02 "
             strRiga &= Space(15)
@@ -242,7 +242,7 @@ Partial Public Class CLDVEHHED
             ' the fixed layout keeps its width.
             If NTSCInt(rw("tm_numpar")) <> 0 Then
                 strRiga &= NTSCStr(rw("tm_numpar")).PadRight(35)
-                strRiga &= Format(Year(NTSCDate(rw("tm_datpar"))), "0000") & Format(Month(NTSCDate(rw("tm_datpar"))), "00") & Format(Day(NTSCDate(rw("tm_datpar"))), "00")
+                strRiga &= Format(Year(NTSCDate(rw("tm_datpar"))), "0000") & Format(Month(NTSCDate(rw("tm_datpar"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("tm_datpar"))), "00")
             Else
                 strRiga &= Space(35)
                 strRiga &= Space(8)
@@ -268,7 +268,7 @@ Partial Public Class CLDVEHHED
             ' blanks are written.
             If NTSCInt(rw("tm_numpar")) <> 0 Then
                 strRiga &= NTSCStr(rw("tm_totcoll")).PadRight(35)
-                strRiga &= Format(Year(NTSCDate(rw("tm_dtiniz"))), "0000") & Format(Month(NTSCDate(rw("tm_dtiniz"))), "00") & Format(Day(NTSCDate(rw("tm_dtiniz"))), "00")
+                strRiga &= Format(Year(NTSCDate(rw("tm_dtiniz"))), "0000") & Format(Month(NTSCDate(rw("tm_dtiniz"))), "00") & Format(DateAndTime.Day(NTSCDate(rw("tm_dtiniz"))), "00")
             Else
                 strRiga &= Space(35)
                 strRiga &= Space(8)

@@ -348,6 +348,20 @@ Public Class CLD__BASE
         Return LeggiSetting(strDitta, strProg, strSez, strSottoSez, strChiave, strDefault)
     End Function
 
+    ''' <summary>Stores strValore as the setting strChiave of program strProg (table REGPROP, any
+    ''' company), where GetSettingBus reads it; True when stored.</summary>
+    Public Function SaveSettingBus(ByVal strProg As String, ByVal strSez As String, ByVal strSottoSez As String, ByVal strChiave As String,
+                                   ByVal strValore As String, ByVal strTipo As String, ByVal bFiller1 As Boolean, ByVal bFiller2 As Boolean,
+                                   ByVal bFiller3 As Boolean) As Boolean
+        Dim valori() As Object = {" ", strProg, strSez, strSottoSez, strChiave, strValore}
+        If Comando("UPDATE regprop SET rp_valprop = @p5 WHERE rp_codditt = @p0 AND rp_liv1 = @p1 AND rp_liv2 = @p2" &
+                   " AND rp_liv3 = @p3 AND rp_nomprop = @p4", Nothing, Nothing, valori) = 0 Then
+            Comando("INSERT INTO regprop (rp_codditt, rp_liv1, rp_liv2, rp_liv3, rp_nomprop, rp_valprop) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                    Nothing, Nothing, valori)
+        End If
+        Return True
+    End Function
+
     Private Const NUMA_WHERE As String = " WHERE codditt = @p0 AND tb_numtipo = @p1 AND tb_numserie = @p2 AND tb_numcodl = @p3"
 
     ''' <summary>The last number used for type strTipo, series strSerie and year nAnno (TABNUMA), 0 when there is none.</summary>

@@ -7,6 +7,11 @@ Namespace DevExpress.XtraBars
         Public Sub New(ByVal key As Keys)
             Me.Key = key
         End Sub
+
+        ''' <summary>No key (FRMVEHHED's designer makes its shortcuts so).</summary>
+        Public Sub New()
+            Me.New(Keys.None)
+        End Sub
     End Class
 
 End Namespace
