@@ -2783,3 +2783,13 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
 -- end of the P5 block
+-- 038 040 (P4): work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
+-- the project's SQL and the reports' selection name only these columns.
+CREATE TABLE tthhmmcr (
+    codditt varchar(12),
+    instid int
+);
+CREATE TABLE tthhrmcr (
+    codditt varchar(12),
+    instid int
+);
