@@ -38,6 +38,20 @@ Public Class Part016Tests
     End Sub
 
     <Fact>
+    Public Sub RiepilogoPerMemberAndVariety()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'UVA1', 'Barbera'); INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'UVA2', 'Nebbiolo')")
+        oCle.lIITT = 7
+        oCle.CreazioneTabellaRiepilogo("2", 2026, 0, 999999999, "T")
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT tt_riga, tt_conto, tt_codart, tt_descr1, tt_netto FROM tthhkggr WHERE instid = 7 ORDER BY tt_riga")
+        Assert.Equal(2, dtt.Rows.Count)
+        Assert.Equal("UVA1|Rossi Mario", dtt.Rows(0)!tt_codart & "|" & dtt.Rows(0)!tt_descr1)
+        Assert.Equal(101, CInt(dtt.Rows(1)!tt_conto))
+        Assert.Equal(850D, CDec(dtt.Rows(1)!tt_netto))           ' only 2026's deliveries, by member and variety
+    End Sub
+
+    <Fact>
     Public Sub ValidatorsOfTheCasoForm()
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})

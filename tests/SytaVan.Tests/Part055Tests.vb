@@ -41,4 +41,40 @@ Public Class Part055Tests
         Assert.Equal("BOTT75|VINOSFB", String.Join("|", oCld.OpenRecordset("SELECT md_codfigli FROM movdis WHERE md_coddb = 'DB-VINO75B' ORDER BY md_codfigli").Select().Select(Function(r) CStr(r(0)))))
         CType(frm, Form).Close()
     End Sub
+
+    <Fact>
+    Public Sub VarietyAndBillOfMaterialsRules()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Articoli(oCld)
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim o As Object = Nothing, strErr As String = ""
+        Assert.True(NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15DUAR", "BE15DUAR", o, strErr), strErr)
+        Dim oCle As CLE15DUAR = CType(o, CLE15DUAR)
+        Assert.True(oCle.Init(oApp, Nothing, Nothing, "", False))
+        oCle.strDittaCorrente = "PROVA"
+        Dim lMsg As New List(Of String)
+        AddHandler oCle.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
+
+        Dim ds As DataSet = Nothing
+        Assert.True(oCle.ApriTabella("", ds))                     ' no article: an empty grid
+        Assert.Equal(0, ds.Tables("DUPARTICO").Rows.Count)
+        Assert.True(oCle.ApriTabella("VINO75", ds))
+        Dim dtr As DataRow = ds.Tables("DUPARTICO").Rows(0)
+        Assert.Equal(0, CInt(dtr!xx_livello))
+        Assert.Equal(1, CInt(ds.Tables("DUPARTICO").Rows(1)!xx_livello))
+        dtr!new_hhcodviti = 1                                     ' a variety that exists is no new code
+        Assert.Equal(0, CInt(dtr!new_hhcodviti))
+        Assert.Single(lMsg)
+        dtr!new_codart = "BOTT75"                                 ' an existing article: its descriptions
+        Assert.Equal("Bottiglia 0,75", dtr!new_descr)
+
+        ' a bill of materials already there is not copied again
+        Dim oCldDuar As CLD15DUAR = oCle.oCldTabe
+        Assert.True(oCldDuar.RecordDuplicaDiba("PROVA", "DB-VINO75", "DB-NUOVA", ds.Tables("DUPARTICO")))
+        Assert.True(oCldDuar.RecordDuplicaDiba("PROVA", "DB-VINO75", "DB-NUOVA", ds.Tables("DUPARTICO")))
+        Assert.Equal(2, oCld.OpenRecordset("SELECT * FROM movdis WHERE md_coddb = 'DB-NUOVA'").Rows.Count)
+        Dim strDes As String = "", strDes2 As String = ""
+        Assert.True(oCldDuar.LeggiVitigno("PROVA", 1, 0, strDes, strDes2))
+        Assert.Equal("Sangiovese", strDes)
+    End Sub
 End Class
