@@ -157,10 +157,15 @@ CREATE TABLE analotti (
     PRIMARY KEY (codditt, alo_codart, alo_lotto)
 );
 CREATE TABLE artdef (
-    codditt varchar(12)
+    codditt varchar(12),
+    ad_codart varchar(50),
+    ad_magaz int,
+    ad_esist decimal(19,4)
 );
 CREATE TABLE artdefx (
-    codditt varchar(12)
+    codditt varchar(12),
+    adx_codart varchar(50),
+    adx_esist decimal(19,4)
 );
 CREATE TABLE artico (
     codditt varchar(12),
@@ -532,7 +537,11 @@ CREATE TABLE listini (
     lc_prezzo decimal(19,4)
 );
 CREATE TABLE lotcdef (
-    codditt varchar(12)
+    codditt varchar(12),
+    ld_codart varchar(50),
+    ld_magaz int,
+    ld_lotto int,
+    ld_quant decimal(19,4)
 );
 CREATE TABLE movdis (
     codditt varchar(12),

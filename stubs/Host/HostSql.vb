@@ -230,6 +230,9 @@ Public NotInheritable Class HostSql
     ''' UPDATE t [AS a] SET ... FROM x ... WHERE (c) AND (w): the target leaves the FROM list, the
     ''' conditions of inner joins move to WHERE (SQLite lets no ON clause name the target).</summary>
     Private Shared Function AdattaUpdateFrom(ByVal s As String) As String
+        ' WITH cte AS (...) UPDATE ...: the common table expressions stay in front of the UPDATE.
+        Dim nVerbo As Integer = InizioVerbo(s)
+        If nVerbo > 0 Then Return s.Substring(0, nVerbo) & AdattaUpdateFrom(s.Substring(nVerbo))
         Dim mt As Match = Regex.Match(s, "^\s*UPDATE\s+([\w\[\]\.]+)\s+SET\s", OPZ)
         If Not mt.Success Then Return s
         Dim strTarget As String = mt.Groups(1).Value
@@ -311,6 +314,12 @@ Public NotInheritable Class HostSql
 
     ''' <summary>True when the (adapted) statement returns rows.</summary>
     Public Shared Function IsQuery(ByVal strSQL As String) As Boolean
-        Return Regex.IsMatch(strSQL, "^\s*\(?\s*(SELECT|WITH|PRAGMA|VALUES)\b", OPZ)
+        Return Regex.IsMatch(strSQL.Substring(InizioVerbo(strSQL)), "^\s*\(?\s*(SELECT|WITH|PRAGMA|VALUES)\b", OPZ)
+    End Function
+
+    ''' <summary>Where the statement after "WITH cte AS (...)" begins; 0 when there is no WITH.</summary>
+    Private Shared Function InizioVerbo(ByVal s As String) As Integer
+        If Not Regex.IsMatch(s, "^\s*WITH\b", OPZ) Then Return 0
+        Return Math.Max(Trova(s, "\b(SELECT|INSERT|UPDATE|DELETE)\b", 0), 0)
     End Function
 End Class

@@ -49,6 +49,17 @@ Public Class SqlAdaptationTests
         Assert.Equal(1, oCld.Execute("UPDATE movmag SET mm_hhstarvin = 'S' FROM keymag INNER JOIN tabcaum ON km_causale = tb_codcaum INNER JOIN movmag ON keymag.codditt = movmag.codditt AND km_tipork = mm_tipork AND km_anno = mm_anno AND km_serie = mm_serie AND km_numdoc = mm_numdoc AND km_riga = mm_riga AND km_magaz = mm_magaz WHERE keymag.codditt = 'PROVA' AND tb_hhstvinif = 'S' AND movmag.mm_hhstarvin = 'N'"))
         Assert.Equal("S", oCld.OpenRecordset("SELECT mm_hhstarvin FROM movmag WHERE mm_numdoc = 1").Rows(0)(0))
         Assert.Equal("N", oCld.OpenRecordset("SELECT mm_hhstarvin FROM movmag WHERE mm_numdoc = 2").Rows(0)(0))
+
+        ' 006 CLD15TELE: WITH saldi AS (...) UPDATE ... FROM the target INNER JOIN saldi
+        oCld.Execute("INSERT INTO keymag (codditt, km_tipork, km_anno, km_serie, km_numdoc, km_riga, km_magaz, km_codart, km_lotto, km_carscar) VALUES ('PROVA', 'B', 2024, 'A', 1, 1, 1, 'VINO', 7, -1), ('PROVA', 'B', 2024, 'A', 2, 1, 1, 'VINO', 7, 1)")
+        oCld.Execute("UPDATE movmag SET mm_quant = 10 WHERE mm_numdoc = 1; UPDATE movmag SET mm_quant = 25 WHERE mm_numdoc = 2")
+        oCld.Execute("INSERT INTO tthhregistri (codditt, instid, tb_codart, tb_lotto, tb_precedente) VALUES ('PROVA', 3, 'VINO', 7, 100), ('PROVA', 3, 'VINO', 8, 100)")
+        Assert.Equal(1, oCld.Execute(";WITH saldi AS ( SELECT keymag.codditt, km_codart, km_lotto, SUM(km_carscar * mm_quant) AS mm_quant FROM keymag" &
+            " INNER JOIN movmag ON km_numdoc = mm_numdoc AND km_anno = mm_anno AND km_serie = mm_serie AND km_tipork = mm_tipork AND km_riga = mm_riga AND keymag.codditt = movmag.codditt" &
+            " WHERE km_magaz = 1 AND keymag.codditt = 'PROVA' GROUP BY keymag.codditt, km_codart, km_lotto) UPDATE TTHHREGISTRI SET tb_precedente = tb_precedente + mm_quant" &
+            " FROM TTHHREGISTRI TT INNER JOIN saldi ON km_codart = tb_codart AND km_lotto = tb_lotto AND TT.codditt = saldi.codditt WHERE TT.codditt = 'PROVA' AND TT.instid = 3"))
+        Assert.Equal(115D, CDec(oCld.OpenRecordset("SELECT tb_precedente FROM tthhregistri WHERE tb_lotto = 7").Rows(0)(0)))
+        Assert.Equal(100D, CDec(oCld.OpenRecordset("SELECT tb_precedente FROM tthhregistri WHERE tb_lotto = 8").Rows(0)(0)))
     End Sub
 
     <Fact>
