@@ -73,7 +73,7 @@ Public Class CLELBMENU
                                                Optional ByVal strFiller13 As String = "", Optional ByVal nCodStab As Integer = 0) As Boolean
         strMsg = ""
         dtt = HostDati.Leggi("SELECT md_codfigli, md_quant * @p2 AS md_quant FROM movdis WHERE codditt = @p0 AND md_coddb = @p1" &
-                             " AND md_dtinval <= @p3 AND md_dtfival >= @p3 ORDER BY md_riga", strDitta, strCodart, dQta, dtData)
+                             " AND md_dtinval <= @p3 AND md_dtfival >= @p3", strDitta, strCodart, dQta, dtData)
         dtt2 = dtt.Clone
         dQtaRis = dQta
         Return dtt.Rows.Count > 0

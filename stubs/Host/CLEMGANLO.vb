@@ -11,6 +11,14 @@ Public Class CLEMGANLO
     Public bLottoNew As Boolean = False
     Public bLottoUnivoco As Boolean = False
 
+    Public Overrides Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object,
+                                   ByVal strTabella As String, ByVal bRemoting As Boolean,
+                                   ByVal strRemoteServer As String, ByVal strRemotePort As String) As Boolean
+        If Not MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, bRemoting, strRemoteServer, strRemotePort) Then Return False
+        strDittaCorrente = App.Ditta
+        Return True
+    End Function
+
     ''' <summary>Reads the lots of article strCod into ds (table ANALOTTI).</summary>
     Public Overloads Function Apri(ByVal strCod As String, ByVal lLot As Integer, ByRef ds As DataSet) As Boolean
         strCodart = strCod

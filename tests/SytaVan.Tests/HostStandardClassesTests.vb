@@ -136,4 +136,81 @@ Public Class HostStandardClassesTests
         Assert.Equal(50D, CDec(oCld.OpenRecordset("SELECT mo_quant FROM movord WHERE mo_tipork = 'R' AND mo_numord = 1 AND mo_codart = 'ROSSO1'").Rows(0)(0)))
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testord WHERE td_tipork = 'R' AND td_numord = 1 AND td_conto = 100").Rows.Count)
     End Sub
+    <Fact>
+    Public Sub LotsFromDocumentsAndTheLotMaster()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP
+        oApp.Ditta = "PROVA"
+        Dim oComm As New CLELBMENU(oApp)
+        Dim dtt As New DataTable
+        dtt.Columns.Add("et_datdoc", GetType(Date))
+        dtt.Columns.Add("ec_codart", GetType(String))
+        dtt.Rows.Add(New Date(2026, 12, 14), "ROSSO1")
+        Dim strCod As String = "", strErr As String = ""
+        ' each document line gets the next lot of its article; a line without article gets none
+        Assert.True(oComm.CreaAnalottiDaDoc("PROVA", dtt.Rows(0), dtt.Rows(0), strCod, strErr))
+        Assert.True(oComm.CreaAnalottiDaDoc("PROVA", dtt.Rows(0), dtt.Rows(0), strCod, strErr))
+        Assert.Equal("2", strCod)
+        dtt.Rows(0)!ec_codart = ""
+        Assert.False(oComm.CreaAnalottiDaDoc("PROVA", dtt.Rows(0), dtt.Rows(0), strCod, strErr))
+        Assert.NotEqual("", strErr)
+
+        ' the lot master: lot 2 is used by a warehouse line, so only lot 1 is purged as unused
+        oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_lotto) VALUES ('PROVA', 'B', 2026, 'A', 1, 1, 'ROSSO1', 2)")
+        Dim obj As Object = Nothing
+        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BNMGANLO", "BEMGANLO", obj, strErr), strErr)
+        Dim oCle As CLEMGANLO = Assert.IsType(Of CLEMGANLO)(obj)
+        Assert.True(oCle.Init(oApp, Nothing, oComm, "ANALOTTI", False, "", ""))
+        Dim ds As DataSet = Nothing
+        Assert.True(oCle.Apri("ROSSO1", 0, ds))
+        Assert.Equal(2, ds.Tables("ANALOTTI").Rows.Count)
+        oCle.DeleteAnalotti()
+        Assert.True(oCle.Apri("ROSSO1", 0, ds))
+        Assert.Equal(2, CInt(Assert.Single(ds.Tables("ANALOTTI").Rows.Cast(Of DataRow)).Item("alo_lotto")))
+
+        ' a new lot takes the next number and is saved
+        Assert.True(oCle.Nuovo("ROSSO1", 0, ds))
+        ds.Tables("ANALOTTI").Rows.Add(ds.Tables("ANALOTTI").NewRow)
+        oCle.ImpostaNuovaRiga()
+        Assert.True(oCle.RecordIsChanged)
+        Assert.True(oCle.Salva(False))
+        Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM analotti WHERE alo_codart = 'ROSSO1' AND alo_lotto = 3").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PricesAndBillOfMaterials()
+        Dim oCld As CLD__BASE = NuovoDb()
+        For Each strSQL As String In {
+            "INSERT INTO listini (lc_codart, lc_listino, lc_conto, lc_datagg, lc_datscad, lc_prezzo) VALUES ('CASSA', '1', 0, '2026-01-01 00:00:00', '2099-12-31 00:00:00', 2.5)",
+            "INSERT INTO listini (lc_codart, lc_listino, lc_conto, lc_datagg, lc_datscad, lc_prezzo) VALUES ('CASSA', '1', 100, '2026-01-01 00:00:00', '2099-12-31 00:00:00', 2)",
+            "INSERT INTO movdis (codditt, md_coddb, md_codfigli, md_quant, md_dtinval, md_dtfival) VALUES ('PROVA', 'ROSSO6', 'CASSA', 1, '2026-01-01 00:00:00', '2099-12-31 00:00:00')",
+            "INSERT INTO movdis (codditt, md_coddb, md_codfigli, md_quant, md_dtinval, md_dtfival) VALUES ('PROVA', 'ROSSO6', 'BOTT75', 6, '2026-01-01 00:00:00', '2099-12-31 00:00:00')"}
+            oCld.Execute(strSQL)
+        Next
+        Dim oApp As New CLE__APP
+        oApp.Ditta = "PROVA"
+        Dim oComm As New CLELBMENU(oApp)
+        ' the customer's own price comes before the general one; an article without price gives none
+        Dim oCond As New NTSCondCommerciali
+        oCond.Input.strCodart = "CASSA"
+        oCond.Input.nListino = 1
+        oCond.Input.dtDatdoc = New Date(2026, 12, 14)
+        oCond.Input.lConto = 100
+        Assert.True(oComm.CercaCondCommerciali(oCond))
+        Assert.Equal(2D, oCond.OutputPrezzo.dPrezzo)
+        oCond.Input.lConto = 200
+        Assert.True(oComm.CercaCondCommerciali(oCond))
+        Assert.Equal(2.5D, oCond.OutputPrezzo.dPrezzo)
+        oCond.Input.strCodart = "VINO"
+        Assert.False(oComm.CercaCondCommerciali(oCond))
+
+        ' the components of 10 cartons: 10 crates and 60 bottles
+        Dim dtt As DataTable = Nothing, dtt2 As DataTable = Nothing, strMsg As String = ""
+        Dim nErr, n1, n2, n3, n4 As Integer, dRis As Decimal
+        Assert.True(oComm.TrattaDbDoc_TrovaFiglieLav(dtt, dtt2, "0", False, False, False, "PROVA", strMsg, "ROSSO6", 0, 1, New Date(2026, 12, 14), 0, " ", 0,
+                                                      New Date(2026, 12, 14), 10D, 10D, 0, "", 0, nErr, dRis, "N", "", "", 0, n1, n2, n3, n4, False, "", "", 0, 0, "", ""))
+        Assert.Equal(60D, CDec(dtt.Select("md_codfigli = 'BOTT75'")(0)!md_quant))
+        Assert.False(oComm.TrattaDbDoc_TrovaFiglieLav(dtt, dtt2, "0", False, False, False, "PROVA", strMsg, "CASSA", 0, 1, New Date(2026, 12, 14), 0, " ", 0,
+                                                       New Date(2026, 12, 14), 1D, 1D, 0, "", 0, nErr, dRis, "N", "", "", 0, n1, n2, n3, n4, False, "", "", 0, 0, "", ""))
+    End Sub
 End Class
