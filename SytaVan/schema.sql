@@ -157,10 +157,15 @@ CREATE TABLE analotti (
     PRIMARY KEY (codditt, alo_codart, alo_lotto)
 );
 CREATE TABLE artdef (
-    codditt varchar(12)
+    codditt varchar(12),
+    ad_codart varchar(50),
+    ad_magaz int,
+    ad_esist decimal(19,4)
 );
 CREATE TABLE artdefx (
-    codditt varchar(12)
+    codditt varchar(12),
+    adx_codart varchar(50),
+    adx_esist decimal(19,4)
 );
 CREATE TABLE artico (
     codditt varchar(12),
@@ -532,7 +537,11 @@ CREATE TABLE listini (
     lc_prezzo decimal(19,4)
 );
 CREATE TABLE lotcdef (
-    codditt varchar(12)
+    codditt varchar(12),
+    ld_codart varchar(50),
+    ld_magaz int,
+    ld_lotto int,
+    ld_quant decimal(19,4)
 );
 CREATE TABLE movdis (
     codditt varchar(12),
@@ -1523,7 +1532,7 @@ CREATE TABLE tabhhsoci (
     an_note3 varchar(255),
     an_note4 varchar(255),
     an_note5 varchar(255),
-    an_penali decimal(19,4),
+    an_penali varchar(1),
     an_perc1 decimal(19,4),
     an_perc2 decimal(19,4),
     an_pivaver varchar(255),
@@ -1540,7 +1549,7 @@ CREATE TABLE tabhhsoci (
     an_suptot decimal(19,4),
     an_tipcon varchar(255),
     an_tipoconf varchar(255),
-    an_tipsup decimal(19,4)
+    an_tipsup varchar(1)
 );
 CREATE TABLE tabhhsz (
     codditt varchar(12),
@@ -2783,3 +2792,13 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
 -- end of the P5 block
+-- 038 040 (P4): work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
+-- the project's SQL and the reports' selection name only these columns.
+CREATE TABLE tthhmmcr (
+    codditt varchar(12),
+    instid int
+);
+CREATE TABLE tthhrmcr (
+    codditt varchar(12),
+    instid int
+);

@@ -19,13 +19,14 @@ Public Class CLD__BASE
         Return HostDb.NuovaConnessione()
     End Function
 
-    Public Overridable Sub ApriTrans(ByVal oConn As DbConnection)
+    Public Overridable Function ApriTrans(ByVal oConn As DbConnection) As Boolean
         If oConn.State <> ConnectionState.Open Then oConn.Open()
         SyncLock dicTrans
             dicTrans(oConn) = oConn.BeginTransaction()
         End SyncLock
         cnTrans = oConn
-    End Sub
+        Return True
+    End Function
 
     Public Overridable Sub ChiudiTrans()
         FineTrans(True)
@@ -347,6 +348,20 @@ Public Class CLD__BASE
         Return LeggiSetting(strDitta, strProg, strSez, strSottoSez, strChiave, strDefault)
     End Function
 
+    ''' <summary>Stores strValore as the setting strChiave of program strProg (table REGPROP, any
+    ''' company), where GetSettingBus reads it; True when stored.</summary>
+    Public Function SaveSettingBus(ByVal strProg As String, ByVal strSez As String, ByVal strSottoSez As String, ByVal strChiave As String,
+                                   ByVal strValore As String, ByVal strTipo As String, ByVal bFiller1 As Boolean, ByVal bFiller2 As Boolean,
+                                   ByVal bFiller3 As Boolean) As Boolean
+        Dim valori() As Object = {" ", strProg, strSez, strSottoSez, strChiave, strValore}
+        If Comando("UPDATE regprop SET rp_valprop = @p5 WHERE rp_codditt = @p0 AND rp_liv1 = @p1 AND rp_liv2 = @p2" &
+                   " AND rp_liv3 = @p3 AND rp_nomprop = @p4", Nothing, Nothing, valori) = 0 Then
+            Comando("INSERT INTO regprop (rp_codditt, rp_liv1, rp_liv2, rp_liv3, rp_nomprop, rp_valprop) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                    Nothing, Nothing, valori)
+        End If
+        Return True
+    End Function
+
     Private Const NUMA_WHERE As String = " WHERE codditt = @p0 AND tb_numtipo = @p1 AND tb_numserie = @p2 AND tb_numcodl = @p3"
 
     ''' <summary>The last number used for type strTipo, series strSerie and year nAnno (TABNUMA), 0 when there is none.</summary>
@@ -374,6 +389,13 @@ Public Class CLD__BASE
     ''' strData (TABNUMA type "RC"), advanced.</summary>
     Public Function LegAggRegcDitt(ByVal strDitta As String, ByVal strData As String, Optional ByVal oConn As DbConnection = Nothing) As Integer
         Return AggNuma(strDitta, "RC", " ", CLN__STD.NTSCDate(strData).Year, 0, False, False, "", oConn)
+    End Function
+
+    ''' <summary>The rate of VAT code nCodIva (TABCIVA tb_aliq), 0 when there is no such code.</summary>
+    Public Function AliquotaIva(ByVal nCodIva As Integer) As Decimal
+        Dim dt As DataTable = Leggi("SELECT tb_aliq FROM tabciva WHERE tb_codciva = @p0", Nothing, nCodIva)
+        If dt.Rows.Count = 0 Then Return 0
+        Return CLN__STD.NTSCDec(dt.Rows(0)(0))
     End Function
 #End Region
 End Class
