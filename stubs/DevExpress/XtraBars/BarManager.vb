@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraBars.BarManager: builds each bar as a ToolStrip in the form's dock
-' controls, and clicks an item when its shortcut key is pressed on the form.
+' controls, and clicks an item when its shortcut key is pressed on the form (also while a grid cell
+' or an editor has the focus).
 Imports System.ComponentModel
 
 Namespace DevExpress.XtraBars
@@ -11,6 +12,7 @@ Namespace DevExpress.XtraBars
         Private mForm As Control
         Private mBuilt As Boolean
         Private mInit As Boolean
+        Private mFilter As KeyFilter
 
         Public Property AllowCustomization As Boolean = True
         Public Property MaxItemId As Integer
@@ -30,11 +32,13 @@ Namespace DevExpress.XtraBars
                 Return mForm
             End Get
             Set(ByVal value As Control)
-                If mForm IsNot Nothing Then RemoveHandler mForm.KeyDown, AddressOf FormKeyDown
                 mForm = value
                 If mForm Is Nothing Then Exit Property
-                If TypeOf mForm Is Form Then CType(mForm, Form).KeyPreview = True
-                AddHandler mForm.KeyDown, AddressOf FormKeyDown
+                If mFilter Is Nothing Then
+                    mFilter = New KeyFilter(Me)
+                    Application.AddMessageFilter(mFilter)
+                    AddHandler mForm.Disposed, Sub() Application.RemoveMessageFilter(mFilter)
+                End If
                 If Not mInit Then Build()
             End Set
         End Property
@@ -81,7 +85,8 @@ Namespace DevExpress.XtraBars
             End Select
         End Function
 
-        ' A click on a bar does not take the focus: the value typed in a grid cell is kept first.
+        ' A click on a bar does not take the focus: the row being edited in a grid is written to its
+        ' data source first (a new row once something was typed in it).
         Friend Sub EndCellEdit()
             Dim c As Control = mForm
             While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
@@ -91,18 +96,46 @@ Namespace DevExpress.XtraBars
                 c = c.Parent
             End While
             Dim g As DataGridView = TryCast(c, DataGridView)
-            If g IsNot Nothing AndAlso g.IsCurrentCellInEditMode Then g.EndEdit()
+            If g Is Nothing Then Exit Sub
+            Dim gc As DevExpress.XtraGrid.GridControl = TryCast(g.Parent, DevExpress.XtraGrid.GridControl)
+            Dim gv As DevExpress.XtraGrid.Views.Grid.GridView = If(gc Is Nothing, Nothing, TryCast(gc.MainView, DevExpress.XtraGrid.Views.Grid.GridView))
+            If gv IsNot Nothing Then
+                gv.PostRow()
+            ElseIf g.IsCurrentCellInEditMode Then
+                g.EndEdit()
+            End If
         End Sub
 
-        Private Sub FormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        ' Clicks the item whose shortcut is the key; False when none is.
+        Private Function ClickShortcut(ByVal key As Keys) As Boolean
             For Each it As BarItem In Items
-                If it.ItemShortcut IsNot Nothing AndAlso it.ItemShortcut.Key = e.KeyData AndAlso it.CanClick Then
-                    e.Handled = True
+                If it.ItemShortcut IsNot Nothing AndAlso it.ItemShortcut.Key = key AndAlso it.CanClick Then
                     it.PerformClick()
-                    Exit Sub
+                    Return True
                 End If
             Next
-        End Sub
+            Return False
+        End Function
+
+        ' Sees the keys pressed in the form before its controls do.
+        Private Class KeyFilter
+            Implements IMessageFilter
+
+            Private Const WM_KEYDOWN As Integer = &H100
+            Private Const WM_SYSKEYDOWN As Integer = &H104
+            Private ReadOnly mManager As BarManager
+
+            Public Sub New(ByVal manager As BarManager)
+                mManager = manager
+            End Sub
+
+            Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+                If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+                Dim f As Control = mManager.mForm
+                If f Is Nothing OrElse Not f.ContainsFocus Then Return False
+                Return mManager.ClickShortcut(CType(CInt(m.WParam.ToInt64() And &HFFFF), Keys) Or Control.ModifierKeys)
+            End Function
+        End Class
     End Class
 
 End Namespace

@@ -18,6 +18,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private mGrid As DataGridView
         Private mBinding As Boolean
         Private mLastRow As Integer = -1
+        Private mRowHeight As Integer
         ' The row added by AddNewRow until the grid leaves it, and whether the user edited it.
         Private mNewRow As Object
         Private mNewRowEdited As Boolean
@@ -126,7 +127,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             ' Rows are added by AddNewRow (Down on the last row), not by the grid's own new row.
             mGrid.AllowUserToAddRows = False
             mGrid.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
-            If RowHeight > 0 Then mGrid.RowTemplate.Height = RowHeight
+            ' A row lower than the grid's own height would not show its text here.
+            If mRowHeight = 0 Then mRowHeight = mGrid.RowTemplate.Height
+            mGrid.RowTemplate.Height = Math.Max(RowHeight, mRowHeight)
         End Sub
 
         ' ---- rows ----
@@ -266,6 +269,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return True
         End Function
 
+        ' Ends the cell edit and writes the focused row into the bound list; a row added by
+        ' AddNewRow only once the user has typed in it.
+        Friend Sub PostRow()
+            CloseEditor()
+            If mSource Is Nothing OrElse (mNewRow IsNot Nothing AndAlso Not mNewRowEdited) Then Exit Sub
+            mNewRow = Nothing
+            mSource.EndEdit()
+        End Sub
+
         Public Sub CancelUpdateCurrentRow()
             If mGrid IsNot Nothing Then mGrid.CancelEdit()
             If mSource IsNot Nothing Then mSource.CancelEdit()
@@ -331,6 +343,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mBinding Then Exit Sub
             Dim r As Integer = FocusedRowHandle
             If r = mLastRow Then Exit Sub
+            ' While the bound list is being reset the grid may point at no row: wait for a row.
+            If GetRow(r) Is Nothing Then Exit Sub
             Dim prev As Integer = mLastRow
             If mNewRow IsNot Nothing AndAlso GetRow(r) IsNot mNewRow Then
                 ' Leaving the added row: without an edit it is dropped, otherwise it stays.
