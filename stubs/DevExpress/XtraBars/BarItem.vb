@@ -84,8 +84,17 @@ Namespace DevExpress.XtraBars
 
         Public Sub PerformClick()
             If Not CanClick Then Exit Sub
-            If Manager IsNot Nothing Then Manager.EndCellEdit()
+            Dim had As Control = Nothing
+            If Manager IsNot Nothing Then
+                Manager.EndCellEdit()
+                had = Manager.FocusedControl()
+                While had IsNot Nothing AndAlso Not TypeOf had Is DataGridView AndAlso TypeOf had.Parent Is DataGridView
+                    had = had.Parent
+                End While
+            End If
             RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
+            ' A dialog opened by the handler may leave no control with the focus: it goes back.
+            If had IsNot Nothing AndAlso Not had.IsDisposed AndAlso had.CanFocus AndAlso Not had.ContainsFocus Then had.Focus()
         End Sub
 
         ' Makes the tool strip item that shows this item on a bar (inMenu = False) or in a menu.

@@ -85,13 +85,20 @@ Namespace DevExpress.XtraBars
             End Select
         End Function
 
-        ' A click on a bar does not take the focus: the row being edited in a grid is written to its
-        ' data source first (a new row once something was typed in it).
-        Friend Sub EndCellEdit()
+        ' The control that has the focus in the form (Nothing when none has).
+        Friend Function FocusedControl() As Control
             Dim c As Control = mForm
             While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
                 c = CType(c, ContainerControl).ActiveControl
             End While
+            If c Is mForm Then Return Nothing
+            Return c
+        End Function
+
+        ' A click on a bar does not take the focus: the row being edited in a grid is written to its
+        ' data source first (a new row once something was typed in it).
+        Friend Sub EndCellEdit()
+            Dim c As Control = FocusedControl()
             While c IsNot Nothing AndAlso Not TypeOf c Is DataGridView
                 c = c.Parent
             End While
@@ -106,11 +113,12 @@ Namespace DevExpress.XtraBars
             End If
         End Sub
 
-        ' Clicks the item whose shortcut is the key; False when none is.
+        ' Clicks the item whose shortcut is the key, once the key message is done with (its handler
+        ' may open a dialog); False when no item has the key.
         Private Function ClickShortcut(ByVal key As Keys) As Boolean
             For Each it As BarItem In Items
                 If it.ItemShortcut IsNot Nothing AndAlso it.ItemShortcut.Key = key AndAlso it.CanClick Then
-                    it.PerformClick()
+                    mForm.BeginInvoke(New MethodInvoker(AddressOf it.PerformClick))
                     Return True
                 End If
             Next
@@ -131,8 +139,20 @@ Namespace DevExpress.XtraBars
 
             Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
                 If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+                ' Only keys sent to the form or one of its controls (or to no control while the form
+                ' is the active one).
                 Dim f As Control = mManager.mForm
-                If f Is Nothing OrElse Not f.ContainsFocus Then Return False
+                If f Is Nothing OrElse Not f.Enabled Then Return False
+                If m.HWnd = IntPtr.Zero Then
+                    Dim a As System.Windows.Forms.Form = System.Windows.Forms.Form.ActiveForm
+                    If a Is Nothing OrElse a IsNot f.FindForm() AndAlso a IsNot f Then Return False
+                Else
+                    Dim c As Control = Control.FromChildHandle(m.HWnd)
+                    While c IsNot Nothing AndAlso c IsNot f
+                        c = c.Parent
+                    End While
+                    If c Is Nothing Then Return False
+                End If
                 Return mManager.ClickShortcut(CType(CInt(m.WParam.ToInt64() And &HFFFF), Keys) Or Control.ModifierKeys)
             End Function
         End Class

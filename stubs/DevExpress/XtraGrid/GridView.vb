@@ -19,6 +19,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private mBinding As Boolean
         Private mLastRow As Integer = -1
         Private mRowHeight As Integer
+        Private mMovePending As Boolean
         ' The row added by AddNewRow until the grid leaves it, and whether the user edited it.
         Private mNewRow As Object
         Private mNewRowEdited As Boolean
@@ -233,8 +234,26 @@ Namespace DevExpress.XtraGrid.Views.Grid
             mSource.EndEdit()
             mNewRowEdited = False
             mNewRow = mSource.AddNew()
-            FocusedRowHandle = mSource.IndexOf(mNewRow)
+            FocusedRowHandle = IndexOfRow(mNewRow)
+            If mGrid IsNot Nothing AndAlso mGrid.CanFocus Then mGrid.Focus()
         End Sub
+
+        ' The index of the bound item that holds the same row as item (a DataRowView may be
+        ' replaced by another one for the same row once its edit ends), -1 when none.
+        Private Function IndexOfRow(ByVal item As Object) As Integer
+            If mSource Is Nothing OrElse item Is Nothing Then Return -1
+            Dim drv As DataRowView = TryCast(item, DataRowView)
+            For i As Integer = 0 To mSource.Count - 1
+                If mSource(i) Is item Then Return i
+                Dim o As DataRowView = TryCast(mSource(i), DataRowView)
+                If drv IsNot Nothing AndAlso o IsNot Nothing AndAlso o.Row Is drv.Row Then Return i
+            Next
+            Return -1
+        End Function
+
+        Private Function IsNewRow(ByVal rowHandle As Integer) As Boolean
+            Return mNewRow IsNot Nothing AndAlso rowHandle >= 0 AndAlso rowHandle = IndexOfRow(mNewRow)
+        End Function
 
         Public Sub DeleteRow(ByVal rowHandle As Integer)
             If mSource Is Nothing OrElse rowHandle < 0 OrElse rowHandle >= mSource.Count Then Exit Sub
@@ -242,7 +261,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim prev As Integer = mLastRow
             mBinding = True
             Try
-                If GetRow(rowHandle) Is mNewRow Then mNewRow = Nothing
+                If IsNewRow(rowHandle) Then mNewRow = Nothing
                 mSource.RemoveAt(rowHandle)
             Finally
                 mBinding = False
@@ -276,6 +295,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mSource Is Nothing OrElse (mNewRow IsNot Nothing AndAlso Not mNewRowEdited) Then Exit Sub
             mNewRow = Nothing
             mSource.EndEdit()
+            If mGrid IsNot Nothing AndAlso mGrid.Rows.Count <> mSource.Count Then
+                ' The grid may keep a row too many after a new row is written: it shows the list again.
+                Dim r As Integer = FocusedRowHandle
+                Dim c As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
+                mBinding = True
+                Try
+                    mSource.ResetBindings(False)
+                    BackTo(r, c)
+                Finally
+                    mBinding = False
+                End Try
+            End If
         End Sub
 
         Public Sub CancelUpdateCurrentRow()
@@ -340,45 +371,70 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' ---- grid events ----
 
         Private Sub GridCurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs)
-            If mBinding Then Exit Sub
+            If mBinding OrElse mMovePending Then Exit Sub
             Dim r As Integer = FocusedRowHandle
-            If r = mLastRow Then Exit Sub
             ' While the bound list is being reset the grid may point at no row: wait for a row.
-            If GetRow(r) Is Nothing Then Exit Sub
+            If r = mLastRow OrElse GetRow(r) Is Nothing Then Exit Sub
+            ' The row events run once the grid has finished its move (a save in a handler may
+            ' reset the bound list, which the grid does not allow while it moves).
+            mMovePending = True
+            mGrid.BeginInvoke(New MethodInvoker(AddressOf RowMoved))
+        End Sub
+
+        Private Sub RowMoved()
+            mMovePending = False
+            Dim r As Integer = FocusedRowHandle
+            If r = mLastRow OrElse GetRow(r) Is Nothing Then Exit Sub
             Dim prev As Integer = mLastRow
-            If mNewRow IsNot Nothing AndAlso GetRow(r) IsNot mNewRow Then
+            If mNewRow IsNot Nothing AndAlso Not IsNewRow(r) Then
                 ' Leaving the added row: without an edit it is dropped, otherwise it stays.
                 Dim nr As Object = mNewRow
                 mNewRow = Nothing
                 If Not mNewRowEdited Then
-                    mLastRow = r
-                    mGrid.BeginInvoke(New MethodInvoker(Sub() DropRow(nr)))
-                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, r))
+                    DropRow(nr)
+                    mLastRow = FocusedRowHandle
+                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, mLastRow))
                     Exit Sub
                 End If
             End If
             If prev >= 0 AndAlso prev < RowCount Then
                 Dim a As New RowAllowEventArgs(prev, True)
-                RaiseEvent BeforeRowUpdate(Me, a)
+                Dim hadFocus As Boolean = mGrid.ContainsFocus
+                ' The grid's own moves while the handler saves are not new moves.
+                mBinding = True
+                Try
+                    RaiseEvent BeforeRowUpdate(Me, a)
+                Finally
+                    mBinding = False
+                End Try
+                ' A dialog opened by the handler may leave no control with the focus: it goes back.
+                If hadFocus AndAlso Not mGrid.ContainsFocus AndAlso mGrid.CanFocus Then mGrid.Focus()
                 If Not a.Allow Then
                     ' The row may not be left: the grid goes back to it.
-                    Dim col As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
-                    mGrid.BeginInvoke(New MethodInvoker(Sub() BackTo(prev, col)))
+                    BackTo(prev, If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex))
                     Exit Sub
                 End If
+                r = FocusedRowHandle
+                If GetRow(r) Is Nothing Then Exit Sub
             End If
             mLastRow = r
             RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, r))
         End Sub
 
         Private Sub DropRow(ByVal row As Object)
-            If mSource IsNot Nothing AndAlso mSource.Contains(row) Then mSource.Remove(row)
-            mLastRow = FocusedRowHandle
+            Dim i As Integer = IndexOfRow(row)
+            If i < 0 Then Exit Sub
+            mBinding = True
+            Try
+                mSource.RemoveAt(i)
+            Finally
+                mBinding = False
+            End Try
         End Sub
 
         Private Sub BackTo(ByVal row As Integer, ByVal col As Integer)
-            If row >= mGrid.Rows.Count Then Exit Sub
-            If col < 0 OrElse Not mGrid.Columns(col).Visible Then
+            If row >= mGrid.Rows.Count OrElse mGrid.Columns.Count = 0 Then Exit Sub
+            If col < 0 OrElse col >= mGrid.Columns.Count OrElse Not mGrid.Columns(col).Visible Then
                 Dim c As DataGridViewColumn = mGrid.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
                 If c Is Nothing Then Exit Sub
                 col = c.Index
@@ -402,7 +458,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub GridCellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If mBinding OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             Dim col As GridColumn = TryCast(mGrid.Columns(e.ColumnIndex).Tag, GridColumn)
-            If mNewRow IsNot Nothing AndAlso GetRow(e.RowIndex) Is mNewRow Then mNewRowEdited = True
+            If IsNewRow(e.RowIndex) Then mNewRowEdited = True
             mGrid.Rows(e.RowIndex).ErrorText = ""
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(e.RowIndex, col, mGrid(e.ColumnIndex, e.RowIndex).Value))
         End Sub
