@@ -562,7 +562,15 @@ CREATE TABLE movhhcant (
     mc_codart varchar(255),
     mc_datareg datetime,
     mc_quant decimal(19,4),
-    mc_stampato varchar(255)
+    mc_stampato varchar(255),
+    mc_numreg int,
+    mc_numpar int,
+    mc_causale int,
+    mc_tipodoc varchar(255),
+    mc_datadoc datetime,
+    mc_numdoc int,
+    mc_massavol decimal(19,4),
+    mc_coduva varchar(255)
 );
 CREATE TABLE movhhconf (
     codditt varchar(12),
@@ -1429,7 +1437,7 @@ CREATE TABLE tabhhpamc (
     pmc_mostogiorni varchar(255),
     pmc_mostokgcausale decimal(19,4),
     pmc_mostokgcausalecar decimal(19,4),
-    pmc_mostokgcod decimal(19,4),
+    pmc_mostokgcod varchar(50),
     pmc_pigiatocausale varchar(255),
     pmc_pigiatocausalecar varchar(255),
     pmc_pigiatocod varchar(255),
@@ -1484,12 +1492,12 @@ CREATE TABLE tabhhra (
 );
 CREATE TABLE tabhhrm (
     codditt varchar(12),
-    tb_codhhrm varchar(255),
-    tb_codmaga varchar(255),
+    tb_codhhrm int,
+    tb_codmaga int,
     tb_deshhrm varchar(255),
     tb_progdata datetime,
     tb_progreg int,
-    PRIMARY KEY (codditt, tb_codhhrm)
+    PRIMARY KEY (codditt, tb_codhhrm, tb_codmaga)
 );
 CREATE TABLE tabhhsf (
     codditt varchar(12),
@@ -2741,3 +2749,37 @@ ALTER TABLE testmagc ADD COLUMN tm_hhprecvuoto60 decimal(19,4);
 ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto60 decimal(19,4);
 ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto60 decimal(19,4);
 -- end of the host standard classes' block
+
+-- 041+071 (TELE), 007+029 (MOCA, PAMC): columns their SQL and rows read that the tables above lack.
+ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
+ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
+ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
+ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
+-- end of the 041/071/007/029 block
+
+-- P5: 060 (HHVI), 061 (HHCN), 069 (RECS), 070+072 (HHRI), 074 (DIBE), 044+062 (HHLC): columns their
+-- SQL and rows read that the tables above lack.
+ALTER TABLE tabhhcn ADD COLUMN tb_pezzi int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codfiem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codfiri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codddtem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codddtri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codcorem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnadem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnacem int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnacri int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codcp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codsp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codnp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codbmi int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codop int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codof int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codp int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codic int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codit int;
+ALTER TABLE tabhhdibe ADD COLUMN tb_codip int;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatdoc datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
+ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
+-- end of the P5 block

@@ -18,10 +18,15 @@ Public Module HostStart
             End If
         Next
 
-        HostDb.Apri()
         Dim oApp As New CLE__APP
         oApp.Ditta = strDitta
         oApp.Interattivo = True
+        Try
+            HostDb.Apri()
+        Catch ex As Exception
+            oApp.MsgBoxErr("Database " & HostDb.FileDb & ": " & ex.Message)
+            Return
+        End Try
         Dim oMenu As New CLE__MENU(oApp)
         HostLoader.CaricaAssembly()
 
@@ -36,14 +41,18 @@ Public Module HostStart
     Public Function ApriForm(ByVal oMenu As CLE__MENU, ByVal strForm As String, Optional ByVal strParam As String = "") As Form
         Dim frm As Object
         Try
-            frm = HostLoader.CreaOggetto(strForm)
+            ' a program name (BNxxxx, BSxxxx) opens its form FRMxxxx
+            Dim strClasse As String = strForm
+            If strForm.StartsWith("BN", StringComparison.OrdinalIgnoreCase) OrElse strForm.StartsWith("BS", StringComparison.OrdinalIgnoreCase) Then strClasse = "FRM" & strForm.Substring(2)
+            frm = HostLoader.CreaOggetto(strClasse)
+            Dim oPar As New CLE__CLDP
+            oPar.strParam = strParam
+            If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
         Catch ex As Exception
-            oMenu.App.MsgBoxErr(ex.Message)
+            If TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing Then ex = ex.InnerException
+            oMenu.App.MsgBoxErr(strForm & ": " & ex.Message)
             Return Nothing
         End Try
-        Dim oPar As New CLE__CLDP
-        oPar.strParam = strParam
-        If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
         Return CType(frm, Form)
     End Function
 

@@ -23,6 +23,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' The row added by AddNewRow until the grid leaves it, and whether the user edited it.
         Private mNewRow As Object
         Private mNewRowEdited As Boolean
+        Private mAdding As Boolean
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event BeforeRowUpdate As RowAllowEventHandler
@@ -151,8 +152,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property FocusedRowHandle As Integer
             Get
                 If mSource Is Nothing OrElse mSource.Count = 0 Then Return -1
-                If mGrid IsNot Nothing AndAlso mGrid.CurrentCell IsNot Nothing AndAlso mGrid.CurrentCell.RowIndex < mSource.Count Then Return mGrid.CurrentCell.RowIndex
-                Return mSource.Position
+                ' The list's position is the focused row; the grid's current cell when it has none.
+                If mSource.Position >= 0 AndAlso mSource.Position < mSource.Count Then Return mSource.Position
+                If mGrid IsNot Nothing AndAlso mGrid.CurrentCell IsNot Nothing Then Return Math.Min(mGrid.CurrentCell.RowIndex, mSource.Count - 1)
+                Return -1
             End Get
             Set(ByVal value As Integer)
                 If mSource Is Nothing OrElse value < 0 OrElse value >= mSource.Count Then Exit Property
@@ -233,9 +236,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
             CloseEditor()
             mSource.EndEdit()
             mNewRowEdited = False
-            mNewRow = mSource.AddNew()
+            mAdding = True
+            Try
+                mNewRow = mSource.AddNew()
+            Finally
+                mAdding = False
+            End Try
             FocusedRowHandle = IndexOfRow(mNewRow)
             If mGrid IsNot Nothing AndAlso mGrid.CanFocus Then mGrid.Focus()
+            ' Raised once the new row is the focused one, as its handlers read and set the focused row.
+            RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(FocusedRowHandle))
         End Sub
 
         ' The index of the bound item that holds the same row as item (a DataRowView may be
@@ -295,18 +305,21 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mSource Is Nothing OrElse (mNewRow IsNot Nothing AndAlso Not mNewRowEdited) Then Exit Sub
             mNewRow = Nothing
             mSource.EndEdit()
-            If mGrid IsNot Nothing AndAlso mGrid.Rows.Count <> mSource.Count Then
-                ' The grid may keep a row too many after a new row is written: it shows the list again.
-                Dim r As Integer = FocusedRowHandle
-                Dim c As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
-                mBinding = True
-                Try
-                    mSource.ResetBindings(False)
-                    BackTo(r, c)
-                Finally
-                    mBinding = False
-                End Try
-            End If
+        End Sub
+
+        ' Writing a new row may leave the grid a row too many (it is told of the row twice): once the
+        ' grid is done, it shows the list again.
+        Private Sub Resync()
+            If mGrid Is Nothing OrElse mSource Is Nothing OrElse mGrid.Rows.Count <= mSource.Count Then Exit Sub
+            Dim r As Integer = FocusedRowHandle
+            Dim c As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
+            mBinding = True
+            Try
+                mSource.ResetBindings(False)
+                BackTo(r, c)
+            Finally
+                mBinding = False
+            End Try
         End Sub
 
         Public Sub CancelUpdateCurrentRow()
@@ -466,13 +479,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub GridDataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
             ' A value that does not fit its column stays in the cell for the user to correct.
             e.ThrowException = False
+            e.Cancel = True
             If e.RowIndex >= 0 AndAlso e.RowIndex < mGrid.Rows.Count AndAlso e.Exception IsNot Nothing Then mGrid.Rows(e.RowIndex).ErrorText = e.Exception.Message
         End Sub
 
         Private Sub SourceListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
-            If e.ListChangedType <> ListChangedType.ItemAdded OrElse mSource Is Nothing Then Exit Sub
+            If mAdding OrElse e.ListChangedType <> ListChangedType.ItemAdded OrElse mSource Is Nothing Then Exit Sub
             If e.NewIndex < 0 OrElse e.NewIndex >= mSource.Count Then Exit Sub
             Dim drv As DataRowView = TryCast(mSource(e.NewIndex), DataRowView)
+            If drv IsNot Nothing AndAlso Not drv.IsNew AndAlso mGrid IsNot Nothing Then mGrid.BeginInvoke(New MethodInvoker(AddressOf Resync))
             If drv Is Nothing OrElse Not drv.IsNew Then Exit Sub
             RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(e.NewIndex))
         End Sub
