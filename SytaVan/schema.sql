@@ -1523,7 +1523,7 @@ CREATE TABLE tabhhsoci (
     an_note3 varchar(255),
     an_note4 varchar(255),
     an_note5 varchar(255),
-    an_penali decimal(19,4),
+    an_penali varchar(1),
     an_perc1 decimal(19,4),
     an_perc2 decimal(19,4),
     an_pivaver varchar(255),
@@ -1540,7 +1540,7 @@ CREATE TABLE tabhhsoci (
     an_suptot decimal(19,4),
     an_tipcon varchar(255),
     an_tipoconf varchar(255),
-    an_tipsup decimal(19,4)
+    an_tipsup varchar(1)
 );
 CREATE TABLE tabhhsz (
     codditt varchar(12),
@@ -2783,3 +2783,13 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
 -- end of the P5 block
+-- 038 040 (P4): work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
+-- the project's SQL and the reports' selection name only these columns.
+CREATE TABLE tthhmmcr (
+    codditt varchar(12),
+    instid int
+);
+CREATE TABLE tthhrmcr (
+    codditt varchar(12),
+    instid int
+);
