@@ -2282,11 +2282,11 @@ CREATE TABLE tthhstvini (
 CREATE TABLE tthhstvr (
     codditt varchar(12),
     instid int,
-    tt_carico decimal(19,4),
+    tt_carico decimal(19,4) DEFAULT 0,
     tt_codart varchar(255),
     tt_destelematico varchar(255),
-    tt_precedente decimal(19,4),
-    tt_scarico decimal(19,4)
+    tt_precedente decimal(19,4) DEFAULT 0,
+    tt_scarico decimal(19,4) DEFAULT 0
 );
 CREATE TABLE tthhstvuo (
     codditt varchar(12),
