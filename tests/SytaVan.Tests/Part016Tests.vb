@@ -121,6 +121,8 @@ Public Class Part057Tests
         Assert.Equal(1, frm.dcTabe.Count)
         frm.tlbStampa.PerformClick()
         Assert.Contains("FATTURANEGATIVA.RPT", IO.File.ReadAllText(strLog))
+        frm.tlbStampaVideo2.PerformClick()                       ' the summary, on screen
+        Assert.Contains("BSVIRIFA.RPT (BS15FASO/Reports1) ditta PROVA titolo ""Riepilogo fatture"" destinazione video", IO.File.ReadAllText(strLog))
         frm.Close()
     End Sub
 End Class
