@@ -271,6 +271,7 @@ Partial Public Class FRM15ANCO
                 If Not (c.Name.StartsWith("ed") OrElse c.Name.StartsWith("cb") OrElse c.Name.StartsWith("ck")) Then Continue For
                 p.SetValue(c, "tabhhsoci." & c.Name.Substring(2).ToLower, Nothing)
             Next
+            InitControlsBeginEndInit(Me, True)
             NTSScriptExec("InitControls", Me, Nothing)
         Catch ex As Exception
             GestErr(ex, Me, "")
