@@ -47,6 +47,9 @@ Public Class CLEORGNNP
                                                        " AND mo_serie = @p3 AND mo_numord = @p4 ORDER BY mo_riga", strDittaCorrente,
                                                        dtrOrd!tt_tipork, dtrOrd!tt_anno, dtrOrd!tt_serie, dtrOrd!tt_numord)
             If dttRighe.Rows.Count = 0 Then Continue For
+            For Each c As DataColumn In dttRighe.Columns.Cast(Of DataColumn).ToList
+                If c.ColumnName.StartsWith("mn_", StringComparison.OrdinalIgnoreCase) Then dttRighe.Columns.Remove(c)
+            Next
             HostDati.Rinomina(dttRighe, "mo_", "mn_")
             Dim strErr As String = ""
             Dim lNum As Integer = oCleBoll.oCldBoll.AggNuma(strDittaCorrente, strTipoDoc, strSerie, nAnno, 0, True, True, strErr)
