@@ -2782,4 +2782,5 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatdoc datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
+ALTER TABLE movmag ADD COLUMN mm_numprogressivodaa int;
 -- end of the P5 block

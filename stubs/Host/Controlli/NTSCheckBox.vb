@@ -1,7 +1,8 @@
 ' Stand-in for the host's check box (NTSCheckBox): a DevExpress CheckEdit whose bound value is
 ' NTSCheckValue when checked and NTSUnCheckValue when not (e.g. "S"/"N").
+' The body is class SOLNONEXCheckBox, the control under its other name; NTSCheckBox (SOLNONEXCheckBox.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSCheckBox
+    Public Class SOLNONEXCheckBox
         Inherits DevExpress.XtraEditors.CheckEdit
 
         Public Property NTSDbField As String = ""

@@ -1,6 +1,7 @@
 ' Stand-in for the host's flow layout panel (NTSFlowLayoutPanel).
+' The body is class SOLNONEXFlowLayoutPanel, the control under its other name; NTSFlowLayoutPanel (SOLNONEXFlowLayoutPanel.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSFlowLayoutPanel
+    Public Class SOLNONEXFlowLayoutPanel
         Inherits FlowLayoutPanel
 
         Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strTitolo As String)

@@ -1,9 +1,14 @@
 ' Stand-in for the host's label control (NTSLabel), a WinForms label bound by NTSDbField. The
 ' controls are nested in the module CLN__STD, so callers reach them both as SytaVan.NTSLabel and as
 ' CLN__STD.NTSLabel.
+' The body is class SOLNONEXLabel, the control under its other name; NTSLabel (SOLNONEXLabel.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSLabel
+    Public Class SOLNONEXLabel
         Inherits Label
+        Public Enum SOLNONEXBorderStyle
+            NoBorder = NTSBorderStyle.None
+        End Enum
+
 
         Public Enum NTSBorderStyle
             None

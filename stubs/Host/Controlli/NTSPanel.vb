@@ -1,6 +1,7 @@
 ' Stand-in for the host's panel (NTSPanel), a DevExpress PanelControl.
+' The body is class SOLNONEXPanel, the control under its other name; NTSPanel (SOLNONEXPanel.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSPanel
+    Public Class SOLNONEXPanel
         Inherits DevExpress.XtraEditors.PanelControl
 
         Public Property NTSActiveTrasparency As Boolean = False

@@ -1,6 +1,7 @@
 ' Stand-in for the host's text box for dates (NTSTextBoxData), dd/MM/yyyy.
+' The body is class SOLNONEXTextBoxData, the control under its other name; NTSTextBoxData (SOLNONEXTextBoxData.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSTextBoxData
+    Public Class SOLNONEXTextBoxData
         Inherits NTSTextBox
 
         Public bVuotoOk As Boolean = True

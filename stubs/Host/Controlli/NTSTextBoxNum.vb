@@ -1,6 +1,7 @@
 ' Stand-in for the host's text box for numbers (NTSTextBoxNum).
+' The body is class SOLNONEXTextBoxNum, the control under its other name; NTSTextBoxNum (SOLNONEXTextBoxNum.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSTextBoxNum
+    Public Class SOLNONEXTextBoxNum
         Inherits NTSTextBox
 
         Public nCifre As Integer = 0

@@ -1,6 +1,7 @@
 ' Stand-in for the host's text box for strings (NTSTextBoxStr).
+' The body is class SOLNONEXTextBoxStr, the control under its other name; NTSTextBoxStr (SOLNONEXTextBoxStr.vb) derives from it.
 Partial Public Module CLN__STD
-    Public Class NTSTextBoxStr
+    Public Class SOLNONEXTextBoxStr
         Inherits NTSTextBox
 
         Public nMaxLen As Integer = 0

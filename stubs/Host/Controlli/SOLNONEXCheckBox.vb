@@ -1,6 +1,7 @@
-' Stand-in for the host's check box under its other name (SOLNONEXCheckBox = NTSCheckBox).
+' Stand-in for the host's NTSCheckBox: the control itself is class SOLNONEXCheckBox (NTSCheckBox.vb), the same
+' control under its other name; NTSCheckBox derives from it, as 044's FRM15HH13 keeps NTSCheckBox controls in SOLNONEXCheckBox fields.
 Partial Public Module CLN__STD
-    Public Class SOLNONEXCheckBox
-        Inherits NTSCheckBox
+    Public Class NTSCheckBox
+        Inherits SOLNONEXCheckBox
     End Class
 End Module

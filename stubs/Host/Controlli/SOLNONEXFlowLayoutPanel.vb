@@ -1,6 +1,7 @@
-' Stand-in for the host's flow layout panel under its other name (SOLNONEXFlowLayoutPanel).
+' Stand-in for the host's NTSFlowLayoutPanel: the control itself is class SOLNONEXFlowLayoutPanel (NTSFlowLayoutPanel.vb), the same
+' control under its other name; NTSFlowLayoutPanel derives from it, as 044's FRM15HH13 keeps NTSFlowLayoutPanel controls in SOLNONEXFlowLayoutPanel fields.
 Partial Public Module CLN__STD
-    Public Class SOLNONEXFlowLayoutPanel
-        Inherits NTSFlowLayoutPanel
+    Public Class NTSFlowLayoutPanel
+        Inherits SOLNONEXFlowLayoutPanel
     End Class
 End Module

@@ -1,6 +1,7 @@
-' Stand-in for the host's group box under its other name (SOLNONEXGroupBox = NTSGroupBox).
+' Stand-in for the host's NTSGroupBox: the control itself is class SOLNONEXGroupBox (NTSGroupBox.vb), the same
+' control under its other name; NTSGroupBox derives from it, as 044's FRM15HH13 keeps NTSGroupBox controls in SOLNONEXGroupBox fields.
 Partial Public Module CLN__STD
-    Public Class SOLNONEXGroupBox
-        Inherits NTSGroupBox
+    Public Class NTSGroupBox
+        Inherits SOLNONEXGroupBox
     End Class
 End Module

@@ -1,10 +1,7 @@
-' Stand-in for the host's label under its other name (SOLNONEXLabel = NTSLabel).
+' Stand-in for the host's NTSLabel: the control itself is class SOLNONEXLabel (NTSLabel.vb), the same
+' control under its other name; NTSLabel derives from it, as 044's FRM15HH13 keeps NTSLabel controls in SOLNONEXLabel fields.
 Partial Public Module CLN__STD
-    Public Class SOLNONEXLabel
-        Inherits NTSLabel
-
-        Public Enum SOLNONEXBorderStyle
-            NoBorder = NTSBorderStyle.None
-        End Enum
+    Public Class NTSLabel
+        Inherits SOLNONEXLabel
     End Class
 End Module

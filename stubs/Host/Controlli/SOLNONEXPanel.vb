@@ -1,6 +1,7 @@
-' Stand-in for the host's panel under its other name (SOLNONEXPanel = NTSPanel).
+' Stand-in for the host's NTSPanel: the control itself is class SOLNONEXPanel (NTSPanel.vb), the same
+' control under its other name; NTSPanel derives from it, as 044's FRM15HH13 keeps NTSPanel controls in SOLNONEXPanel fields.
 Partial Public Module CLN__STD
-    Public Class SOLNONEXPanel
-        Inherits NTSPanel
+    Public Class NTSPanel
+        Inherits SOLNONEXPanel
     End Class
 End Module
