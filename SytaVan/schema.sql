@@ -2291,11 +2291,11 @@ CREATE TABLE tthhstvini (
 CREATE TABLE tthhstvr (
     codditt varchar(12),
     instid int,
-    tt_carico decimal(19,4),
+    tt_carico decimal(19,4) DEFAULT 0,
     tt_codart varchar(255),
     tt_destelematico varchar(255),
-    tt_precedente decimal(19,4),
-    tt_scarico decimal(19,4)
+    tt_precedente decimal(19,4) DEFAULT 0,
+    tt_scarico decimal(19,4) DEFAULT 0
 );
 CREATE TABLE tthhstvuo (
     codditt varchar(12),
@@ -2791,6 +2791,7 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatdoc datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
+ALTER TABLE movmag ADD COLUMN mm_numprogressivodaa int;
 -- end of the P5 block
 -- 038 040 (P4): work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
 -- the project's SQL and the reports' selection name only these columns.
