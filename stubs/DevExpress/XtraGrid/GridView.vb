@@ -98,7 +98,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 mBinding = False
             End Try
+            ' The first row of the data shown is the focused one.
+            Dim prev As Integer = mLastRow
             mLastRow = FocusedRowHandle
+            If mLastRow >= 0 AndAlso mLastRow <> prev Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, mLastRow))
         End Sub
 
         Private Function FieldType(ByVal field As String) As Type
