@@ -2783,3 +2783,15 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
 -- end of the P5 block
+
+-- P6: 050 (VEHHED), 056 (COFA): columns their SQL and rows read that the tables above lack.
+ALTER TABLE tabanaz ADD COLUMN tb_uffiva varchar(255);
+ALTER TABLE tabanaz ADD COLUMN tb_reanum varchar(255);
+ALTER TABLE tabanaz ADD COLUMN tb_reacapsoc decimal(19,4);
+ALTER TABLE tabtpbf ADD COLUMN tb_new506 varchar(1);
+ALTER TABLE tabtpbf ADD COLUMN tb_tcaumag smallint;
+ALTER TABLE tabtpbf ADD COLUMN tb_vcodcen int;
+ALTER TABLE tabtpbf ADD COLUMN tb_causec smallint;
+ALTER TABLE tabtpbf ADD COLUMN tb_testci varchar(1);
+ALTER TABLE tabcauc ADD COLUMN tb_codcauc int;
+-- end of the P6 block

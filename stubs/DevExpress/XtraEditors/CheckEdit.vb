@@ -76,6 +76,7 @@ Namespace DevExpress.XtraEditors
                     If o IsNot Nothing AndAlso o IsNot Me AndAlso o.Properties.CheckStyle = CheckStyles.Radio Then o.Checked = False
                 Next
             End If
+            If mProps.bInInit Then Exit Sub
             RaiseEvent CheckedChanged(Me, e)
             RaiseEvent EditValueChanged(Me, e)
         End Sub

@@ -30,6 +30,19 @@ Partial Public Module CLN__STD
             NTSSetParam(strTit)
         End Sub
 
+        ''' <summary>The item selected; of a combo bound to a list, the text it shows for that item
+        ''' (FRMVEHHED names its chain by it).</summary>
+        Public Shadows Property SelectedItem As Object
+            Get
+                Dim o As Object = MyBase.SelectedItem
+                If TypeOf o Is DataRowView AndAlso DisplayMember <> "" Then Return CType(o, DataRowView)(DisplayMember)
+                Return o
+            End Get
+            Set(ByVal value As Object)
+                MyBase.SelectedItem = value
+            End Set
+        End Property
+
         Public Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
             DataBindings.Add("SelectedValue", bs, strCampo, True, DataSourceUpdateMode.OnPropertyChanged)
         End Sub

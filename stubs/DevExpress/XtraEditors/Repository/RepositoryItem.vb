@@ -33,10 +33,15 @@ Namespace DevExpress.XtraEditors.Repository
             RaiseEvent PropertiesChanged(Me, EventArgs.Empty)
         End Sub
 
+        ' True between the designer's BeginInit and EndInit: the editor raises no change events then.
+        Friend bInInit As Boolean
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            bInInit = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            bInInit = False
             OnPropertiesChanged()
         End Sub
     End Class
