@@ -2815,3 +2815,16 @@ ALTER TABLE tabtpbf ADD COLUMN tb_causec smallint;
 ALTER TABLE tabtpbf ADD COLUMN tb_testci varchar(1);
 ALTER TABLE tabcauc ADD COLUMN tb_codcauc int;
 -- end of the P6 block
+
+-- P7: 020 (CLFVEBOLL/CLHVEBOLL): a customer's points promotion rows (PromoApri/PromoSalva). No file
+-- names its columns: the customer and row number key them; date, description and points hold a row.
+CREATE TABLE movhhpromo (
+    codditt varchar(12),
+    mpr_conto int,
+    mpr_riga int,
+    mpr_data datetime,
+    mpr_descr varchar(50),
+    mpr_punti decimal(19,4),
+    PRIMARY KEY (codditt, mpr_conto, mpr_riga)
+);
+-- end of the P7 block

@@ -147,7 +147,7 @@ namespace SytaVan
                 // the sales document pattern. VB Like is used with binary comparison, so the match
                 // is case-sensitive.
                 if (CLN__STD.NTSCInt(oCleBoll.dttET.Rows[0]["et_codese"]) == 0
-                    && LikeOperator.LikeString(CLN__STD.NTSCStr(oCleBoll.dttET.Rows[0]["et_tipork"]), ((CLFVEBOLL)oCleBoll).PDB_TIPIDOCUMENTOVENDITA, CompareMethod.Binary))
+                    && LikeOperator.LikeString(CLN__STD.NTSCStr(oCleBoll.dttET.Rows[0]["et_tipork"]), ((CLFVEBOLL)oCleBoll).PDB_TIPIDOCUMENTO, CompareMethod.Binary))
                 {
 
                     // The rows are walked in table order. A packaging row sets the current goods
