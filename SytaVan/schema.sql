@@ -1128,7 +1128,6 @@ CREATE TABLE tabcauc (
     tb_tipreg2 varchar(255)
 );
 CREATE TABLE tabcaum (
-    codditt varchar(12),
     tb_codcaum int,
     tb_descaum varchar(255),
     tb_esist decimal(19,4),
@@ -1137,7 +1136,7 @@ CREATE TABLE tabcaum (
     tb_hhstmcr varchar(255),
     tb_hhstspum varchar(255),
     tb_hhstvinif varchar(255),
-    PRIMARY KEY (codditt, tb_codcaum)
+    PRIMARY KEY (tb_codcaum)
 );
 CREATE TABLE tabciva (
     codditt varchar(12),

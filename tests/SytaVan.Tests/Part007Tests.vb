@@ -22,8 +22,8 @@ INSERT INTO tabhhva (codditt, tb_codhhva, tb_deshhva, tb_capacita) VALUES ('PROV
 INSERT INTO tabmaga (codditt, tb_codmaga, tb_desmaga, tb_magconto) VALUES ('PROVA', 1, 'Cantina', 2000);
 INSERT INTO tabtpbf (codditt, tb_codtpbf, tb_destpbf, tb_tmagazz) VALUES ('PROVA', 1, 'Carico uve', 1);
 INSERT INTO tabtpbf (codditt, tb_codtpbf, tb_destpbf, tb_tmagazz) VALUES ('PROVA', 2, 'Produzione cantina', 1);
-INSERT INTO tabcaum (codditt, tb_codcaum, tb_descaum, tb_esist) VALUES ('PROVA', 1, 'Carico', 1);
-INSERT INTO tabcaum (codditt, tb_codcaum, tb_descaum, tb_esist) VALUES ('PROVA', 2, 'Scarico', -1);
+INSERT INTO tabcaum (tb_codcaum, tb_descaum, tb_esist) VALUES (1, 'Carico', 1);
+INSERT INTO tabcaum (tb_codcaum, tb_descaum, tb_esist) VALUES (2, 'Scarico', -1);
 INSERT INTO tabhhpamc (codditt, pmc_codart, pmc_tipobf, pmc_tipobfproduzione, pmc_tipobfpigiatura, pmc_tipobfsfecciatura, pmc_tipobfsvinatura, pmc_acquisto,
   pmc_pigiatura, pmc_pigiatocod, pmc_pigiatocausale, pmc_pigiatocausalecar, pmc_mostocod, pmc_mostocausalecar, pmc_mostogiorni, pmc_massavol, pmc_massavolmpf,
   pmc_vinacciacod, pmc_vinacciacausale, pmc_vinacciaperc, pmc_vinacciagiorni, pmc_vinocod, pmc_vinocausale, pmc_vinofercod, pmc_vinofercausale, pmc_vinofercausalecar, pmc_vinofergiorni,

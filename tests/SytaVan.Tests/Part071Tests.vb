@@ -19,7 +19,7 @@ Public Class Part071Tests
             "INSERT INTO tabanaz (codditt, tb_azcodf, tb_azpiva) VALUES ('PROVA', 'CNTSCL80A01H501X', '01234567890')",
             "INSERT INTO tabhhct (codditt, tb_codhhct, tb_deshhct, tb_unmis) VALUES ('PROVA', '01', 'Vino', 'L')",
             "INSERT INTO tabtpbf (codditt, tb_codtpbf, tb_destpbf, tb_hhcodope) VALUES ('PROVA', 1, 'Carico da produttore', 'CARI')",
-            "INSERT INTO tabcaum (codditt, tb_codcaum, tb_descaum, tb_esist) VALUES ('PROVA', 1, 'Carico', 1)",
+            "INSERT INTO tabcaum (tb_codcaum, tb_descaum, tb_esist) VALUES (1, 'Carico', 1)",
             "INSERT INTO tabmaga (codditt, tb_codmaga, tb_desmaga) VALUES ('PROVA', 1, 'Cantina')",
             "INSERT INTO tabhhva (codditt, tb_codhhva, tb_deshhva, tb_tipovaso, tb_capacita) VALUES ('PROVA', 3, 'Vasca 3', 'AC', 1000)",
             "INSERT INTO anagra (codditt, an_conto, an_descr1, an_pariva, an_codfis, an_stato, an_persfg, an_indir, an_citta) VALUES ('PROVA', 1001, 'Az. Agricola Verdi', '09876543210', '09876543210', 'IT', 'G', 'Via Roma 1', 'Asti')",

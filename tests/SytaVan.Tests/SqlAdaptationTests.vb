@@ -44,7 +44,7 @@ Public Class SqlAdaptationTests
         ' 048 CLD15HHRV (target in the middle of the joins), run on the database
         Dim oCld As CLD__BASE = NuovoDb()
         oCld.Execute("INSERT INTO keymag (codditt, km_tipork, km_anno, km_serie, km_numdoc, km_riga, km_magaz, km_causale) VALUES ('PROVA', 'B', 2024, 'A', 1, 1, 1, 7)")
-        oCld.Execute("INSERT INTO tabcaum (codditt, tb_codcaum, tb_hhstvinif) VALUES ('PROVA', 7, 'S')")
+        oCld.Execute("INSERT INTO tabcaum (tb_codcaum, tb_hhstvinif) VALUES (7, 'S')")
         oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_magaz, mm_hhstarvin) VALUES ('PROVA', 'B', 2024, 'A', 1, 1, 1, 'N'), ('PROVA', 'B', 2024, 'A', 2, 1, 1, 'N')")
         Assert.Equal(1, oCld.Execute("UPDATE movmag SET mm_hhstarvin = 'S' FROM keymag INNER JOIN tabcaum ON km_causale = tb_codcaum INNER JOIN movmag ON keymag.codditt = movmag.codditt AND km_tipork = mm_tipork AND km_anno = mm_anno AND km_serie = mm_serie AND km_numdoc = mm_numdoc AND km_riga = mm_riga AND km_magaz = mm_magaz WHERE keymag.codditt = 'PROVA' AND tb_hhstvinif = 'S' AND movmag.mm_hhstarvin = 'N'"))
         Assert.Equal("S", oCld.OpenRecordset("SELECT mm_hhstarvin FROM movmag WHERE mm_numdoc = 1").Rows(0)(0))
