@@ -94,6 +94,8 @@ Public Class Part016FormTests
         If IO.File.Exists(oApp.RptDir & "/reports.txt") Then IO.File.Delete(oApp.RptDir & "/reports.txt")
         frm.tlbStampa.PerformClick()
         Assert.Contains("BSVICASO.RPT", IO.File.ReadAllText(oApp.RptDir & "/reports.txt"))
+        frm.tlbStampa2.PerformClick()                            ' the members' capital
+        Assert.Contains("BSVICASA.RPT", IO.File.ReadAllText(oApp.RptDir & "/reports.txt"))
         frm.Close()
     End Sub
 End Class
