@@ -1249,7 +1249,7 @@ CREATE TABLE tabhhal (
     tb_desstat varchar(20),
     tb_fine datetime,
     tb_iniz datetime,
-    PRIMARY KEY (codditt, tb_codstat)
+    PRIMARY KEY (codditt, tb_codstat, tb_iniz, tb_fine)
 );
 CREATE TABLE tabhhas (
     codditt varchar(12),

@@ -1,0 +1,54 @@
+Imports SytaVan
+Imports Xunit
+
+''' <summary>MAF registers (HHRM): form FRM15HHRM (026) over CLE15HHRM (written for it) on TABHHRM.</summary>
+Public Class Part026Tests
+    Private ReadOnly oCld As CLD__BASE
+    Private ReadOnly oApp As New CLE__APP
+
+    Public Sub New()
+        oCld = HostDbProva.NuovoDb()
+        oApp.Ditta = "PROVA"
+        oCld.Execute("INSERT INTO tabmaga (codditt, tb_codmaga, tb_desmaga) VALUES ('PROVA', 1, 'Cantina'), ('PROVA', 2, 'Deposito')")
+        oCld.Execute("INSERT INTO tabhhrm (codditt, tb_codhhrm, tb_codmaga, tb_deshhrm, tb_progreg) VALUES ('PROVA', 1, 2, 'Registro deposito', 12)")
+    End Sub
+
+    <Fact>
+    Public Sub NuovoRegistroDalFormSiSalva()
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        Dim dt As DataTable = frm.dsHhrm.Tables("TABHHRM")
+        Assert.Equal("Deposito", CStr(dt.Rows(0)!xx_codmaga))
+        Assert.False(frm.oCleHhrm.RecordIsChanged())
+        frm.tlbNuovo.PerformClick()
+        ' typed in the boxes, written to the row as the boxes are left
+        For Each p As Tuple(Of Control, String) In {Tuple.Create(Of Control, String)(frm.edTb_codhhrm, "3"), Tuple.Create(Of Control, String)(frm.edTb_deshhrm, "Registro imbottigliamento"), Tuple.Create(Of Control, String)(frm.edTb_codmaga, "1")}
+            p.Item1.Text = p.Item2
+            p.Item1.DataBindings(0).WriteValue()
+        Next
+        Assert.Equal("Cantina", CStr(dt.Rows(1)!xx_codmaga))
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        Assert.True(frm.Salva())
+        Assert.Equal(2L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tabhhrm").Rows(0)(0)))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CodiceZeroEMagazzinoInesistenteSonoRifiutati()
+        Dim obj As Object = Nothing, strErr As String = ""
+        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHRM", "BE15HHRM", obj, strErr, False, "", ""), strErr)
+        Dim oHhrm As CLE15HHRM = CType(obj, CLE15HHRM)
+        Dim lMsg As New List(Of String)
+        AddHandler oHhrm.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
+        oHhrm.Init(oApp, Nothing, Nothing, "TABHHRM", False, "", "")
+        Dim ds As DataSet = Nothing
+        Assert.True(oHhrm.Apri("PROVA", ds))
+        oHhrm.Nuovo()
+        Dim r As DataRow = ds.Tables("TABHHRM").Rows(1)
+        r!tb_codmaga = 9
+        Assert.Equal(0, CInt(r!tb_codmaga))
+        Assert.False(oHhrm.Salva(False))
+        Assert.Equal({"Codice magazzino '9' inesistente", "Inserire un codice registro MAF diverso da zero"}, lMsg.ToArray())
+    End Sub
+End Class
