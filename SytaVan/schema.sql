@@ -2826,4 +2826,10 @@ CREATE TABLE movhhpromo (
     mpr_punti decimal(19,4),
     PRIMARY KEY (codditt, mpr_conto, mpr_riga)
 );
+-- 064 (FRMMGANLO): the company's lot option (ac_lotti2 'S': new lot numbering).
+CREATE TABLE anaditac (
+    codditt varchar(12),
+    ac_lotti2 varchar(1),
+    PRIMARY KEY (codditt)
+);
 -- end of the P7 block

@@ -262,7 +262,7 @@ Public Class CLD__BASE
                 strCodCol = "an_conto" : strDesCol = "an_descr1"
                 If strTab.Length = 7 Then strFiltro = "an_tipo" : strFiltroVal = strTab.Substring(6)
                 strTab = "ANAGRA"
-            Case "TABANAZ" : strCodCol = "codditt" : strDesCol = "tb_azrags"
+            Case "TABANAZ", "ANADITAC" : strCodCol = "codditt" : strDesCol = "tb_azrags"
             Case "ANALOTTIX"
                 strTab = "ANALOTTI" : strCodCol = "alo_lotto" : strDesCol = "alo_lottox"
                 If strFiltro1 <> "" Then strFiltro = "alo_codart" : strFiltroVal = strFiltro1

@@ -54,8 +54,13 @@ Public Class CLEMGANLO
     ''' <summary>Fills the row just added: article, lot (the next one when none was given), dates.</summary>
     Public Sub ImpostaNuovaRiga()
         Dim dtt As DataTable = dsShared.Tables(strNomeTabella)
-        If dtt.Rows.Count = 0 Then Return
-        Dim dtr As DataRow = dtt.Rows(dtt.Rows.Count - 1)
+        ' the row the grid is adding (pending in the table's view), else the last row
+        Dim dtr As DataRow = Nothing
+        For Each drv As DataRowView In dtt.DefaultView
+            If drv.IsNew Then dtr = drv.Row
+        Next
+        If dtr Is Nothing AndAlso dtt.Rows.Count = 0 Then Return
+        If dtr Is Nothing Then dtr = dtt.Rows(dtt.Rows.Count - 1)
         Dim lLot As Integer = lLotto
         If lLot = 0 Then
             For Each r As DataRow In dtt.Rows

@@ -96,9 +96,10 @@ Public Class FRM__CHIL
     End Sub
 
     ''' <summary>Sets a control (or bar item, grid column) visible and enabled as its rules say;
-    ''' with no rules it is enabled.</summary>
+    ''' with no rules it is enabled (a control its form hid is shown again).</summary>
     Public Sub GctlSetVisEnab(ByVal ctl As Object, ByVal bFiller As Boolean)
         Try
+            If TypeOf ctl Is Control AndAlso Not CType(ctl, Control).Visible Then CType(ctl, Control).Visible = True
             If Not CBool(ctl.Enabled) Then ctl.Enabled = True
         Catch
         End Try

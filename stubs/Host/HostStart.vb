@@ -45,8 +45,9 @@ Public Module HostStart
             Dim strClasse As String = strForm
             If strForm.StartsWith("BN", StringComparison.OrdinalIgnoreCase) OrElse strForm.StartsWith("BS", StringComparison.OrdinalIgnoreCase) Then strClasse = "FRM" & strForm.Substring(2)
             frm = HostLoader.CreaOggetto(strClasse)
-            Dim oPar As New CLE__CLDP
-            oPar.strParam = strParam
+            ' started from the menu a child has no caller's parameters (oCallParams Nothing)
+            Dim oPar As CLE__CLDP = Nothing
+            If strParam <> "" Then oPar = New CLE__CLDP With {.strParam = strParam}
             If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
         Catch ex As Exception
             If TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing Then ex = ex.InnerException

@@ -65,9 +65,9 @@ Partial Public Module CLN__STD
             Return GetFocusedDataRow()
         End Function
 
-        ''' <summary>Adds a new row and focuses it, when inserting is allowed.</summary>
+        ''' <summary>Adds a new row and focuses it (also where the user may not insert rows: the
+        ''' host's lot form FRMMGANLO adds its new lot so with NTSAllowInsert off).</summary>
         Public Sub NTSNuovo(Optional ByVal strFiller As String = "")
-            If Not NTSAllowInsert Then Return
             AddNewRow()
             MoveFirstColumn()
         End Sub
