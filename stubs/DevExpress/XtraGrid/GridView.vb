@@ -234,6 +234,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub AddNewRow()
             If mSource Is Nothing OrElse Not mSource.AllowNew Then Exit Sub
             CloseEditor()
+            ' The row left is checked (and saved) before the new row exists: the new row's values
+            ' (InitNewRow) come after it.
+            Dim prev As Integer = FocusedRowHandle
+            If prev >= 0 AndAlso prev < RowCount AndAlso Not IsNewRow(prev) Then
+                Dim a As New RowAllowEventArgs(prev, True)
+                mBinding = True
+                Try
+                    RaiseEvent BeforeRowUpdate(Me, a)
+                Finally
+                    mBinding = False
+                End Try
+                If Not a.Allow Then Exit Sub
+            End If
             mSource.EndEdit()
             mNewRowEdited = False
             mAdding = True
@@ -243,6 +256,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 mAdding = False
             End Try
             FocusedRowHandle = IndexOfRow(mNewRow)
+            ' The move is done: no row event follows for it.
+            mLastRow = FocusedRowHandle
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, mLastRow))
             If mGrid IsNot Nothing AndAlso mGrid.CanFocus Then mGrid.Focus()
             ' Raised once the new row is the focused one, as its handlers read and set the focused row.
             RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(FocusedRowHandle))

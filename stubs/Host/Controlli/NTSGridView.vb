@@ -91,8 +91,28 @@ Partial Public Module CLN__STD
             ' the row being edited in the grid goes into the table first
             CloseEditor()
             If dc IsNot Nothing Then dc.EndEdit()
-            If bNoDomanda Then Return DialogResult.Yes
-            Return App.MsgBoxInfoYesNoCancel_DefYes(App.Tr(Me, 0, "Salvare le modifiche apportate?"))
+            Dim r As DialogResult = DialogResult.Yes
+            If Not bNoDomanda Then r = App.MsgBoxInfoYesNoCancel_DefYes(App.Tr(Me, 0, "Salvare le modifiche apportate?"))
+            If r = DialogResult.Yes AndAlso Not RigheComplete(dc) Then Return DialogResult.Cancel
+            Return r
+        End Function
+
+        ''' <summary>False (and the error shown) when a row to be saved leaves empty a column set as
+        ''' required (NTSSetRichiesto) or as not to be left empty.</summary>
+        Private Function RigheComplete(ByVal dc As BindingSource) As Boolean
+            Dim dv As DataView = If(dc Is Nothing, Nothing, TryCast(dc.List, DataView))
+            If dv Is Nothing Then Return True
+            For Each dr As DataRow In dv.Table.Select(Nothing, Nothing, DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
+                For Each c As DevExpress.XtraGrid.Columns.GridColumn In Columns
+                    Dim nc As NTSGridColumn = TryCast(c, NTSGridColumn)
+                    If nc Is Nothing OrElse Not (nc.bRichiesto OrElse Not nc.bVuotoOk) OrElse Not dv.Table.Columns.Contains(nc.FieldName) Then Continue For
+                    If IsDBNull(dr(nc.FieldName)) OrElse CStr(dr(nc.FieldName)).Trim() = "" Then
+                        App.MsgBoxErr(App.Tr(Me, 0, "Il campo |" & nc.strTitolo & "| deve essere compilato."))
+                        Return False
+                    End If
+                Next
+            Next
+            Return True
         End Function
 
         ''' <summary>Deletes the current row of dc (asking first when bChiedi); True when deleted.</summary>
