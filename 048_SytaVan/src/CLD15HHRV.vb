@@ -362,13 +362,13 @@ Public Class CLD15HHRV
             Execute(sSQL)
 
             sSQL = "INSERT INTO TTHHSTVR (codditt, instid, tt_codart)"
-            sSQL += " SELECT keymag.codditt, " & lIITTstvr & ", keymag.km_codart"
+            sSQL += " SELECT codditt, " & lIITTstvr & ", keymag.km_codart"
             sSQL += " FROM keymag"
             sSQL += " INNER JOIN tabcaum ON km_causale = tb_codcaum"
             ' The article list reads keymag and tabcaum only, so it takes every flagged-causal
             ' article of the year, recorded or not.
-            sSQL += " WHERE keymag.codditt = " & CStrSQL(strDitta) & " AND tb_hhstvinif = 'S' AND km_anno = " & anno
-            sSQL += " GROUP BY keymag.codditt, keymag.km_codart"
+            sSQL += " WHERE codditt = " & CStrSQL(strDitta) & " AND tb_hhstvinif = 'S' AND km_anno = " & anno
+            sSQL += " GROUP BY codditt, keymag.km_codart"
             Execute(sSQL)
 
             articoli = NTSCInt(GetCampoTabella("TTHHSTVR", "count(tt_codart)", "codditt = " & CStrSQL(strDitta) & " AND instid = " & lIITTstvr))
