@@ -16,7 +16,7 @@ Public Class Part048Tests
         oCld = HostDbProva.NuovoDb()
         oApp.Ditta = "PROVA"
         For Each s As String In {
-            "INSERT INTO tabcaum (codditt, tb_codcaum, tb_hhstvinif) VALUES ('PROVA', 10, 'S'), ('PROVA', 20, 'S'), ('PROVA', 30, 'N')",
+            "INSERT INTO tabcaum (tb_codcaum, tb_hhstvinif) VALUES (10, 'S'), (20, 'S'), (30, 'N')",
             "INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_progregvinif, tb_progdatavinif) VALUES ('PROVA', 1, 7, '2026-06-30 00:00:00')",
             "INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_datdoc, tm_numpar) VALUES ('PROVA', 'B', 2026, 'A', 1, '2026-03-10 00:00:00', 5), ('PROVA', 'B', 2026, 'A', 2, '2026-09-15 00:00:00', 6)",
             "INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_magaz, mm_quant, mm_hhstarvin, mm_hhmassavol) VALUES ('PROVA', 'B', 2026, 'A', 1, 1, 1, 100, 'N', 0), ('PROVA', 'B', 2026, 'A', 2, 1, 1, 40, 'N', 0), ('PROVA', 'B', 2026, 'A', 2, 2, 1, 15, 'N', 0), ('PROVA', 'B', 2026, 'A', 2, 3, 1, 99, 'N', 0)",
