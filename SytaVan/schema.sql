@@ -2826,6 +2826,8 @@ CREATE TABLE movhhpromo (
     mpr_punti decimal(19,4),
     PRIMARY KEY (codditt, mpr_conto, mpr_riga)
 );
+-- 020: the steps of a document type (TABHHTPBF) are read by the type's code.
+ALTER TABLE tabhhtpbf ADD COLUMN tbf_codtpbf smallint;
 -- 064 (FRMMGANLO): the company's lot option (ac_lotti2 'S': new lot numbering).
 CREATE TABLE anaditac (
     codditt varchar(12),

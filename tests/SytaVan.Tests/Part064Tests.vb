@@ -21,7 +21,13 @@ Public Class Part064Tests
         frm.Show()
         Assert.Equal(2, frm.dsAnlo.Tables("ANALOTTI").Rows.Count)
         Assert.Contains("Rosso di collina", frm.lbDescrizioneArticolo.Text)
-        frm.dsAnlo.Tables("ANALOTTI").Rows(1)!alo_descr = "Riserva 2026"
+        ' the columns the form wants filled: alphanumeric id, expiry, first load date
+        With frm.dsAnlo.Tables("ANALOTTI").Rows(1)
+            !alo_descr = "Riserva 2026"
+            !alo_codalf = "R26"
+            !alo_dtscad = #10/2/2028#
+            !alo_dtcarbus = #10/2/2026#
+        End With
         oApp.Risposte.Enqueue(DialogResult.Yes)
         Assert.True(frm.Salva())
         Assert.Equal("Riserva 2026", oCld.OpenRecordset("SELECT alo_descr FROM analotti WHERE alo_lotto = 2").Rows(0)(0))

@@ -23,6 +23,7 @@ namespace SytaVanCS.Tests
             oCld.Init(oApp);
             foreach (var s in new[] {
                 "INSERT INTO tabhhtd (codditt, tb_codhhtd, tb_deshhtd) VALUES ('PROVA', 5, 'DDT nazionale')",
+                "INSERT INTO tabhhcn (codditt, tb_codhhcn, tb_deshhcn, tb_pezzi) VALUES ('PROVA', 1, 'Cartone da 6', 6)",
                 "INSERT INTO anagra (codditt, an_conto, an_descr1) VALUES ('PROVA', 1001, 'Enoteca Rossi'), ('PROVA', 1002, 'Bar Verdi')",
                 "INSERT INTO artico (codditt, ar_codart, ar_descr, ar_famprod) VALUES ('PROVA', 'VINO1', 'Rosso', 'VIN'), ('PROVA', 'CONF1', 'Confezione regalo', 'CNF')",
                 "INSERT INTO testord (codditt, td_tipork, td_anno, td_serie, td_numord, td_conto, td_codhhtd, td_hhprogdis, td_hhseqdis, td_hhannodis, td_hhaggcontrop) VALUES " +
