@@ -92,4 +92,35 @@ Public Class Part020Tests
         Assert.Equal("1 Pasqua", String.Join("|", oCld.OpenRecordset("SELECT mpr_riga, mpr_descr FROM movhhpromo WHERE mpr_conto = 1001").Select().Select(Function(r) r(0).ToString & " " & r(1).ToString)))
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM movhhpromo WHERE mpr_conto = 1002").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub EadCheckWantsTheExcisePlatformAndGivesADraftNumber()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim strDir As String = IO.Path.GetDirectoryName(New Uri(GetType(CLFVEBOLL).Assembly.CodeBase).LocalPath)
+        Assert.True(IO.File.Exists(IO.Path.Combine(strDir, "AcciseAuto.exe")), strDir)
+        oCld.Execute("INSERT INTO regprop (rp_codditt, rp_liv1, rp_liv2, rp_liv3, rp_nomprop, rp_valprop) VALUES ('PROVA', 'BSVEBOLL', 'Opzioni', '.', 'PDB_CartellaProgrammaAccise', '" & IO.Path.GetTempPath() & "')")
+        oCld.Execute("INSERT INTO anagra (codditt, an_conto, an_descr1, an_hhtipodestinazione, an_hhaccisa) VALUES ('PROVA', 1001, 'Enoteca Rossi', 1, 'IT00ABC00001A')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_hhstampadaa, ar_hhcpa, ar_codnomc, ar_pesolor, ar_hhlitri, ar_hhgradalc) VALUES ('PROVA', 'VINO1', 'Rosso', 'S', '22042', '22042138', 1.3, 0.75, 12.5)")
+        Dim lMsg As New List(Of String)
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim oCle As CLFVEBOLL = Documento(oApp, lMsg)
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, " ", 1))
+        With oCle.dttET.Rows(0)
+            !et_conto = 1001
+            !xx_hhtrasportodenominazione = "Trasporti Bianchi"
+            !xx_hhtrasportoindirizzo = "Via Roma"
+            !xx_hhtrasportocitta = "Asti"
+            !xx_hhtrasportocap = "14100"
+            !xx_hhtrasportotarga = "AB123CD"
+        End With
+        oCle.dttEC.Rows.Add(oCle.dttEC.NewRow)
+        oCle.dttEC.Rows(0)!ec_codart = "VINO1"
+        ' the excise program is not in the folder the option names: no draft number
+        Assert.False(oCle.VerificaDatiEAD())
+        Assert.Equal({"Programma AcciseAuto.EXE non trovato (PDB_CartellaProgrammaAccise). Non è possibile generare il documento EAD."}, lMsg.ToArray())
+        oCld.Execute("UPDATE regprop SET rp_valprop = '" & strDir & "' WHERE rp_nomprop = 'PDB_CartellaProgrammaAccise'")
+        oCle.LeggiRegistro()
+        Assert.True(oCle.VerificaDatiEAD(), String.Join("|", lMsg))
+        Assert.Equal("1/2026", oCle.dttET.Rows(0)!et_hhdaa)
+    End Sub
 End Class
