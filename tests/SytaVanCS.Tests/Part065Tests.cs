@@ -19,18 +19,17 @@ namespace SytaVanCS.Tests
             oCld.Init(oApp);
             oCld.Execute("INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_codiceua, tb_luogospedlocalita, tb_tipoimballaggio) VALUES ('PROVA', 1, 'IT00ABC12345', 'Vasto', 'BO')");
             HostLoader.CaricaAssembly();
-            Func<string, DialogResult, FRM15DIBE> Cambia = (strLocalita, risposta) =>
+            Action<string, DialogResult> Cambia = (strLocalita, risposta) =>
             {
                 var frm = Assert.IsType<FRM15DIBE>(HostStart.ApriForm(new CLE__MENU(oApp), "FRM15DIBE"));
                 frm.Show();
+                Assert.Equal(new[] { "IT00ABC12345", "BO" }, new[] { frm.edTb_CodiceUA.Text, frm.cbTb_TipoImballaggio.Text });
                 frm.edTb_LuogoSpedLocalita.Text = strLocalita;
                 frm.edMatricolaBusiness.Text = "123";           // no column: unbound
                 oApp.Risposte.Enqueue(risposta);
                 frm.Close();
-                return frm;
             };
-            var frmNo = Cambia("Ortona", DialogResult.No);
-            Assert.Equal(new[] { "IT00ABC12345", "BO" }, new[] { frmNo.edTb_CodiceUA.Text, frmNo.cbTb_TipoImballaggio.Text });
+            Cambia("Ortona", DialogResult.No);
             Assert.Equal("Vasto", oCld.OpenRecordset("SELECT tb_luogospedlocalita FROM tabhhdibe").Rows[0][0]);
             Cambia("Ortona", DialogResult.Yes);
             Assert.Equal("Ortona|IT00ABC12345|BO", oCld.OpenRecordset("SELECT tb_luogospedlocalita || '|' || tb_codiceua || '|' || tb_tipoimballaggio FROM tabhhdibe").Rows[0][0]);
