@@ -6,6 +6,8 @@
 Public Class CLE15FASO
 	Inherits CLE__BASE
 	Public oCldTabe As CLD15FASO
+	' The invoices read for printing (LeggeFatture); the grid's rows stay in MyBase.dsShared, which Salva and Ripristina use.
+	Public Shadows dsShared As DataSet
 
 	Public Overrides Function Init(ByRef App As CLE__APP, ByRef oScriptEngine As INT__SCRIPT, ByRef oCleLbmenu As Object, ByVal strTabella As String, ByVal bFiller1 As Boolean, ByVal strFiller1 As String, ByVal strFiller2 As String) As Boolean
 		If strNomeDal = "BD__BASE" Then strNomeDal = "BD15FASO"

@@ -119,10 +119,16 @@ Public Class Part057Tests
         frm.tlbStampa.PerformClick()                             ' the focused member's invoices
         Assert.Contains("FATTURA001.RPT (BS15ELFA/Reports1)", IO.File.ReadAllText(strLog))
         Assert.Contains("{hhTestataFatture.ft_codana}=102", IO.File.ReadAllText(strLog))
+        CType(frm.dcTabe.Current, DataRowView)!ft_assegno = "ASS-102"    ' after a print the grid's rows are still saved
+        frm.tlbSalva.PerformClick()
+        Assert.Equal("ASS-102", oCld.OpenRecordset("SELECT ft_assegno FROM hhtestatafatture WHERE ft_codana = 102").Rows(0)(0))
         frm.cbAcconto.SelectedIndex = 4                          ' balance: one invoice of total 0
         Assert.Equal(1, frm.dcTabe.Count)
         frm.tlbStampa.PerformClick()
         Assert.Contains("FATTURANEGATIVA.RPT", IO.File.ReadAllText(strLog))
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbCancella.PerformClick()                           ' and deleted
+        Assert.Equal(0, oCld.OpenRecordset("SELECT * FROM hhtestatafatture WHERE ft_acconto = 'S'").Rows.Count)
         frm.tlbStampaVideo2.PerformClick()                       ' the summary, on screen
         Assert.Contains("BSVIRIFA.RPT (BS15FASO/Reports1) ditta PROVA titolo ""Riepilogo fatture"" destinazione video", IO.File.ReadAllText(strLog))
         frm.Close()
