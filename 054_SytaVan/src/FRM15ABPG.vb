@@ -14,7 +14,7 @@ Partial Public Class FRM15ABPG
     Private ModuliPtn_P As Integer = 0
     Private ModuliPtnExt_P As Integer = 0
 
-    Public oCleTabe As SytaVan.CLE15ABPG
+    Public oCleTabe As SytaVan.CLE15ELPR
     Public oCallParams As CLE__CLDP
     Public dsTabe As DataSet
     Public dcTabe As New BindingSource
@@ -89,11 +89,11 @@ Partial Public Class FRM15ABPG
 
         oObSnd = Nothing
         ' The entity is built by name; on failure the error is shown and Init returns False.
-        If NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15ABPG", "BE15ABPG", oObSnd, strErrore, False, "", "") = False Then
+        If NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15ELPR", "BE15ELPR", oObSnd, strErrore, False, "", "") = False Then
             oApp.MsgBoxErr(oApp.Tr(Me, 127791222114375000, "ERRORE in fase di creazione Entity:" & vbCrLf & "|" & strErrore & "|"))
             Return False
         End If
-        oCleTabe = CType(oObSnd, CLE15ABPG)
+        oCleTabe = CType(oObSnd, CLE15ELPR)
         ' The handler is attached before Init, so any event Init raises is handled.
         AddHandler oCleTabe.RemoteEvent, AddressOf GestisciEventiEntity
         ' This table name must match the one bound in Load.

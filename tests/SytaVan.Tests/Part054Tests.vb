@@ -1,7 +1,7 @@
 Imports SytaVan
 Imports Xunit
 
-''' <summary>054: grape prices by sugar degree, FRM15ABPG over the entity CLE15ABPG (written for it).</summary>
+''' <summary>054: grape prices by sugar degree, FRM15ABPG over the entity CLE15ELPR (028, tested in Part004Tests).</summary>
 Public Class Part054Tests
     Private Function Dati() As CLD__BASE
         Dim oCld As CLD__BASE = NuovoDb()
@@ -33,8 +33,14 @@ Public Class Part054Tests
             Assert.Equal({"2026", "1", "O"}, {CStr(nr!gp_anno), CStr(nr!gp_acconto), CStr(nr!gp_qualita)})
             frm.tlbSalva_ItemClick(Nothing, Nothing)
             Assert.Contains("ERR: Il campo Codice articolo deve essere compilato.", oMenu.App.Messaggi)
-            nr!gp_codart = "UVADOLC" : nr!gp_da = 22.01D : nr!gp_a = 24 : nr!gp_prezzo = 0.58D
+            nr!gp_codart = "uvadolc" : nr!gp_da = 22.01D : nr!gp_a = 24 : nr!gp_prezzo = 0.58D     ' upper-cased
             frm.tlbSalva_ItemClick(Nothing, Nothing)
+            ' a second band with the same year, article, advance, quality and start is refused
+            frm.tlbNuovo_ItemClick(Nothing, Nothing)
+            nr = CType(frm.dcTabe.Current, DataRowView)
+            nr!gp_codart = "UVABARB" : nr!gp_da = 18 : nr!gp_a = 19 : nr!gp_prezzo = 0.6D
+            frm.tlbSalva_ItemClick(Nothing, Nothing)
+            Assert.Contains("INFO: Record già presente con queste caratteristiche", oMenu.App.Messaggi)
             ' an unknown article in the filter: message, field cleared
             frm.edCodart.Text = "NESSUNO"
             frm.edCodart_Validating(frm.edCodart, New System.ComponentModel.CancelEventArgs)
@@ -44,33 +50,5 @@ Public Class Part054Tests
         Assert.Equal(0.55D, CDec(oCld.OpenRecordset("SELECT gp_prezzo FROM hhprzgrado WHERE gp_anno = 2026 AND gp_da = 20.01").Rows(0)(0)))
         Assert.Equal("Uva Dolcetto", oCld.OpenRecordset("SELECT gp_descr FROM hhprzgrado WHERE gp_da = 22.01 AND gp_acconto = '1'").Rows(0)(0))
         Assert.Equal(5, oCld.OpenRecordset("SELECT * FROM hhprzgrado").Rows.Count)
-    End Sub
-
-    <Fact>
-    Public Sub ArticleOfAPriceRowCheckedAndDescribed()
-        Dati()
-        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
-        Dim o As Object = Nothing, strErr As String = ""
-        Assert.True(NTSIstanziaDll("", "", "BN15ABPG", "BE15ABPG", o, strErr), strErr)
-        Dim oCle As CLE15ABPG = CType(o, CLE15ABPG)
-        Dim lMsg As New List(Of String)
-        AddHandler oCle.RemoteEvent, Sub(s As Object, ByRef e As NTSEventArgs) lMsg.Add(e.Message)
-        Assert.True(oCle.Init(oApp, Nothing, Nothing, "HHPRZGRADO", False, "", ""))
-        Dim ds As DataSet = Nothing
-        Assert.True(oCle.Apri("PROVA", ds))
-        Dim r As DataRow = ds.Tables("HHPRZGRADO").NewRow()
-        Assert.Equal("PROVA", r!codditt)
-        r!gp_anno = 2026 : r!gp_acconto = "S" : r!gp_qualita = "B" : r!gp_da = 17 : r!gp_a = 19 : r!gp_prezzo = 0.38D
-        ds.Tables("HHPRZGRADO").Rows.Add(r)
-        r!gp_codart = "NESSUNO"
-        Assert.Equal("", r!gp_codart)        ' refused: the row keeps its article
-        Assert.Contains("Codice articolo NESSUNO non corretto", lMsg)
-        r!gp_codart = "UVADOLC"
-        Assert.Equal("Uva Dolcetto", r!gp_descr)
-        Assert.True(oCle.RecordIsChanged())
-        Assert.True(oCle.Salva(False))
-        ds.Tables("HHPRZGRADO").Rows(0).Delete()
-        Assert.True(oCle.Salva(True))
-        Assert.Equal(4, oCle.ocldBase.OpenRecordset("SELECT * FROM hhprzgrado").Rows.Count)
     End Sub
 End Class
