@@ -132,8 +132,8 @@ Public Class CLD15DUAR
     End Function
 
     ''' <summary>
-    ''' Copies grape variety nVecchio to nNuovo with the descriptions given (the old ones where
-    ''' empty). Nothing is written when nNuovo exists already.
+    ''' Copies grape variety nVecchio to nNuovo, each warehouse's row without running totals, with
+    ''' the descriptions given (the old ones where empty). Nothing is written when nNuovo exists already.
     ''' </summary>
     Public Overridable Function RecordDuplicaVitigno(ByVal strDitta As String, ByVal nVecchio As Short, ByVal nNuovo As Short,
                                                      ByVal strDescr1 As String, ByVal strDescr2 As String) As Boolean
@@ -142,23 +142,28 @@ Public Class CLD15DUAR
             cn = ApriDB()
             If Leggi(cn, Nothing, "SELECT tb_codhhvi FROM tabhhvi WHERE codditt = @p0 AND tb_codhhvi = @p1", strDitta, nNuovo).Rows.Count > 0 Then Return True
             Dim dtt As DataTable = Leggi(cn, Nothing, "SELECT * FROM tabhhvi WHERE codditt = @p0 AND tb_codhhvi = @p1", strDitta, nVecchio)
-            Dim valori As New List(Of Object)
-            Dim lCol As New List(Of String)
-            For Each c As DataColumn In dtt.Columns
-                lCol.Add(c.ColumnName)
-                Select Case c.ColumnName.ToLower
-                    Case "codditt" : valori.Add(strDitta)
-                    Case "tb_codhhvi" : valori.Add(nNuovo)
-                    Case "tb_deshhvi" : valori.Add(If(strDescr1 <> "" OrElse dtt.Rows.Count = 0, strDescr1, dtt.Rows(0)(c)))
-                    Case "tb_descr2" : valori.Add(If(strDescr2 <> "" OrElse dtt.Rows.Count = 0, strDescr2, dtt.Rows(0)(c)))
-                    Case Else : valori.Add(If(dtt.Rows.Count = 0, DBNull.Value, dtt.Rows(0)(c)))
-                End Select
+            If dtt.Rows.Count = 0 Then dtt.Rows.Add(dtt.NewRow())
+            ' One row per warehouse; the new variety has no movements, so no running totals.
+            For Each dtr As DataRow In dtt.Rows
+                Dim valori As New List(Of Object)
+                Dim lCol As New List(Of String)
+                For Each c As DataColumn In dtt.Columns
+                    lCol.Add(c.ColumnName)
+                    Select Case c.ColumnName.ToLower
+                        Case "codditt" : valori.Add(strDitta)
+                        Case "tb_codhhvi" : valori.Add(nNuovo)
+                        Case "tb_deshhvi" : valori.Add(If(strDescr1 <> "", strDescr1, dtr(c)))
+                        Case "tb_descr2" : valori.Add(If(strDescr2 <> "", strDescr2, dtr(c)))
+                        Case "tb_carper", "tb_carprog", "tb_scarper", "tb_scarprog" : valori.Add(0)
+                        Case Else : valori.Add(dtr(c))
+                    End Select
+                Next
+                Dim lPar As New List(Of String)
+                For i As Integer = 0 To valori.Count - 1
+                    lPar.Add("@p" & i)
+                Next
+                Scrivi(cn, Nothing, "INSERT INTO tabhhvi (" & String.Join(", ", lCol.ToArray()) & ") VALUES (" & String.Join(", ", lPar.ToArray()) & ")", valori.ToArray())
             Next
-            Dim lPar As New List(Of String)
-            For i As Integer = 0 To valori.Count - 1
-                lPar.Add("@p" & i)
-            Next
-            Scrivi(cn, Nothing, "INSERT INTO tabhhvi (" & String.Join(", ", lCol.ToArray()) & ") VALUES (" & String.Join(", ", lPar.ToArray()) & ")", valori.ToArray())
             Return True
         Catch ex As Exception
             Throw New SOLNONEXException(CLN__STD.GestError(ex, Me, "", oApp.InfoError))

@@ -15,6 +15,8 @@ Public Class Part055Tests
     Public Sub FormDuplicatesArticleVarietyAndBillOfMaterials()
         Dim oCld As CLD__BASE = NuovoDb()
         Articoli(oCld)
+        ' the variety is held for two warehouses, with movements
+        oCld.Execute("INSERT INTO tabhhvi (codditt, tb_codhhvi, tb_codmaga, tb_deshhvi) VALUES ('PROVA', 1, 2, 'Sangiovese'); UPDATE tabhhvi SET tb_carper = 80, tb_carprog = 1200, tb_scarper = 20, tb_scarprog = 300")
         Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
         Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15DUAR")
         CType(frm, Form).Show()
@@ -38,6 +40,7 @@ Public Class Part055Tests
         Assert.Equal("Vino rosso 0,75 bis|DB-VINO75B|2|PZ", String.Join("|", dttArt.Rows(0).ItemArray.Skip(1)))
         Assert.Equal("VINOSFB", dttArt.Rows(1)!ar_codart)
         Assert.Equal("Sangiovese bis|Rosso", String.Join("|", oCld.OpenRecordset("SELECT tb_deshhvi, tb_descr2 FROM tabhhvi WHERE tb_codhhvi = 2").Rows(0).ItemArray))
+        Assert.Equal("0 0|2 0", String.Join("|", oCld.OpenRecordset("SELECT tb_codmaga || ' ' || CAST(tb_carper + tb_carprog + tb_scarper + tb_scarprog AS INT) FROM tabhhvi WHERE tb_codhhvi = 2 ORDER BY tb_codmaga").Select().Select(Function(r) CStr(r(0)))))
         Assert.Equal("BOTT75|VINOSFB", String.Join("|", oCld.OpenRecordset("SELECT md_codfigli FROM movdis WHERE md_coddb = 'DB-VINO75B' ORDER BY md_codfigli").Select().Select(Function(r) CStr(r(0)))))
         CType(frm, Form).Close()
     End Sub
