@@ -262,7 +262,7 @@ Public Class CLE15RDAA
         ' DtInizTMP here is the window end that ended the loop.
         oCld.AggiornaProgressivi(strDittaCorrente, DtInizTMP, UltimoProgressivo, NumDaa)
       End If
-      CreazioneMovimenti = bRigaScritta
+      Ris = bRigaScritta
     Catch Exce As Exception
       If GestErrorCallThrow() Then Throw New SOLNONEXException(GestError(Exce, Me, "", oApp.InfoError, "", False))
       ThrowRemoteEvent(New SOLNONEXEventArgs("", GestError(Exce, Me, "", oApp.InfoError, "", False)))

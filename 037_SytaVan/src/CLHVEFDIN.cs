@@ -77,7 +77,7 @@ namespace SytaVan
 				{
 					// The company code is read from the first TESTMAG row, so the dataset must
 					// hold the invoice header in row 0.
-					if (Conversions.ToBoolean(GetSettingBusDitt(CLN__STD.CStrSQL(ds.Tables["TESTMAG"].Rows[0]["codditt"]), "BSVEBOLL", "Opzioni", ".", "PDB_AttivaVuoti", "0", " ", "0")))
+					if (Conversions.ToBoolean(GetSettingBusDitt(ds.Tables["TESTMAG"].Rows[0]["codditt"].ToString(), "BSVEBOLL", "Opzioni", ".", "PDB_AttivaVuoti", "0", " ", "0")))
 					{
 						string strSQL = "";
 						DataRow rTest = ds.Tables["TESTMAG"].Rows[0];

@@ -24,8 +24,8 @@ Public Class CLD15RACC
         Try
             ' Sums cu_netto per account for the given year and joins the account's master data, so
             ' each account yields one row.
-            strSQL = "INSERT INTO TTHHST33 (instid, tt_conto, tt_descr1, tt_descr2, tt_citta, tt_codfis, tt_pariva, tt_netto) "
-            strSQL = strSQL & "SELECT " & Instid & ", cu_conto, an_descr1, an_descr2, an_citta, an_codfis, an_pariva, SUM(cu_netto) "
+            strSQL = "INSERT INTO TTHHST33 (codditt, instid, tt_conto, tt_descr1, tt_descr2, tt_citta, tt_codfis, tt_pariva, tt_netto) "
+            strSQL = strSQL & "SELECT " & CStrSQL(strDitta) & ", " & Instid & ", cu_conto, an_descr1, an_descr2, an_citta, an_codfis, an_pariva, SUM(cu_netto) "
             strSQL = strSQL & "FROM movhhconf, anagra "
             strSQL = strSQL & "WHERE movhhconf.codditt = " & CStrSQL(strDitta) & " AND anagra.codditt = " & CStrSQL(strDitta) & " AND cu_conto = an_conto AND cu_anno = " & Anno
             strSQL = strSQL & " GROUP BY cu_conto, an_descr1, an_descr2, an_citta, an_codfis, an_pariva;"

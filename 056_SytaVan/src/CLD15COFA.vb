@@ -914,6 +914,7 @@ Public Class CLD15COFA
                     End If
 
                 Next
+                ChiudiTrans()
 
             End If
 

@@ -215,8 +215,8 @@ Public Class CLD15TELE
 
     End Function
     ''' <summary>
-    ''' Selects the same movements the generator would read, then updates each by document key and
-    ''' row. Tipobf 0 means the datini to datfin range. Any other value means only the day datini
+    ''' Selects the movements already sent (the generator's filters, flag 'S'), then resets each by
+    ''' its own keys. Tipobf 0 means the datini to datfin range. Any other value means only the day datini
     ''' together with that document type. Magazzino 0 means all warehouses.
     ''' </summary>
     Public Overridable Sub SbloccaMovimenti(Magazzino As Integer, Tipobf As Integer, datini As String, datfin As String)
@@ -229,7 +229,7 @@ Public Class CLD15TELE
                         + "case when tm_tipork='U' then 'T' else tm_tipork end as tm_tipork, tm_anno, tm_conto, tm_datdoc, tm_numdoc, tm_tipobf, " _
                             + "tb_hhcodope, tm_numpar, tm_datpar, tm_serie, mm_lotto, " _
                             + "case when tm_tipork='T' then mm_riga+1000 else mm_riga end as mm_riga, mm_codart, mm_ump, mm_descr, " _
-                            + "mm_quant, tb_esist, km_causale As mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, artico.* " _
+                            + "mm_quant, tb_esist, km_causale As mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, km_tipork, km_riga, artico.* " _
                             + " FROM  movmag INNER JOIN " _
                             + " keymag On movmag.mm_numdoc = keymag.km_numdoc And movmag.mm_anno = keymag.km_anno And movmag.mm_serie = keymag.km_serie And movmag.mm_tipork = keymag.km_tipork And " _
                             + " movmag.mm_riga = keymag.km_riga And movmag.codditt = keymag.codditt INNER JOIN " _
@@ -239,14 +239,14 @@ Public Class CLD15TELE
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf On testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                             + " and testmag.codditt = tabtpbf.codditt " _
-                        + " where mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) _
+                        + " where mm_quant<>0 And mm_hhfltelematico='S' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) _
                         + " order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 Else
                     sSQL = "Select tb_destpbf,tm_codhhod,tm_note, " _
                             + "case when tm_tipork='U' then 'T' else tm_tipork end as tm_tipork, tm_anno, tm_conto, tm_datdoc, tm_numdoc, tm_tipobf, " _
                             + "tb_hhcodope, tm_numpar, tm_datpar, tm_serie, mm_lotto, " _
                             + "case when tm_tipork='T' then mm_riga+1000 else mm_riga end as mm_riga, mm_codart, mm_ump, mm_descr, " _
-                            + "mm_quant, tb_esist, km_causale As mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, artico.* " _
+                            + "mm_quant, tb_esist, km_causale As mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, km_tipork, km_riga, artico.* " _
                             + " FROM  movmag INNER JOIN " _
                             + " keymag On movmag.mm_numdoc = keymag.km_numdoc And movmag.mm_anno = keymag.km_anno And movmag.mm_serie = keymag.km_serie And movmag.mm_tipork = keymag.km_tipork And " _
                             + " movmag.mm_riga = keymag.km_riga And movmag.codditt = keymag.codditt INNER JOIN " _
@@ -256,14 +256,14 @@ Public Class CLD15TELE
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf On testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                             + " and testmag.codditt = tabtpbf.codditt " _
-                        + " where km_magaz=" & Magazzino & " and mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) _
+                        + " where km_magaz=" & Magazzino & " and mm_quant<>0 And mm_hhfltelematico='S' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) _
                         + " order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 End If
             Else
                 If Magazzino = 0 Then
                     sSQL = "Select tb_destpbf, case when tm_tipork='U' then 'T' else tm_tipork end as tm_tipork, tm_codhhod,tm_anno, tm_note, tm_conto, tm_datdoc, tm_numdoc, tm_tipobf, tb_hhcodope, " _
                             + "tm_numpar, tm_datpar, tm_serie,case when tm_tipork='T' then mm_riga+1000 else mm_riga end as mm_riga, " _
-                            + " mm_lotto, mm_codart, mm_descr, mm_quant, mm_ump, tb_esist, km_causale as mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, artico.* " _
+                            + " mm_lotto, mm_codart, mm_descr, mm_quant, mm_ump, tb_esist, km_causale as mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, km_tipork, km_riga, artico.* " _
                             + " FROM  movmag INNER JOIN " _
                             + " keymag ON movmag.mm_numdoc = keymag.km_numdoc AND movmag.mm_anno = keymag.km_anno AND movmag.mm_serie = keymag.km_serie AND movmag.mm_tipork = keymag.km_tipork AND " _
                             + " movmag.mm_riga = keymag.km_riga AND movmag.codditt = keymag.codditt INNER JOIN " _
@@ -273,12 +273,12 @@ Public Class CLD15TELE
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf ON testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                             + " and testmag.codditt = tabtpbf.codditt" _
-                        + " where mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
+                        + " where mm_quant<>0 and mm_hhfltelematico='S' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
                         + "order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 Else
                     sSQL = "Select tb_destpbf, case when tm_tipork='U' then 'T' else tm_tipork end as tm_tipork, tm_codhhod,tm_anno, tm_note, tm_conto, tm_datdoc, tm_numdoc, tm_tipobf, tb_hhcodope, " _
                            + "tm_numpar, tm_datpar, tm_serie,case when tm_tipork='T' then mm_riga+1000 else mm_riga end as mm_riga, " _
-                           + " mm_lotto, mm_codart, mm_descr, mm_quant, mm_ump, tb_esist, km_causale as mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, artico.* " _
+                           + " mm_lotto, mm_codart, mm_descr, mm_quant, mm_ump, tb_esist, km_causale as mm_causale, mm_lotto, mm_note, mm_hhvasca, mm_hhfltelematico, km_tipork, km_riga, artico.* " _
                            + " FROM  movmag INNER JOIN " _
                            + " keymag ON movmag.mm_numdoc = keymag.km_numdoc AND movmag.mm_anno = keymag.km_anno AND movmag.mm_serie = keymag.km_serie AND movmag.mm_tipork = keymag.km_tipork AND " _
                            + " movmag.mm_riga = keymag.km_riga AND movmag.codditt = keymag.codditt INNER JOIN " _
@@ -288,7 +288,7 @@ Public Class CLD15TELE
                            + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                            + " tabtpbf ON testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                            + " and testmag.codditt = tabtpbf.codditt" _
-                       + " where  km_magaz=" & Magazzino & " and mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
+                       + " where  km_magaz=" & Magazzino & " and mm_quant<>0 and mm_hhfltelematico='S' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
                        + "order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 End If
             End If
@@ -297,10 +297,9 @@ Public Class CLD15TELE
             dtDatiMovMag = OpenRecordset(sSQL)
             If Not dtDatiMovMag Is Nothing Then
                 For Each r As DataRow In dtDatiMovMag.Rows
-                    ' The key values come from the select list, where type U is already reported
-                    ' as T and T rows carry mm_riga plus 1000.
+                    ' The line's own keys: km_tipork and km_riga as stored, the company from artico.*.
                     sSQL = "Update movmag set mm_hhfltelematico='N' " _
-                        + " where mm_tipork=" + CLN__STD.CStrSQL(r.Item("tm_tipork")) + " and mm_anno=" & CLN__STD.NTSCInt(r.Item("tm_anno")) & " and mm_serie=" + CLN__STD.CStrSQL(r.Item("tm_serie")) + " and mm_numdoc=" & CLN__STD.NTSCInt(r.Item("tm_numdoc")) & " and mm_riga=" & CLN__STD.NTSCInt(r.Item("mm_riga"))
+                        + " where codditt=" + CLN__STD.CStrSQL(r.Item("codditt")) + " and mm_tipork=" + CLN__STD.CStrSQL(r.Item("km_tipork")) + " and mm_anno=" & CLN__STD.NTSCInt(r.Item("tm_anno")) & " and mm_serie=" + CLN__STD.CStrSQL(r.Item("tm_serie")) + " and mm_numdoc=" & CLN__STD.NTSCInt(r.Item("tm_numdoc")) & " and mm_riga=" & CLN__STD.NTSCInt(r.Item("km_riga"))
                     Execute(sSQL)
                 Next
             End If

@@ -54,6 +54,7 @@ Public Class Part005Tests
         o.lIITT = 3
         o.CreazioneTabellaRiepilogo("", 2026, 0, 0, "")
         Assert.Equal(1000D, CDec(Valore(o, "SELECT tt_netto FROM tthhst33 WHERE instid = 3 AND tt_conto = 201")))
+        Assert.Equal(4D, CDec(Valore(o, "SELECT tt_supvitata FROM tthhst33 WHERE instid = 3 AND tt_conto = 201")))
         Dim strDes As String = "", strErr As String = ""
         Assert.True(o.edConto_Validated(201, strDes, strErr))
         Assert.Equal("Enoteca", strDes)

@@ -36,9 +36,9 @@ Public Class Part012Tests
     <Fact>
     Public Sub ShortPeriodAndMissingSettings()
         Dim o As CLE15RDAA = Entita(Of CLE15RDAA)("BE15RDAA", "TABSCON", strDati)
-        ' ten days or less: no window is read, nothing is saved
+        ' ten days or less: no window is read, nothing is saved, nothing to print
         o.LeggiProgressiviCauzione()
-        Assert.True(o.CreazioneMovimenti(#3/1/2026#, #3/11/2026#, True))
+        Assert.False(o.CreazioneMovimenti(#3/1/2026#, #3/11/2026#, True))
         Assert.Equal(0L, Valore(o, "SELECT COUNT(*) FROM tthhstdaa"))
         Assert.Equal(0L, Valore(o, "SELECT tb_progdaa FROM tabhhdibe"))
         Dim strDes As String = "", strErr As String = ""
@@ -71,11 +71,16 @@ Public Class Part012Tests
                 Assert.False(Ctl(frm, "edDataInizio").Enabled)
                 Ctl(frm, "edDataFine").Text = "05/04/2026"
                 frm.Stampa(0)
+                ' a trial run over days with no DAA writes nothing and asks for no report
+                Ctl(frm, "cbTipoStampa").SelectedIndex = 0
+                Ctl(frm, "edDataInizio").Text = "10/04/2026"
+                Ctl(frm, "edDataFine").Text = "30/04/2026"
+                frm.Stampa(0)
             End Using
             Assert.Equal("96", Valore(oCld, "SELECT tb_numdaa FROM tabhhdibe"))
             ' the report is recorded (not rendered); its work rows are released after it
             Dim strLog As String = File.ReadAllText(oMenu.ReportLogFile).Substring(CInt(nLog))
-            Assert.Contains("report BS15RDAA.RPT", strLog)
+            Assert.Equal(1, Text.RegularExpressions.Regex.Matches(strLog, "report BS15RDAA\.RPT").Count)
             Assert.Contains("formula PROVADEF = 'S'", strLog)
             Assert.Equal(0L, Valore(oCld, "SELECT COUNT(*) FROM tthhstdaa"))
         Finally

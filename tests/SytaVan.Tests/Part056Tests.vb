@@ -50,6 +50,17 @@ Public Class Part056Tests
     End Sub
 
     <Fact>
+    Public Sub SelfInvoicePostingIsKept()
+        oCld.Execute("INSERT INTO tabcauc (codditt, tb_codcauc, tb_descauc, tb_tipreg, tb_contiva) VALUES ('PROVA', 61, 'Autofattura socio', 'A', 3002)")
+        oCld.Execute("INSERT INTO hhtestatafatture (ID, codditt, ft_anno, ft_acconto, ft_tipo, ft_numdoc, ft_serie, ft_datdoc, ft_datreg, ft_codana, ft_imponibile, ft_imponibile_totale, ft_iva, ft_totale, ft_codiva, ft_aliquota) VALUES " &
+                     "(2, 'PROVA', 2026, '1', 'A', 6, ' ', '2026-12-01 00:00:00', '2099-12-31 00:00:00', 102, 500, 500, 50, 550, 10, 10)")
+        Assert.True(oCofa.Elabora("PROVA", 2026, 61, 60, 4001, "1", True, False, New Date(2026, 12, 31)), String.Join("|", CLE__APP.AppCorrente.Messaggi))
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT pn_conto FROM prinot ORDER BY pn_riga")
+        Assert.Equal({102, 4001, 3002}, dtt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r!pn_conto)).ToArray())
+        Assert.Equal(New Date(2026, 12, 31), CDate(oCld.OpenRecordset("SELECT ft_datreg FROM hhtestatafatture WHERE ID = 2").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub ElectronicInvoiceStopsAtTheBusinessFileDatabase()
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "sytavan-fe-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(strDir)

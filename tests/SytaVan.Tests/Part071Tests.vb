@@ -102,12 +102,20 @@ Public Class Part071Tests
     End Sub
 
     <Fact>
-    Public Sub SbloccaMovimentiLasciaIMovimentiDaInviare()
+    Public Sub SbloccaMovimentiRiapreLeRigheInviateDellaDitta()
+        ' lines already sent: document 7, a transfer T 8 and its load U 8; another company's line with document 7's keys
+        oCld.Execute("UPDATE movmag SET mm_hhfltelematico = 'S'")
+        For Each t As String In {"T", "U"}
+            oCld.Execute("INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_conto, tm_datdoc, tm_tipobf, tm_numpar, tm_hhcommittente, tm_codhhod, tm_note) VALUES ('PROVA', '" & t & "', 2026, ' ', 8, 1001, '2026-12-11 00:00:00', 1, 0, 'N', ' ', '')")
+            oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_lotto, mm_hhvasca, mm_hhfltelematico, mm_note, mm_hhrifrigatpbf) VALUES ('PROVA', '" & t & "', 2026, ' ', 8, 1, 'VINO1', 'x', 'L', 10, 0, 3, 'S', '', 0)")
+            oCld.Execute("INSERT INTO keymag (codditt, km_tipork, km_anno, km_serie, km_numdoc, km_riga, km_causale, km_magaz, km_codart) VALUES ('PROVA', '" & t & "', 2026, ' ', 8, 1, '1', 1, 'VINO1')")
+        Next
+        oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_quant, mm_hhfltelematico) VALUES ('ALTRA', 'M', 2026, ' ', 7, 1, 'VINO1', 5, 'S')")
         Dim oTele As Object = Tele()
-        oTele.SbloccaMovimenti(1, 0, "01/12/2026", "31/12/2026")
-        Assert.Equal(3L, CLng(Righe("SELECT COUNT(*) FROM movmag WHERE mm_hhfltelematico = 'N'")(0)(0)))
         ' a date that is no date reaches the SQL as 01/01/1900: nothing selected, nothing changed
         oTele.SbloccaMovimenti(0, 1, "", "")
-        Assert.Equal(3L, CLng(Righe("SELECT COUNT(*) FROM movmag WHERE mm_hhfltelematico = 'N'")(0)(0)))
+        Assert.Equal(6L, CLng(Righe("SELECT COUNT(*) FROM movmag WHERE mm_hhfltelematico = 'S'")(0)(0)))
+        oTele.SbloccaMovimenti(1, 0, "01/12/2026", "31/12/2026")
+        Assert.Equal({"ALTRA"}, Righe("SELECT codditt FROM movmag WHERE mm_hhfltelematico = 'S'").Cast(Of DataRow).Select(Function(x) CStr(x(0))).ToArray())
     End Sub
 End Class
