@@ -171,6 +171,10 @@ Public Class CLEMGDOCU
         Dim nAnno As Integer = CLN__STD.NTSCInt(dtrT!et_anno)
         Dim strSerie As String = CLN__STD.NTSCStr(dtrT!et_serie)
         Dim lNum As Integer = CLN__STD.NTSCInt(dtrT("et_" & strColNum))
+        If bNew AndAlso HostDati.LeggiDoc(strTabTesta, strPreTesta, strColNum, strDittaCorrente, strTipo, nAnno, strSerie, lNum).Rows.Count > 0 Then
+            ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 0, "Documento |" & lNum & "| già esistente")))
+            Return False
+        End If
         CancellaRighe(strDittaCorrente, strTipo, nAnno, strSerie, lNum)
         HostDati.Inserisci(strTabTesta, dtrT, "et_", strPreTesta)
         For Each dtr As DataRow In dttEC.Rows
@@ -191,6 +195,8 @@ Public Class CLEMGDOCU
             dtrC!tm_numdoc = lNum
             HostDati.Inserisci(strTabTestaC, dtrC, "tm_", "tm_")
         End If
+        ' a new document's number is the last one used of its numbering (TABNUMA), when past it
+        If bNew AndAlso lNum > ocldBase.LegNuma(strDittaCorrente, strTipo, strSerie, nAnno, False) Then ocldBase.AggNuma(strDittaCorrente, strTipo, strSerie, nAnno, lNum - 1, False, False, "")
         dsShared.AcceptChanges()
         bNew = False
         bHasChanges = False

@@ -66,6 +66,10 @@ Public Class HostStandardClassesTests
         ' a document without a number is refused by the check before saving
         Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 0))
         Assert.False(oCle.GeneraDocumento(False))
+        ' a new document on the number of a saved one is refused: the saved one stays
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 8))
+        Assert.False(oCle.GeneraDocumento(False))
+        Assert.Equal("S", oCld.OpenRecordset("SELECT tm_proforma FROM testmag WHERE tm_numdoc = 8").Rows(0)(0))
     End Sub
     <Fact>
     Public Sub ArticleCustomisationSavesItsLists()

@@ -91,6 +91,17 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
         Assert.Equal(5L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM testmag WHERE tm_serie = 'P' AND tm_numpar = 1").Rows(0)(0)))
         ' lots of the articles kept by lot (MOSTO01, VINO01)
         Assert.Equal({"MOSTO01|3", "VINO01|2"}, Valori("SELECT alo_codart, MAX(alo_lotto) FROM analotti GROUP BY alo_codart ORDER BY alo_codart"))
+        ' the saved documents advanced the numbering: a second run (centre 2) writes new documents
+        Assert.Equal({"101", "504"}, {frm.edNumdoc.Text, frm.edNumdocProduzione.Text})
+        frm.edCentro.Text = "2"
+        frm.cmdSeleziona.PerformClick()
+        frm.dsMoca.Tables("MOVHHCONF").Rows(0)!tt_selezionato = "S"
+        For Each o As Object In {DialogResult.Yes, "VASCA-3", "VASCA-4"}
+            oApp.Risposte.Enqueue(o)
+        Next
+        frm.tlbElabora.PerformClick()
+        Assert.Equal({"100|UVA01|1000", "101|UVA01|800", "102|UVA01|300"}, Valori("SELECT mm_numdoc, mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = ' ' ORDER BY mm_numdoc"))
+        Assert.Equal({"500|1800", "505|300"}, Valori("SELECT mm_numdoc, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = 'P' AND mm_codart = 'UVA01' ORDER BY mm_numdoc"))
         frm.Dispose()
     End Sub
 
