@@ -1,5 +1,5 @@
 ' Stand-in for the host's SQL Server: adapts the SQL Server forms that the project's SQL uses and
-' SQLite lacks (TOP n, ISNULL, GETDATE(), LEFT/RIGHT/LEN/YEAR/MONTH/DAY, DELETE without FROM,
+' SQLite lacks (TOP n, ISNULL, GETDATE(), CAST(x AS DECIMAL(p, s)), LEFT/RIGHT/LEN/YEAR/MONTH/DAY, DELETE without FROM,
 ' UPDATE ... FROM ... JOIN, IF [NOT] EXISTS (...) ... ELSE ..., batches of statements), and names
 ' what SQLite cannot run (stored procedures, DECLARE and @variables, FOR XML, other databases).
 Imports System.Text
@@ -148,6 +148,8 @@ Public NotInheritable Class HostSql
         s = AdattaTop(s)
         s = Rinomina(s, "\bISNULL\s*\(", "IFNULL(")
         s = Rinomina(s, "\bGETDATE\s*\(\s*\)", "datetime('now', 'localtime')")
+        ' CAST(x AS DECIMAL(p, s)) gives SQLite's integer for a whole x (a column of Int64): a real keeps decimals
+        s = Rinomina(s, "\bAS\s+DECIMAL\s*(\(\s*\d+\s*(,\s*\d+\s*)?\))?(?=\s*\))", "AS REAL")
         s = AdattaFunzione(s, "LEFT", "substr({0}, 1, {1})")
         s = AdattaFunzione(s, "RIGHT", "substr({0}, -({1}))")
         s = AdattaFunzione(s, "LEN", "length(rtrim({0}))")

@@ -52,13 +52,15 @@ namespace SytaVanCS.Tests
             Assert.Equal("Bar Centrale", ds.Tables["TESTMAG"].Rows[0]["an_descr1"]);
             DataRow r = ds.Tables["SALHHVUO"].Select("sv_codart = 'CASSA6'")[0];
             Assert.Equal(26m, Convert.ToDecimal(r["sv_saldo"]));
-            r["sv_reso"] = 5; r["sv_prezzo"] = 2.5m;
+            r["sv_reso"] = 5; r["sv_prezzo"] = 7.5m;
             Assert.True(oGvuo.Salva("PROVA", ds));
             Assert.True(oGvuo.Salva("PROVA", ds));   // saved twice: still one return row
             DataTable dt = oCld.OpenRecordset("SELECT mvv_tipo, mvv_quant, mvv_prezzo FROM movhhvuo WHERE mvv_codart = 'CASSA6'");
             Assert.Equal(1, dt.Rows.Count);
             Assert.Equal(5m, Convert.ToDecimal(dt.Rows[0]["mvv_quant"]));
-            dt = oCld.OpenRecordset("SELECT tm_hhvuoto1, tm_hhdesvuoto1, tm_hhresovuoto1, tm_hhvuoto2 FROM testmagc");
+            Assert.Equal(7.5m, Convert.ToDecimal(dt.Rows[0]["mvv_prezzo"]));   // CAST(0 As Decimal(27, 9)) keeps decimals
+            dt = oCld.OpenRecordset("SELECT tm_hhvuoto1, tm_hhdesvuoto1, tm_hhresovuoto1, tm_hhvuoto2, tm_hhprzvuoto1 FROM testmagc");
+            Assert.Equal(7.5m, Convert.ToDecimal(dt.Rows[0]["tm_hhprzvuoto1"]));
             Assert.Equal("CASSA6", dt.Rows[0]["tm_hhvuoto1"]);
             Assert.Equal("Cassa 6 bottiglie", dt.Rows[0]["tm_hhdesvuoto1"]);
             Assert.Equal(5m, Convert.ToDecimal(dt.Rows[0]["tm_hhresovuoto1"]));
