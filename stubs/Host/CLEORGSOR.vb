@@ -31,6 +31,15 @@ Public Class CLEORGSOR
         nPeveTipobf = CLN__STD.NTSCInt(ocldBase.GetSettingBusDitt(strDittaCorrente, "BSORGSOR", "Opzioni", ".", "PeveTipobf", "0", " ", "0"))
     End Sub
 
+    ''' <summary>The header (TESTA) also carries the description of the document code (xx_codhhtd).</summary>
+    Public Overrides Function ApriDoc(ByVal strDitta As String, ByVal bNuovo As Boolean, ByVal strTipoDoc As String,
+                                      ByVal nAnno As Integer, ByVal strSerie As String, ByVal lNumdoc As Integer,
+                                      ByRef ds As DataSet) As Boolean
+        Dim bOk As Boolean = MyBase.ApriDoc(strDitta, bNuovo, strTipoDoc, nAnno, strSerie, lNumdoc, ds)
+        dttET.Columns.Add("xx_codhhtd", GetType(String))
+        Return bOk
+    End Function
+
     Public Overridable Function ApriOrdine(ByVal strDitta As String, ByVal bNuovo As Boolean, ByVal strTipoDoc As String, ByVal nAnno As Integer,
                                            ByVal strSerie As String, ByVal lNumdoc As Integer, ByRef ds As DataSet) As Boolean
         Return ApriDoc(strDitta, bNuovo, strTipoDoc, nAnno, strSerie, lNumdoc, ds)

@@ -111,7 +111,9 @@ Public Class HostStandardClassesTests
     <Fact>
     Public Sub OrderCustomisationChecksTheAgentsAllocation()
         Dim oCld As CLD__BASE = NuovoDb()
-        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage, tb_qtaasse, tb_qtaord, tb_controllo) VALUES ('PROVA', 0, 'ROSSO1', 3, 100, 20, 'B')")
+        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage, tb_qtaasse, tb_qtaord, tb_controllo) VALUES ('PROVA', 0, 'ROSSO1', 3, 100, 20, 'B');" &
+                     "INSERT INTO tabhhtd (codditt, tb_codhhtd, tb_deshhtd) VALUES ('PROVA', 2, 'Ordine cliente');" &
+                     "INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_codic) VALUES ('PROVA', 1, 2)")
         Dim oApp As New CLE__APP
         oApp.Ditta = "PROVA"
         Dim obj As Object = Nothing, strErr As String = ""
@@ -124,6 +126,8 @@ Public Class HostStandardClassesTests
         Dim ds As DataSet = Nothing
         Assert.True(oCle.ApriOrdine("PROVA", True, "R", 2026, " ", 0, ds))
         Assert.True(oCle.NuovoDocumento("PROVA", "R", 2026, " ", 1, ""))
+        ' the customer order's document code (TABHHDIBE 1) with its description in the header
+        Assert.Equal("Ordine cliente", oCle.dttET.Rows(0)!xx_codhhtd)
         oCle.dttET.Rows(0)!et_codagen = 3
         oCle.dttET.Rows(0)!et_conto = 100
         Assert.True(oCle.AggiungiRigaCorpo(False, "ROSSO1", 0, 0, 0, 1))
