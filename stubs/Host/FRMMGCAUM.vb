@@ -104,7 +104,6 @@ Public Class FRMMGCAUM
     Private Sub cmdNuovo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdNuovo.Click
         If Not Salva() Then Return
         oCleCaum.Nuovo()
-        dsCaum.Tables("TABCAUM").Rows(dsCaum.Tables("TABCAUM").Rows.Count - 1)!codditt = DittaCorrente
         dcCaum.MoveLast()
     End Sub
 

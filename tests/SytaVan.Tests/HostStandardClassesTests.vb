@@ -145,6 +145,23 @@ Public Class HostStandardClassesTests
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testord WHERE td_tipork = 'R' AND td_numord = 1 AND td_conto = 100").Rows.Count)
     End Sub
     <Fact>
+    Public Sub ReasonsFormAddsAReason()
+        ' FRMMGCAUM with 052's FROMGCAUM in its place: Nuovo, then Salva writes the reason (TABCAUM)
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        HostLoader.CaricaAssembly()
+        Using frm As FRMMGCAUM = Assert.IsAssignableFrom(Of FRMMGCAUM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRMMGCAUM"))
+            Assert.Equal("FROMGCAUM", frm.GetType.Name)
+            frm.Show()
+            frm.cmdNuovo.PerformClick()
+            frm.edTb_codcaum.Text = "7"
+            frm.edTb_descaum.Text = "Reso da cliente"
+            frm.cmdSalva.PerformClick()
+        End Using
+        Assert.Equal("INFO: Causale salvata", oApp.Messaggi.Last())
+        Assert.Equal("Reso da cliente", oCld.OpenRecordset("SELECT tb_descaum FROM tabcaum WHERE tb_codcaum = 7").Rows(0)(0))
+    End Sub
+    <Fact>
     Public Sub LotsFromDocumentsAndTheLotMaster()
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oApp As New CLE__APP
