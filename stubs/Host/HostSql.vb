@@ -100,7 +100,7 @@ Public NotInheritable Class HostSql
     Public Shared Function NonEseguibile(ByVal strSQL As String) As String
         Dim nDepth As Integer() = Nothing
         Dim m As String = Maschera(strSQL, nDepth)
-        Dim v As String(,) = {{"^\s*EXEC(UTE)?\b", "stored procedure (EXEC)"}, {"\bDECLARE\b", "DECLARE"},
+        Dim v As String(,) = {{"^\s*(EXEC(UTE)?|sp\w+)\b", "stored procedure"}, {"\bDECLARE\b", "DECLARE"},
                               {"@\w+", "variabili T-SQL (@)"}, {"\bFOR\s+XML\b", "FOR XML"},
                               {"\bOBJECT_ID\s*\(|\bsys\.\w+", "oggetti di sistema di SQL Server"},
                               {"\.\s*\[?dbo\]?\s*\.", "tabelle di un altro database"}}

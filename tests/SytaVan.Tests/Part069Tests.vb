@@ -69,7 +69,7 @@ Public Class Part069Tests
                   frm.Stampa(0)
                   ' the movements of the period come from the stored procedure spStampaMaf (SQL Server only)
                   Assert.StartsWith("ERR: ", oApp.Messaggi.Last())
-                  Assert.Contains("spStampaMaf 'PROVA'", oApp.Messaggi.Last())
+                  Assert.Contains("(stored procedure): spStampaMaf 'PROVA'", oApp.Messaggi.Last())
                   ' CLD15RECS leaves its transaction open when a step fails: ended here for the next tests
                   frm.oCleRecs.ocldBase.AnnullaTrans()
               End Sub)
