@@ -1,5 +1,5 @@
 ' Stand-in for the host's SQL Server: adapts the SQL Server forms that the project's SQL uses and
-' SQLite lacks (TOP n, ISNULL, GETDATE(), LEFT/RIGHT/LEN/YEAR/MONTH/DAY, DELETE without FROM,
+' SQLite lacks (TOP n, ISNULL, GETDATE(), CAST(x AS DECIMAL(p, s)), LEFT/RIGHT/LEN/YEAR/MONTH/DAY, DELETE without FROM,
 ' UPDATE ... FROM ... JOIN, IF [NOT] EXISTS (...) ... ELSE ..., batches of statements), and names
 ' what SQLite cannot run (stored procedures, DECLARE and @variables, FOR XML, other databases).
 Imports System.Text
@@ -100,7 +100,7 @@ Public NotInheritable Class HostSql
     Public Shared Function NonEseguibile(ByVal strSQL As String) As String
         Dim nDepth As Integer() = Nothing
         Dim m As String = Maschera(strSQL, nDepth)
-        Dim v As String(,) = {{"^\s*EXEC(UTE)?\b", "stored procedure (EXEC)"}, {"\bDECLARE\b", "DECLARE"},
+        Dim v As String(,) = {{"^\s*(EXEC(UTE)?|sp\w+)\b", "stored procedure"}, {"\bDECLARE\b", "DECLARE"},
                               {"@\w+", "variabili T-SQL (@)"}, {"\bFOR\s+XML\b", "FOR XML"},
                               {"\bOBJECT_ID\s*\(|\bsys\.\w+", "oggetti di sistema di SQL Server"},
                               {"\.\s*\[?dbo\]?\s*\.", "tabelle di un altro database"}}
@@ -148,6 +148,8 @@ Public NotInheritable Class HostSql
         s = AdattaTop(s)
         s = Rinomina(s, "\bISNULL\s*\(", "IFNULL(")
         s = Rinomina(s, "\bGETDATE\s*\(\s*\)", "datetime('now', 'localtime')")
+        ' CAST(x AS DECIMAL(p, s)) gives SQLite's integer for a whole x (a column of Int64): a real keeps decimals
+        s = Rinomina(s, "\bAS\s+DECIMAL\s*(\(\s*\d+\s*(,\s*\d+\s*)?\))?(?=\s*\))", "AS REAL")
         s = AdattaFunzione(s, "LEFT", "substr({0}, 1, {1})")
         s = AdattaFunzione(s, "RIGHT", "substr({0}, -({1}))")
         s = AdattaFunzione(s, "LEN", "length(rtrim({0}))")

@@ -66,6 +66,10 @@ Public Class HostStandardClassesTests
         ' a document without a number is refused by the check before saving
         Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 0))
         Assert.False(oCle.GeneraDocumento(False))
+        ' a new document on the number of a saved one is refused: the saved one stays
+        Assert.True(oCle.NuovoDocumento("PROVA", "B", 2026, "A", 8))
+        Assert.False(oCle.GeneraDocumento(False))
+        Assert.Equal("S", oCld.OpenRecordset("SELECT tm_proforma FROM testmag WHERE tm_numdoc = 8").Rows(0)(0))
     End Sub
     <Fact>
     Public Sub ArticleCustomisationSavesItsLists()
@@ -107,7 +111,9 @@ Public Class HostStandardClassesTests
     <Fact>
     Public Sub OrderCustomisationChecksTheAgentsAllocation()
         Dim oCld As CLD__BASE = NuovoDb()
-        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage, tb_qtaasse, tb_qtaord, tb_controllo) VALUES ('PROVA', 0, 'ROSSO1', 3, 100, 20, 'B')")
+        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage, tb_qtaasse, tb_qtaord, tb_controllo) VALUES ('PROVA', 0, 'ROSSO1', 3, 100, 20, 'B');" &
+                     "INSERT INTO tabhhtd (codditt, tb_codhhtd, tb_deshhtd) VALUES ('PROVA', 2, 'Ordine cliente');" &
+                     "INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_codic) VALUES ('PROVA', 1, 2)")
         Dim oApp As New CLE__APP
         oApp.Ditta = "PROVA"
         Dim obj As Object = Nothing, strErr As String = ""
@@ -120,6 +126,8 @@ Public Class HostStandardClassesTests
         Dim ds As DataSet = Nothing
         Assert.True(oCle.ApriOrdine("PROVA", True, "R", 2026, " ", 0, ds))
         Assert.True(oCle.NuovoDocumento("PROVA", "R", 2026, " ", 1, ""))
+        ' the customer order's document code (TABHHDIBE 1) with its description in the header
+        Assert.Equal("Ordine cliente", oCle.dttET.Rows(0)!xx_codhhtd)
         oCle.dttET.Rows(0)!et_codagen = 3
         oCle.dttET.Rows(0)!et_conto = 100
         Assert.True(oCle.AggiungiRigaCorpo(False, "ROSSO1", 0, 0, 0, 1))
@@ -135,6 +143,23 @@ Public Class HostStandardClassesTests
         Assert.True(oCle.SalvaOrdine("N"))
         Assert.Equal(50D, CDec(oCld.OpenRecordset("SELECT mo_quant FROM movord WHERE mo_tipork = 'R' AND mo_numord = 1 AND mo_codart = 'ROSSO1'").Rows(0)(0)))
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testord WHERE td_tipork = 'R' AND td_numord = 1 AND td_conto = 100").Rows.Count)
+    End Sub
+    <Fact>
+    Public Sub ReasonsFormAddsAReason()
+        ' FRMMGCAUM with 052's FROMGCAUM in its place: Nuovo, then Salva writes the reason (TABCAUM)
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        HostLoader.CaricaAssembly()
+        Using frm As FRMMGCAUM = Assert.IsAssignableFrom(Of FRMMGCAUM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRMMGCAUM"))
+            Assert.Equal("FROMGCAUM", frm.GetType.Name)
+            frm.Show()
+            frm.cmdNuovo.PerformClick()
+            frm.edTb_codcaum.Text = "7"
+            frm.edTb_descaum.Text = "Reso da cliente"
+            frm.cmdSalva.PerformClick()
+        End Using
+        Assert.Equal("INFO: Causale salvata", oApp.Messaggi.Last())
+        Assert.Equal("Reso da cliente", oCld.OpenRecordset("SELECT tb_descaum FROM tabcaum WHERE tb_codcaum = 7").Rows(0)(0))
     End Sub
     <Fact>
     Public Sub LotsFromDocumentsAndTheLotMaster()
