@@ -47,6 +47,23 @@ Public Class Part054Tests
     End Sub
 
     <Fact>
+    Public Sub LeavingAChangedRowWithNoRestoresThatRow()
+        Dati()
+        Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"})
+        Using frm As FRM15ABPG = CType(HostStart.ApriForm(oMenu, "FRM15ABPG"), FRM15ABPG)
+            frm.Show()
+            frm.grvTabe.FocusedRowHandle = 1
+            Application.DoEvents()
+            CType(frm.dcTabe(1), DataRowView)!gp_prezzo = 9.99D
+            oMenu.App.Risposte.Enqueue(DialogResult.No)
+            frm.grvTabe.FocusedRowHandle = 0
+            Application.DoEvents()
+            Assert.Equal({0.45D, 0.52D}, {CDec(CType(frm.dcTabe(0), DataRowView)!gp_prezzo), CDec(CType(frm.dcTabe(1), DataRowView)!gp_prezzo)})
+            Assert.Equal(0, frm.dcTabe.Position)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ArticleOfAPriceRowCheckedAndDescribed()
         Dati()
         Dim oApp As New CLE__APP With {.Ditta = "PROVA"}

@@ -432,10 +432,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If prev >= 0 AndAlso prev < RowCount Then
                 Dim a As New RowAllowEventArgs(prev, True)
                 Dim hadFocus As Boolean = mGrid.ContainsFocus
+                Dim col As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
                 ' The grid's own moves while the handler saves are not new moves.
                 mBinding = True
                 Try
+                    ' While the handler runs, the list's position is still the row being left.
+                    mSource.Position = prev
                     RaiseEvent BeforeRowUpdate(Me, a)
+                    If a.Allow AndAlso r < RowCount Then BackTo(r, col)
                 Finally
                     mBinding = False
                 End Try
@@ -443,7 +447,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If hadFocus AndAlso Not mGrid.ContainsFocus AndAlso mGrid.CanFocus Then mGrid.Focus()
                 If Not a.Allow Then
                     ' The row may not be left: the grid goes back to it.
-                    BackTo(prev, If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex))
+                    BackTo(prev, col)
                     Exit Sub
                 End If
                 r = FocusedRowHandle
