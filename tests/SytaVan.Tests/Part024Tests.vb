@@ -78,4 +78,18 @@ Public Class Part024Tests
         Assert.Contains("BSVITRAT.RPT", IO.File.ReadAllText(strFile))
         frm.Dispose()
     End Sub
+    <Fact>
+    Public Sub FormRicaricaConLaRigaOltreLeRighe()
+        Dim frm As FRM15TRAT = Assert.IsType(Of FRM15TRAT)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15TRAT"))
+        frm.Show()
+        frm.FiltraGriglia()
+        frm.grvTabe.FocusedRowHandle = 1
+        Application.DoEvents()
+        frm.edConto.Text = "1002"
+        frm.edConto_Validated(frm.edConto, EventArgs.Empty)
+        Application.DoEvents()
+        Assert.Equal(0, frm.grvTabe.FocusedRowHandle)
+        Assert.True(frm.Salva())
+        frm.Dispose()
+    End Sub
 End Class

@@ -71,8 +71,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim bs As BindingSource = ListSource.ToBindingSource(GridControl.DataSource)
             If bs IsNot mSource Then
                 If mSource IsNot Nothing Then RemoveHandler mSource.ListChanged, AddressOf SourceListChanged
+                If mSource IsNot Nothing Then RemoveHandler mSource.CurrencyManager.MetaDataChanged, AddressOf SourceMetaDataChanged
                 mSource = bs
                 If mSource IsNot Nothing Then AddHandler mSource.ListChanged, AddressOf SourceListChanged
+                If mSource IsNot Nothing Then AddHandler mSource.CurrencyManager.MetaDataChanged, AddressOf SourceMetaDataChanged
             End If
             mBinding = True
             Try
@@ -504,6 +506,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
             e.ThrowException = False
             e.Cancel = True
             If e.RowIndex >= 0 AndAlso e.RowIndex < mGrid.Rows.Count AndAlso e.Exception IsNot Nothing Then mGrid.Rows(e.RowIndex).ErrorText = e.Exception.Message
+        End Sub
+
+        ' A new list is bound (told before the grid shows its rows): Mono's list manager keeps the
+        ' old position, beyond a shorter list, and the grid then fails on it; it goes to the last row.
+        Private Sub SourceMetaDataChanged(ByVal sender As Object, ByVal e As EventArgs)
+            Dim cm As CurrencyManager = mSource.CurrencyManager
+            If cm.Position >= cm.Count Then GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(cm, cm.Count - 1)
         End Sub
 
         Private Sub SourceListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
