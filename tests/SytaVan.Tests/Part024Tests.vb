@@ -92,4 +92,18 @@ Public Class Part024Tests
         Assert.True(frm.Salva())
         frm.Dispose()
     End Sub
+    <Fact>
+    Public Sub FormImportoSiScriveNellaGriglia()
+        Dim frm As FRM15TRAT = Assert.IsType(Of FRM15TRAT)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15TRAT"))
+        frm.Show()
+        frm.FiltraGriglia()
+        Dim g As DataGridView = frm.grTabe.Controls.OfType(Of DataGridView)().Single()
+        g.CurrentCell = g("tr_importo", 0)
+        Assert.True(g.BeginEdit(False))
+        g.EditingControl.Text = "175"
+        g.EndEdit()
+        Assert.True(frm.Salva())
+        Assert.Equal(175D, CDec(oCld.OpenRecordset("SELECT tr_importo FROM hhtrattenute WHERE tr_anno = 2026 AND tr_conto = 1001").Rows(0)(0)))
+        frm.Dispose()
+    End Sub
 End Class

@@ -71,7 +71,8 @@ Namespace DevExpress.XtraGrid.Columns
             End Set
         End Property
 
-        ' False makes the column's cells read only.
+        ' False makes the column's cells read only; as in the NTS grid, it decides whether the column
+        ' is edited (OptionsColumn.AllowEdit does not).
         Public Property Enabled As Boolean
             Get
                 Return mEnabled
@@ -88,7 +89,7 @@ Namespace DevExpress.XtraGrid.Columns
             Shown.HeaderText = mCaption
             Shown.Visible = mVisible
             If mWidth > 0 Then Shown.Width = mWidth
-            Shown.ReadOnly = Not mEnabled OrElse OptionsColumn.ReadOnly OrElse Not OptionsColumn.AllowEdit
+            Shown.ReadOnly = Not mEnabled OrElse OptionsColumn.ReadOnly
             Shown.SortMode = If(OptionsColumn.AllowSort = DefaultBoolean.False, DataGridViewColumnSortMode.NotSortable, DataGridViewColumnSortMode.Automatic)
         End Sub
     End Class
