@@ -64,6 +64,17 @@ Public Class Part054Tests
     End Sub
 
     <Fact>
+    Public Sub ComboColumnsShowTheTextsOfTheCodes()
+        Dati()
+        Using frm As FRM15ABPG = CType(HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRM15ABPG"), FRM15ABPG)
+            frm.Show()
+            Dim g As DataGridView = frm.grTabe.Controls.OfType(Of DataGridView)().Single()
+            Assert.Equal({"1° Acconto", "Ottima"}, {g("gp_acconto", 0).FormattedValue, g("gp_qualita", 0).FormattedValue})
+            Assert.Equal({"1", "O"}, {g("gp_acconto", 0).Value, g("gp_qualita", 0).Value})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ArticleOfAPriceRowCheckedAndDescribed()
         Dati()
         Dim oApp As New CLE__APP With {.Ditta = "PROVA"}

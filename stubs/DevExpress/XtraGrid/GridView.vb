@@ -84,6 +84,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Dim dc As DataGridViewColumn
                     If TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit OrElse FieldType(c.FieldName) Is GetType(Boolean) Then
                         dc = New DataGridViewCheckBoxColumn
+                    ElseIf TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit Then
+                        Dim lk As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit = CType(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit)
+                        dc = New DataGridViewComboBoxColumn With {.CellTemplate = New LookUpCell, .DataSource = lk.DataSource, .DisplayMember = lk.DisplayMember, .ValueMember = lk.ValueMember}
                     Else
                         dc = New DataGridViewTextBoxColumn
                     End If

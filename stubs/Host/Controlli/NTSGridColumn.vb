@@ -63,13 +63,8 @@ Partial Public Module CLN__STD
         ''' <summary>A column whose values are chosen from dt (strDisplay shown, strValue kept).</summary>
         Public Sub NTSSetParamCMB(ByVal Menu As CLE__MENU, ByVal strTit As String, ByVal dt As DataTable, ByVal strDisplay As String, ByVal strValue As String)
             Imposta(Menu, strTit, "CMB")
-            Dim cmb As New DevExpress.XtraEditors.Repository.RepositoryItemComboBox
-            If dt IsNot Nothing Then
-                For Each r As DataRow In dt.Rows
-                    cmb.Items.Add(r(strValue))
-                Next
-            End If
-            NTSRepositoryComboBox = cmb
+            NTSRepositoryComboBox = New DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit With {.DataSource = dt, .DisplayMember = strDisplay, .ValueMember = strValue}
+            ColumnEdit = NTSRepositoryComboBox
         End Sub
 
         Public Sub NTSSetParamCHK(ByVal Menu As CLE__MENU, ByVal strTit As String, ByVal strCheck As String, ByVal strUnCheck As String)
