@@ -51,4 +51,32 @@ Public Class Part054Tests
         Assert.Equal("Uva Dolcetto", oCld.OpenRecordset("SELECT gp_descr FROM hhprzgrado WHERE gp_da = 22.01 AND gp_acconto = '1'").Rows(0)(0))
         Assert.Equal(5, oCld.OpenRecordset("SELECT * FROM hhprzgrado").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub LeavingAChangedRowWithNoRestoresThatRow()
+        Dati()
+        Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"})
+        Using frm As FRM15ABPG = CType(HostStart.ApriForm(oMenu, "FRM15ABPG"), FRM15ABPG)
+            frm.Show()
+            frm.grvTabe.FocusedRowHandle = 1
+            Application.DoEvents()
+            CType(frm.dcTabe(1), DataRowView)!gp_prezzo = 9.99D
+            oMenu.App.Risposte.Enqueue(DialogResult.No)
+            frm.grvTabe.FocusedRowHandle = 0
+            Application.DoEvents()
+            Assert.Equal({0.45D, 0.52D}, {CDec(CType(frm.dcTabe(0), DataRowView)!gp_prezzo), CDec(CType(frm.dcTabe(1), DataRowView)!gp_prezzo)})
+            Assert.Equal(0, frm.dcTabe.Position)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ComboColumnsShowTheTextsOfTheCodes()
+        Dati()
+        Using frm As FRM15ABPG = CType(HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRM15ABPG"), FRM15ABPG)
+            frm.Show()
+            Dim g As DataGridView = frm.grTabe.Controls.OfType(Of DataGridView)().Single()
+            Assert.Equal({"1° Acconto", "Ottima"}, {g("gp_acconto", 0).FormattedValue, g("gp_qualita", 0).FormattedValue})
+            Assert.Equal({"1", "O"}, {g("gp_acconto", 0).Value, g("gp_qualita", 0).Value})
+        End Using
+    End Sub
 End Class

@@ -71,8 +71,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim bs As BindingSource = ListSource.ToBindingSource(GridControl.DataSource)
             If bs IsNot mSource Then
                 If mSource IsNot Nothing Then RemoveHandler mSource.ListChanged, AddressOf SourceListChanged
+                If mSource IsNot Nothing Then RemoveHandler mSource.CurrencyManager.MetaDataChanged, AddressOf SourceMetaDataChanged
                 mSource = bs
                 If mSource IsNot Nothing Then AddHandler mSource.ListChanged, AddressOf SourceListChanged
+                If mSource IsNot Nothing Then AddHandler mSource.CurrencyManager.MetaDataChanged, AddressOf SourceMetaDataChanged
             End If
             mBinding = True
             Try
@@ -82,6 +84,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Dim dc As DataGridViewColumn
                     If TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit OrElse FieldType(c.FieldName) Is GetType(Boolean) Then
                         dc = New DataGridViewCheckBoxColumn
+                    ElseIf TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit Then
+                        Dim lk As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit = CType(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit)
+                        dc = New DataGridViewComboBoxColumn With {.CellTemplate = New LookUpCell, .DataSource = lk.DataSource, .DisplayMember = lk.DisplayMember, .ValueMember = lk.ValueMember}
                     Else
                         dc = New DataGridViewTextBoxColumn
                     End If
@@ -432,10 +437,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If prev >= 0 AndAlso prev < RowCount Then
                 Dim a As New RowAllowEventArgs(prev, True)
                 Dim hadFocus As Boolean = mGrid.ContainsFocus
+                Dim col As Integer = If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex)
                 ' The grid's own moves while the handler saves are not new moves.
                 mBinding = True
                 Try
+                    ' While the handler runs, the list's position is still the row being left.
+                    mSource.Position = prev
                     RaiseEvent BeforeRowUpdate(Me, a)
+                    If a.Allow AndAlso r < RowCount Then BackTo(r, col)
                 Finally
                     mBinding = False
                 End Try
@@ -443,7 +452,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If hadFocus AndAlso Not mGrid.ContainsFocus AndAlso mGrid.CanFocus Then mGrid.Focus()
                 If Not a.Allow Then
                     ' The row may not be left: the grid goes back to it.
-                    BackTo(prev, If(mGrid.CurrentCell Is Nothing, -1, mGrid.CurrentCell.ColumnIndex))
+                    BackTo(prev, col)
                     Exit Sub
                 End If
                 r = FocusedRowHandle
@@ -500,6 +509,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
             e.ThrowException = False
             e.Cancel = True
             If e.RowIndex >= 0 AndAlso e.RowIndex < mGrid.Rows.Count AndAlso e.Exception IsNot Nothing Then mGrid.Rows(e.RowIndex).ErrorText = e.Exception.Message
+        End Sub
+
+        ' A new list is bound (told before the grid shows its rows): Mono's list manager keeps the
+        ' old position, beyond a shorter list, and the grid then fails on it; it goes to the last row.
+        Private Sub SourceMetaDataChanged(ByVal sender As Object, ByVal e As EventArgs)
+            Dim cm As CurrencyManager = mSource.CurrencyManager
+            If cm.Position >= cm.Count Then GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(cm, cm.Count - 1)
         End Sub
 
         Private Sub SourceListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
