@@ -124,7 +124,10 @@ Public Class CLE__BASE
     ''' <summary>Reverts row nRow of the rows matching strFilter.</summary>
     Public Overridable Function Ripristina(ByVal nRow As Integer, ByVal strFilter As String) As Boolean
         Try
-            dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
+            Dim dr As DataRow = dsShared.Tables(strNomeTabella).Select(strFilter)(nRow)
+            ' as under .NET, also a row without changes raises Rollback (its bound boxes show it again)
+            If dr.RowState = DataRowState.Unchanged Then dr.SetModified()
+            dr.RejectChanges()
             bHasChanges = False
             Return True
         Catch ex As Exception

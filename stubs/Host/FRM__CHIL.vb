@@ -70,8 +70,9 @@ Public Class FRM__CHIL
     '-------------------------------------------------------------------------------------------
     ' controls
     '-------------------------------------------------------------------------------------------
-    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound
-    ''' controls write their values, the grids end the edit of their current row.</summary>
+    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound edit
+    ''' boxes write their values (combos and check boxes wrote theirs when changed), the grids end the
+    ''' edit of their current row.</summary>
     Public Sub ValidaLastControl()
         ScriviValori(Me)
     End Sub
@@ -79,7 +80,7 @@ Public Class FRM__CHIL
     Private Shared Sub ScriviValori(ByVal ctlPadre As Control)
         For Each c As Control In ctlPadre.Controls
             For Each b As Binding In c.DataBindings
-                If b.DataSourceUpdateMode = DataSourceUpdateMode.Never Then Continue For
+                If b.DataSourceUpdateMode <> DataSourceUpdateMode.OnValidation Then Continue For
                 b.WriteValue()
                 If TypeOf b.DataSource Is BindingSource Then CType(b.DataSource, BindingSource).EndEdit()
             Next
@@ -170,9 +171,15 @@ Public Class FRM__CHIL
     End Function
 
     ''' <summary>Binds to bs each control whose NTSDbField ("table.column") names a column of the
-    ''' source's table.</summary>
+    ''' source's table; they show the row's value again when a column changes or the row is restored.</summary>
     Public Sub NTSFormAddDataBinding(ByVal bs As BindingSource, ByVal frm As Control)
         Dim dv As DataView = TryCast(bs.List, DataView)
+        If dv IsNot Nothing Then
+            RemoveHandler dv.Table.ColumnChanged, AddressOf ColonnaCambiata
+            AddHandler dv.Table.ColumnChanged, AddressOf ColonnaCambiata
+            RemoveHandler dv.Table.RowChanged, AddressOf RigaCambiata
+            AddHandler dv.Table.RowChanged, AddressOf RigaCambiata
+        End If
         For Each c As Control In CampiDb(frm, New List(Of Control))
             Dim strCampo As String = CStr(CObj(c).NTSDbField)
             Dim strTab As String = ""
@@ -185,6 +192,26 @@ Public Class FRM__CHIL
                 If Not dv.Table.Columns.Contains(strCampo) Then Continue For
             End If
             If c.GetType.GetMethod("NTSAddDataBinding") IsNot Nothing Then CObj(c).NTSAddDataBinding(bs, strCampo)
+        Next
+    End Sub
+
+    Private Sub ColonnaCambiata(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        MostraValori(e.Row, e.Column.ColumnName)
+    End Sub
+
+    Private Sub RigaCambiata(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+        If e.Action = DataRowAction.Rollback Then MostraValori(e.Row, "")
+    End Sub
+
+    ''' <summary>The controls bound to column strCampo (to any column when "") of row dr, where it is
+    ''' their current row, show its value again.</summary>
+    Private Sub MostraValori(ByVal dr As DataRow, ByVal strCampo As String)
+        For Each c As Control In CampiDb(Me, New List(Of Control))
+            For Each b As Binding In c.DataBindings
+                Dim bs As BindingSource = TryCast(b.DataSource, BindingSource)
+                If bs Is Nothing OrElse Not TypeOf bs.Current Is DataRowView OrElse CType(bs.Current, DataRowView).Row IsNot dr Then Continue For
+                If strCampo = "" OrElse String.Equals(b.BindingMemberInfo.BindingField, strCampo, StringComparison.OrdinalIgnoreCase) Then b.ReadValue()
+            Next
         Next
     End Sub
 

@@ -1,20 +1,22 @@
 ' Stand-in for the host program's start (see README): opens the database, creates oApp and
 ' oMenu, loads the customisation assemblies and opens the child form named on the command line.
-' Usage: SytaVanHost.exe [FRMxxxx] [/ditta:CODE]; the company is also read from the setting
-' SYTAVAN_DITTA (default PROVA), the database file from SYTAVAN_DB (see HostDb). With no form named,
-' the forms found are listed to pick one.
+' Usage: SytaVanHost.exe [FRMxxxx [parameter]] [/ditta:CODE] (FRM15ARTI's parameter: the article
+' code); the company is also read from the setting SYTAVAN_DITTA (default PROVA), the database file
+' from SYTAVAN_DB (see HostDb). With no form named, the forms found are listed to pick one.
 Public Module HostStart
     <STAThread()>
     Public Sub Main(ByVal args As String())
         Application.EnableVisualStyles()
-        Dim strForm As String = ""
+        Dim strForm As String = "", strParam As String = ""
         Dim strDitta As String = Environment.GetEnvironmentVariable("SYTAVAN_DITTA")
         If String.IsNullOrEmpty(strDitta) Then strDitta = "PROVA"
         For Each a As String In args
             If a.StartsWith("/ditta:", StringComparison.OrdinalIgnoreCase) Then
                 strDitta = a.Substring(7)
-            Else
+            ElseIf strForm = "" Then
                 strForm = a
+            Else
+                strParam = a
             End If
         Next
 
@@ -32,7 +34,7 @@ Public Module HostStart
 
         If strForm = "" Then strForm = ScegliForm()
         If strForm = "" Then Return
-        Dim frm As Form = ApriForm(oMenu, strForm)
+        Dim frm As Form = ApriForm(oMenu, strForm, strParam)
         If frm IsNot Nothing Then Application.Run(frm)
     End Sub
 
@@ -49,6 +51,15 @@ Public Module HostStart
             Dim oPar As CLE__CLDP = Nothing
             If strParam <> "" Then oPar = New CLE__CLDP With {.strParam = strParam}
             If Not CBool(frm.Init(oMenu, oPar, oMenu.App.Ditta)) Then Return Nothing
+            ' FRM15ARTI's caller, the host's article form, gives it the article entity and the code (strParam)
+            If frm.GetType.GetField("strICSCodart") IsNot Nothing Then
+                If Not oMenu.ValCodiceDb(strParam, oMenu.App.Ditta, "ARTICO", "S") Then Throw New Exception(oMenu.App.Tr(Nothing, 0, "Articolo |'" & strParam & "'| inesistente"))
+                Dim oCle As Object = Nothing, strErr As String = ""
+                If Not CLN__STD.NTSIstanziaDll(oMenu.App.ServerDir, oMenu.App.NetDir, "BNMGARTI", "BEMGARTI", oCle, strErr) Then Throw New Exception(strErr)
+                CType(oCle, CLEMGARTI).Init(oMenu.App, Nothing, oMenu.oCleComm, "", False, "", "")
+                frm.InitEntity(oCle)
+                frm.strICSCodart = strParam
+            End If
         Catch ex As Exception
             If TypeOf ex Is Reflection.TargetInvocationException AndAlso ex.InnerException IsNot Nothing Then ex = ex.InnerException
             oMenu.App.MsgBoxErr(strForm & ": " & ex.Message)

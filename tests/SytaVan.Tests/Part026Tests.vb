@@ -51,4 +51,25 @@ Public Class Part026Tests
         Assert.False(oHhrm.Salva(False))
         Assert.Equal({"Codice magazzino '9' inesistente", "Inserire un codice registro MAF diverso da zero"}, lMsg.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub CaselleMostranoLaRigaDopoRipristinoERifiuto()
+        oCld.Execute("INSERT INTO tabhhrm (codditt, tb_codhhrm, tb_codmaga, tb_deshhrm, tb_progreg) VALUES ('PROVA', 2, 1, 'Registro cantina', 3)")
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        ' typed, not yet left, then restored (F8): the box shows the row again and nothing is left to save
+        frm.edTb_deshhrm.Text = "Da non salvare"
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbRipristina.PerformClick()
+        Assert.Equal("Registro deposito", frm.edTb_deshhrm.Text)
+        Assert.True(frm.Salva())
+        ' a warehouse the entity refuses: the box shows the 0 the row keeps
+        frm.tlbNuovo.PerformClick()
+        frm.edTb_codmaga.Text = "9"
+        frm.ValidaLastControl()
+        Assert.Equal("0", frm.edTb_codmaga.Text)
+        frm.Dispose()
+        Assert.Equal("Registro deposito", CStr(oCld.OpenRecordset("SELECT tb_deshhrm FROM tabhhrm WHERE tb_codhhrm = 1").Rows(0)(0)))
+    End Sub
 End Class

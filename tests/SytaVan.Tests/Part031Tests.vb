@@ -2,29 +2,30 @@ Imports SytaVan
 Imports Xunit
 
 ''' <summary>Extra wine data of an article (FRM15ARTI, 031; its pieces .2 to .8 and FRM15Artindex built as
-''' one form): opened as the host's article form would open it, with the article entity (CLFMGARTI in
-''' place of CLEMGARTI) and the article code, since no opener is in the repo.</summary>
+''' one form): opened by the host start as the host's article form opens it, with the article entity
+''' (CLFMGARTI in place of CLEMGARTI) and the article code.</summary>
 Public Class Part031Tests
     <Fact>
     Public Sub DatiAggiuntiviDellArticoloSiLeggonoESiSalvano()
         Dim oCld As CLD__BASE = HostDbProva.NuovoDb()
         oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_hhlitri, ar_unmis, ar_geslotti) VALUES ('PROVA', 'ROSSO1', 'Rosso della casa', 0.75, 'BT', 'N'), ('PROVA', 'BIANCO1', 'Bianco', 1.5, 'BT', 'N')")
+        oCld.Execute("INSERT INTO tabhhvi (codditt, tb_codhhvi, tb_deshhvi) VALUES ('PROVA', 5, 'Montepulciano')")
         Dim oApp As New CLE__APP
         oApp.Ditta = "PROVA"
         Dim oMenu As New CLE__MENU(oApp)
-        Dim obj As Object = Nothing, strErr As String = ""
-        Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BNMGARTI", "BEMGARTI", obj, strErr), strErr)
-        Dim oCle As CLFMGARTI = Assert.IsType(Of CLFMGARTI)(obj)
-        Assert.True(oCle.Init(oApp, Nothing, New CLELBMENU(oApp), "", False, "", ""))
-        Dim frm As FRM15ARTI = Assert.IsType(Of FRM15ARTI)(HostLoader.CreaOggetto("FRM15ARTI"))
-        Assert.True(frm.Init(oMenu, New CLE__CLDP, "PROVA"))
-        frm.InitEntity(oCle)
-        frm.strICSCodart = "BIANCO1"
+        ' without an article (or with one not in the archive) the form is not opened
+        Assert.Null(HostStart.ApriForm(oMenu, "FRM15ARTI"))
+        Dim frm As FRM15ARTI = Assert.IsType(Of FRM15ARTI)(HostStart.ApriForm(oMenu, "FRM15ARTI", "BIANCO1"))
+        Assert.IsType(Of CLFMGARTI)(frm.oCleArti)
         frm.Show()
         Application.DoEvents()
         Assert.Equal("BIANCO1", CStr(frm.dsArti.Tables("ARTICO").Rows(0)!ar_codart))
         Assert.Equal(1.5D, CLN__STD.NTSCDec(frm.edAr_hhlitri.Text))
-        frm.dsArti.Tables("ARTICO").Rows(0)!ar_hhlitri = 3D
+        frm.edAr_hhlitri.Text = "3"
+        ' the description the entity fills for the vine code is shown
+        frm.edAr_hhcodviti.Text = "5"
+        frm.ValidaLastControl()
+        Assert.Equal("Montepulciano", frm.lbXx_hhcodviti.Text)
         oApp.Risposte.Enqueue(DialogResult.Yes)
         Assert.True(frm.Salva())
         Assert.Equal(3D, CDec(oCld.OpenRecordset("SELECT ar_hhlitri FROM artico WHERE ar_codart = 'BIANCO1'").Rows(0)(0)))
