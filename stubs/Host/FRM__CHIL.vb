@@ -114,8 +114,36 @@ Public Class FRM__CHIL
     Public Sub GctlApplicaDefaultValueGrid(ByVal grv As Object)
     End Sub
 
-    ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
+    ''' <summary>Checks the edit boxes' values against the rules their NTSSetParam gave them (not to be
+    ''' left empty, range); False, with the box named, at the first that breaks them.</summary>
     Public Function GctlControllaOutNotEqual() As Boolean
+        Return ControllaValori(Me)
+    End Function
+
+    Private Function ControllaValori(ByVal ctlPadre As Control) As Boolean
+        For Each c As Control In ctlPadre.Controls
+            Dim strErr As String = ""
+            If TypeOf c Is CLN__STD.SOLNONEXTextBoxStr Then
+                If Not CType(c, CLN__STD.SOLNONEXTextBoxStr).bVuotoOk AndAlso c.Text.Trim = "" Then strErr = "deve essere compilato"
+            ElseIf TypeOf c Is CLN__STD.SOLNONEXTextBoxNum Then
+                With CType(c, CLN__STD.SOLNONEXTextBoxNum)
+                    If (.dMin <> 0 OrElse .dMax <> 0) AndAlso (.TextDec < .dMin OrElse .TextDec > .dMax) Then strErr = "deve essere compreso tra " & .dMin & " e " & .dMax
+                End With
+            ElseIf TypeOf c Is CLN__STD.SOLNONEXTextBoxData Then
+                With CType(c, CLN__STD.SOLNONEXTextBoxData)
+                    If c.Text.Trim = "" Then
+                        If Not .bVuotoOk Then strErr = "deve essere compilato"
+                    ElseIf .TextData < .dtMin OrElse .TextData > .dtMax Then
+                        strErr = "deve essere compreso tra " & .dtMin.ToString("dd/MM/yyyy") & " e " & .dtMax.ToString("dd/MM/yyyy")
+                    End If
+                End With
+            End If
+            If strErr <> "" Then
+                oApp.MsgBoxErr(oApp.Tr(Me, 0, "Il campo |" & CType(c, CLN__STD.NTSTextBox).strTitolo & "| " & strErr & "."))
+                Return False
+            End If
+            If Not ControllaValori(c) Then Return False
+        Next
         Return True
     End Function
 

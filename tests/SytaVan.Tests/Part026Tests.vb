@@ -72,4 +72,21 @@ Public Class Part026Tests
         frm.Dispose()
         Assert.Equal("Registro deposito", CStr(oCld.OpenRecordset("SELECT tb_deshhrm FROM tabhhrm WHERE tb_codhhrm = 1").Rows(0)(0)))
     End Sub
+
+    <Fact>
+    Public Sub CaselleFuoriDalleRegoleFermanoIlSalvataggio()
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        frm.tlbNuovo.PerformClick()
+        frm.edTb_codhhrm.Text = "3"
+        frm.edTb_codmaga.Text = "1"
+        Assert.False(frm.Salva())
+        frm.edTb_deshhrm.Text = "Registro imbottigliamento"
+        frm.edTb_codmaga.Text = "0"
+        Assert.False(frm.Salva())
+        Assert.Equal({"ERR: Il campo Descrizione registro MAF deve essere compilato.", "ERR: Il campo Codice magazzino deve essere compreso tra 1 e 9999."}, oApp.Messaggi.ToArray())
+        frm.Dispose()
+        Assert.Equal(1L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tabhhrm").Rows(0)(0)))
+    End Sub
 End Class

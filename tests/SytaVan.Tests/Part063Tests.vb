@@ -12,6 +12,13 @@ Public Class Part063Tests
         Dim frm As FRM15HHAL = Assert.IsType(Of FRM15HHAL)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHAL"))
         Assert.Equal("ALIQUOTE ACCISE", frm.Text)
         Assert.Equal(4, frm.tsAliquote.TabPages.Count)
+        ' a label the layout makes 13 px high draws its text
+        frm.Show()
+        Application.DoEvents()
+        Using bmp As New Bitmap(frm.lbTb_alvt5.Width, frm.lbTb_alvt5.Height)
+            frm.lbTb_alvt5.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+            Assert.Contains(Enumerable.Range(0, bmp.Width * bmp.Height), Function(i) bmp.GetPixel(i Mod bmp.Width, i \ bmp.Width).GetBrightness() < 0.3)
+        End Using
         frm.Dispose()
     End Sub
 
