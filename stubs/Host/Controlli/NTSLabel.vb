@@ -64,9 +64,10 @@ Partial Public Module CLN__STD
             End Set
         End Property
 
-        ''' <summary>At least a line of its font high, as Mono draws no text in a lower label (13 px).</summary>
+        ''' <summary>At least a line of its font high inside its border, as Mono draws no text in a lower
+        ''' label (13 px).</summary>
         Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
-            MyBase.SetBoundsCore(x, y, width, Math.Max(height, Font.Height + 2), specified)
+            MyBase.SetBoundsCore(x, y, width, Math.Max(height, Font.Height + If(BorderStyle = Windows.Forms.BorderStyle.None, 2, 4)), specified)
         End Sub
 
         ''' <summary>Binds the text to a column of the source (read only: a label shows the value).</summary>
