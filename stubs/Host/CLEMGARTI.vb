@@ -62,7 +62,8 @@ Public Class CLEMGARTI
     End Sub
 
     Public Overrides Sub AfterColUpdate(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-        bHasChanges = True
+        ' a bound control writing back the value the row already holds is no change
+        If Not e.Row.HasVersion(DataRowVersion.Original) OrElse Not Equals(e.Row(e.Column, DataRowVersion.Original), e.Row(e.Column)) Then bHasChanges = True
         Chiama("AfterColUpdate_", sender, e)
     End Sub
 

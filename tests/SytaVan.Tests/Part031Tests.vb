@@ -29,6 +29,9 @@ Public Class Part031Tests
         oApp.Risposte.Enqueue(DialogResult.Yes)
         Assert.True(frm.Salva())
         Assert.Equal(3D, CDec(oCld.OpenRecordset("SELECT ar_hhlitri FROM artico WHERE ar_codart = 'BIANCO1'").Rows(0)(0)))
-        frm.Dispose()
+        ' saved, the form closes without asking again (empty number boxes included)
+        frm.Close()
+        Assert.True(frm.IsDisposed)
+        Assert.Single(oApp.Messaggi, Function(m) m.StartsWith("ASK"))
     End Sub
 End Class
