@@ -70,8 +70,9 @@ Public Class FRM__CHIL
     '-------------------------------------------------------------------------------------------
     ' controls
     '-------------------------------------------------------------------------------------------
-    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound
-    ''' controls write their values, the grids end the edit of their current row.</summary>
+    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound edit
+    ''' boxes write their values (combos and check boxes wrote theirs when changed), the grids end the
+    ''' edit of their current row.</summary>
     Public Sub ValidaLastControl()
         ScriviValori(Me)
     End Sub
@@ -79,7 +80,7 @@ Public Class FRM__CHIL
     Private Shared Sub ScriviValori(ByVal ctlPadre As Control)
         For Each c As Control In ctlPadre.Controls
             For Each b As Binding In c.DataBindings
-                If b.DataSourceUpdateMode = DataSourceUpdateMode.Never Then Continue For
+                If b.DataSourceUpdateMode <> DataSourceUpdateMode.OnValidation Then Continue For
                 b.WriteValue()
                 If TypeOf b.DataSource Is BindingSource Then CType(b.DataSource, BindingSource).EndEdit()
             Next
@@ -113,8 +114,36 @@ Public Class FRM__CHIL
     Public Sub GctlApplicaDefaultValueGrid(ByVal grv As Object)
     End Sub
 
-    ''' <summary>Checks the controls' values against their rules; with no rules they pass.</summary>
+    ''' <summary>Checks the edit boxes' values against the rules their NTSSetParam gave them (not to be
+    ''' left empty, range); False, with the box named, at the first that breaks them.</summary>
     Public Function GctlControllaOutNotEqual() As Boolean
+        Return ControllaValori(Me)
+    End Function
+
+    Private Function ControllaValori(ByVal ctlPadre As Control) As Boolean
+        For Each c As Control In ctlPadre.Controls
+            Dim strErr As String = ""
+            If TypeOf c Is CLN__STD.SOLNONEXTextBoxStr Then
+                If Not CType(c, CLN__STD.SOLNONEXTextBoxStr).bVuotoOk AndAlso c.Text.Trim = "" Then strErr = "deve essere compilato"
+            ElseIf TypeOf c Is CLN__STD.SOLNONEXTextBoxNum Then
+                With CType(c, CLN__STD.SOLNONEXTextBoxNum)
+                    If (.dMin <> 0 OrElse .dMax <> 0) AndAlso (.TextDec < .dMin OrElse .TextDec > .dMax) Then strErr = "deve essere compreso tra " & .dMin & " e " & .dMax
+                End With
+            ElseIf TypeOf c Is CLN__STD.SOLNONEXTextBoxData Then
+                With CType(c, CLN__STD.SOLNONEXTextBoxData)
+                    If c.Text.Trim = "" Then
+                        If Not .bVuotoOk Then strErr = "deve essere compilato"
+                    ElseIf .TextData < .dtMin OrElse .TextData > .dtMax Then
+                        strErr = "deve essere compreso tra " & .dtMin.ToString("dd/MM/yyyy") & " e " & .dtMax.ToString("dd/MM/yyyy")
+                    End If
+                End With
+            End If
+            If strErr <> "" Then
+                oApp.MsgBoxErr(oApp.Tr(Me, 0, "Il campo |" & CType(c, CLN__STD.NTSTextBox).strTitolo & "| " & strErr & "."))
+                Return False
+            End If
+            If Not ControllaValori(c) Then Return False
+        Next
         Return True
     End Function
 
@@ -170,9 +199,15 @@ Public Class FRM__CHIL
     End Function
 
     ''' <summary>Binds to bs each control whose NTSDbField ("table.column") names a column of the
-    ''' source's table.</summary>
+    ''' source's table; they show the row's value again when a column changes or the row is restored.</summary>
     Public Sub NTSFormAddDataBinding(ByVal bs As BindingSource, ByVal frm As Control)
         Dim dv As DataView = TryCast(bs.List, DataView)
+        If dv IsNot Nothing Then
+            RemoveHandler dv.Table.ColumnChanged, AddressOf ColonnaCambiata
+            AddHandler dv.Table.ColumnChanged, AddressOf ColonnaCambiata
+            RemoveHandler dv.Table.RowChanged, AddressOf RigaCambiata
+            AddHandler dv.Table.RowChanged, AddressOf RigaCambiata
+        End If
         For Each c As Control In CampiDb(frm, New List(Of Control))
             Dim strCampo As String = CStr(CObj(c).NTSDbField)
             Dim strTab As String = ""
@@ -185,6 +220,26 @@ Public Class FRM__CHIL
                 If Not dv.Table.Columns.Contains(strCampo) Then Continue For
             End If
             If c.GetType.GetMethod("NTSAddDataBinding") IsNot Nothing Then CObj(c).NTSAddDataBinding(bs, strCampo)
+        Next
+    End Sub
+
+    Private Sub ColonnaCambiata(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        MostraValori(e.Row, e.Column.ColumnName)
+    End Sub
+
+    Private Sub RigaCambiata(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+        If e.Action = DataRowAction.Rollback Then MostraValori(e.Row, "")
+    End Sub
+
+    ''' <summary>The controls bound to column strCampo (to any column when "") of row dr, where it is
+    ''' their current row, show its value again.</summary>
+    Private Sub MostraValori(ByVal dr As DataRow, ByVal strCampo As String)
+        For Each c As Control In CampiDb(Me, New List(Of Control))
+            For Each b As Binding In c.DataBindings
+                Dim bs As BindingSource = TryCast(b.DataSource, BindingSource)
+                If bs Is Nothing OrElse Not TypeOf bs.Current Is DataRowView OrElse CType(bs.Current, DataRowView).Row IsNot dr Then Continue For
+                If strCampo = "" OrElse String.Equals(b.BindingMemberInfo.BindingField, strCampo, StringComparison.OrdinalIgnoreCase) Then b.ReadValue()
+            Next
         Next
     End Sub
 

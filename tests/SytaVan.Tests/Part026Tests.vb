@@ -51,4 +51,42 @@ Public Class Part026Tests
         Assert.False(oHhrm.Salva(False))
         Assert.Equal({"Codice magazzino '9' inesistente", "Inserire un codice registro MAF diverso da zero"}, lMsg.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub CaselleMostranoLaRigaDopoRipristinoERifiuto()
+        oCld.Execute("INSERT INTO tabhhrm (codditt, tb_codhhrm, tb_codmaga, tb_deshhrm, tb_progreg) VALUES ('PROVA', 2, 1, 'Registro cantina', 3)")
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        ' typed, not yet left, then restored (F8): the box shows the row again and nothing is left to save
+        frm.edTb_deshhrm.Text = "Da non salvare"
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbRipristina.PerformClick()
+        Assert.Equal("Registro deposito", frm.edTb_deshhrm.Text)
+        Assert.True(frm.Salva())
+        ' a warehouse the entity refuses: the box shows the 0 the row keeps
+        frm.tlbNuovo.PerformClick()
+        frm.edTb_codmaga.Text = "9"
+        frm.ValidaLastControl()
+        Assert.Equal("0", frm.edTb_codmaga.Text)
+        frm.Dispose()
+        Assert.Equal("Registro deposito", CStr(oCld.OpenRecordset("SELECT tb_deshhrm FROM tabhhrm WHERE tb_codhhrm = 1").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub CaselleFuoriDalleRegoleFermanoIlSalvataggio()
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        frm.tlbNuovo.PerformClick()
+        frm.edTb_codhhrm.Text = "3"
+        frm.edTb_codmaga.Text = "1"
+        Assert.False(frm.Salva())
+        frm.edTb_deshhrm.Text = "Registro imbottigliamento"
+        frm.edTb_codmaga.Text = "0"
+        Assert.False(frm.Salva())
+        Assert.Equal({"ERR: Il campo Descrizione registro MAF deve essere compilato.", "ERR: Il campo Codice magazzino deve essere compreso tra 1 e 9999."}, oApp.Messaggi.ToArray())
+        frm.Dispose()
+        Assert.Equal(1L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tabhhrm").Rows(0)(0)))
+    End Sub
 End Class
