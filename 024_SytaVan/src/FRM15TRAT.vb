@@ -299,7 +299,7 @@ Partial Public Class FRM15TRAT
                 If NTSCInt(Me.edConto.Text) > 0 Then grvTabe.NTSGetCurrentDataRow()("tr_conto") = NTSCInt(Me.edConto.Text)
             End If
             If NTSCInt(grvTabe.GetFocusedRowCellValue(Me.tr_anno).ToString.Trim) = 0 Then
-                If NTSCInt(Me.edConto.Text) > 0 Then grvTabe.NTSGetCurrentDataRow()("tr_anno") = NTSCInt(Me.edAnno.Text)
+                If NTSCInt(Me.edAnno.Text) > 0 Then grvTabe.NTSGetCurrentDataRow()("tr_anno") = NTSCInt(Me.edAnno.Text)
             End If
 
         Catch ex As Exception

@@ -78,4 +78,14 @@ Public Class Part024Tests
         Assert.Contains("BSVITRAT.RPT", IO.File.ReadAllText(strFile))
         frm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub NuovaRigaSenzaSocioPrendeLAnno()
+        Dim frm As FRM15TRAT = Assert.IsType(Of FRM15TRAT)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15TRAT"))
+        frm.Show()
+        Application.DoEvents()
+        frm.tlbNuovo.PerformClick()                              ' no member in the filter
+        Assert.Equal(2026, CInt(frm.grvTabe.NTSGetCurrentDataRow()!tr_anno))
+        frm.Dispose()
+    End Sub
 End Class
