@@ -1422,8 +1422,8 @@ CREATE TABLE tabhhop (
 CREATE TABLE tabhhpamc (
     codditt varchar(12),
     pmc_acquisto varchar(255),
-    pmc_aggmassavol decimal(19,4),
-    pmc_aggmassavolmpf decimal(19,4),
+    pmc_aggmassavol varchar(1),
+    pmc_aggmassavolmpf varchar(1),
     pmc_aggvasca varchar(255),
     pmc_aggvascampf varchar(255),
     pmc_feccia1causale varchar(255),

@@ -95,6 +95,20 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
     End Sub
 
     <Fact>
+    Public Sub SvinaturaDalMostoAKgSeIlParametroESi()
+        Dim frm As FRM15MOCA = Apri()
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_unmis) VALUES ('PROVA', 'MOSTOKG', 'Mosto a kg', 'KG'); UPDATE tabhhpamc SET pmc_mostokgcod = 'MOSTOKG', pmc_aggmassavolmpf = 'S'")
+        frm.dsMoca.Tables("MOVHHCONF").Select("tt_codart = 'UVA01'")(0)!tt_selezionato = "S"
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        oApp.Risposte.Enqueue("VASCA-1")
+        oApp.Risposte.Enqueue("VASCA-2")
+        frm.tlbElabora.PerformClick()
+        ' the svinatura unloads the must in kg (1000 less 40 of stalks and 150 of pomace) and loads it in litres (/ 1.05)
+        Assert.Equal({"MOSTOKG|810", "MOSTO01|771"}, Valori("SELECT mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = 'P' AND mm_numdoc = 502 ORDER BY mm_riga"))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub StampaRegistraIReportDellaPartita()
         Dim frm As FRM15MOCA = Apri()
         Dim strFile As String = IO.Path.Combine(oApp.RptDir, "reports.txt")
