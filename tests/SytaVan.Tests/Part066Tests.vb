@@ -92,16 +92,25 @@ Public Class Part066FormTests
         frm.edAn_conto.Text = "101"
         Assert.True(frm.ApriConferente())
         Assert.Equal("Rossi Mario", frm.edXx_descr1.Text)
-        frm.edAn_cciaa.Text = "AT-123"
-        For Each b As Binding In frm.edAn_cciaa.DataBindings : b.WriteValue() : Next   ' as leaving the box does
+        For Each p As DevExpress.XtraTab.XtraTabPage In frm.tsSoci.TabPages   ' the user goes through every page and box
+            frm.tsSoci.SelectedTabPage = p : Application.DoEvents()
+        Next
+        CType(frm, Form).ValidateChildren()                      ' the new member's codes left as they are
+        For Each v As String() In {({"edAn_cciaa", "AT-123"}), ({"edAn_codfistitolare1", "rssmra80"}), ({"edAn_datnasc", "02/03/1980"})}
+            Dim c As Control = CType(frm, Form).Controls.Find(v(0), True)(0)
+            c.Text = v(1)
+            For Each b As Binding In c.DataBindings : b.WriteValue() : Next   ' as leaving the box does
+        Next
+        Assert.Equal({"INFO: Codice fiscale non corretto"}, oApp.Messaggi.Skip(1))   ' too short
         frm.cbAn_codselez.SelectedIndex = 1                      ' SOSP
         frm.ValidaLastControl()
         Dim dtr As DataRow = frm.dsAnco.Tables("TABHHVISO").NewRow
         frm.dsAnco.Tables("TABHHVISO").Rows.Add(dtr)
         dtr!vs_codiceuva = "UVA2"
         Assert.True(frm.Salva(False))
-        Dim dtt As DataTable = oCld.OpenRecordset("SELECT an_cciaa, an_codselez FROM tabhhsoci WHERE an_conto = 101")
-        Assert.Equal("AT-123|SOSP", String.Join("|", dtt.Rows(0).ItemArray))
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT an_cciaa, an_codselez, an_codfistitolare1, an_codiva FROM tabhhsoci WHERE an_conto = 101")
+        Assert.Equal("AT-123|SOSP|RSSMRA80|0", String.Join("|", dtt.Rows(0).ItemArray))
+        Assert.Equal(New Date(1980, 3, 2), CDate(oCld.OpenRecordset("SELECT an_datnasc FROM tabhhsoci").Rows(0)(0)))
         Assert.Equal("UVA2", oCld.OpenRecordset("SELECT vs_codiceuva FROM tabhhviso WHERE vs_conto = 101").Rows(0)(0))
         CType(frm, Form).Close()
     End Sub
