@@ -136,6 +136,11 @@ Public Class FRMMGCAUM
             oApp.MsgBoxErr(oApp.Tr(Me, 0, "Indicare codice e descrizione della causale"))
             Return False
         End If
-        Return oCleCaum.Salva(False)
+        Try
+            Return oCleCaum.Salva(False)
+        Catch ex As Exception
+            GestErr(ex, Me, "")
+            Return False
+        End Try
     End Function
 End Class

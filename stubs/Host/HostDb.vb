@@ -4,6 +4,7 @@
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
 Public NotInheritable Class HostDb
@@ -57,7 +58,8 @@ Public NotInheritable Class HostDb
             Using tr As DbTransaction = cn.BeginTransaction()
                 Using cmd As DbCommand = cn.CreateCommand()
                     cmd.Transaction = tr
-                    cmd.CommandText = File.ReadAllText(strSchema)
+                    ' text compares without case, as under the company's SQL Server default collation
+                    cmd.CommandText = Regex.Replace(File.ReadAllText(strSchema), "varchar\(\d+\)", "$0 COLLATE NOCASE")
                     cmd.ExecuteNonQuery()
                 End Using
                 tr.Commit()

@@ -162,6 +162,24 @@ Public Class HostStandardClassesTests
         Assert.Equal("Reso da cliente", oCld.OpenRecordset("SELECT tb_descaum FROM tabcaum WHERE tb_codcaum = 7").Rows(0)(0))
     End Sub
     <Fact>
+    Public Sub ReasonsFormShowsTheErrorOfACodeInUse()
+        ' a new reason with code 7, already in use: the entity's error is shown, the form stays open, nothing is written
+        Dim oCld As CLD__BASE = NuovoDb()
+        oCld.Execute("INSERT INTO tabcaum (tb_codcaum, tb_descaum) VALUES (7, 'Reso')")
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Using frm As FRMMGCAUM = CType(HostStart.ApriForm(New CLE__MENU(oApp), "FRMMGCAUM"), FRMMGCAUM)
+            frm.Show()
+            frm.cmdNuovo.PerformClick()
+            frm.edTb_codcaum.Text = "7"
+            frm.edTb_descaum.Text = "Doppione"
+            frm.cmdSalva.PerformClick()
+            Assert.StartsWith("ERR: ", oApp.Messaggi.Last())
+            Assert.Contains("UNIQUE", oApp.Messaggi.Last())
+            Assert.True(frm.Visible)
+        End Using
+        Assert.Equal("Reso", oCld.OpenRecordset("SELECT tb_descaum FROM tabcaum WHERE tb_codcaum = 7").Rows(0)(0))
+    End Sub
+    <Fact>
     Public Sub LotsFromDocumentsAndTheLotMaster()
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oApp As New CLE__APP

@@ -46,6 +46,10 @@ Public Class Part054Tests
             frm.edCodart_Validating(frm.edCodart, New System.ComponentModel.CancelEventArgs)
             Assert.Equal("", frm.edCodart.Text)
             Assert.Contains("ERR: Codice articolo NESSUNO non corretto", oMenu.App.Messaggi)
+            ' codes compare without regard to case, as on SQL Server
+            frm.edCodart.Text = "uvabarb"
+            frm.edCodart_Validating(frm.edCodart, New System.ComponentModel.CancelEventArgs)
+            Assert.Equal({"uvabarb", "Uva Barbera"}, {frm.edCodart.Text, frm.xxCodart.Text})
         End Using
         Assert.Equal(0.55D, CDec(oCld.OpenRecordset("SELECT gp_prezzo FROM hhprzgrado WHERE gp_anno = 2026 AND gp_da = 20.01").Rows(0)(0)))
         Assert.Equal("Uva Dolcetto", oCld.OpenRecordset("SELECT gp_descr FROM hhprzgrado WHERE gp_da = 22.01 AND gp_acconto = '1'").Rows(0)(0))
