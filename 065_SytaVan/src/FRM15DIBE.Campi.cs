@@ -184,6 +184,7 @@ namespace SytaVan
 				foreach (Control c in Controlli())
 				{
 					if (!(c is NTSTextBoxStr || c is NTSComboBox) || !dsDibe.Tables["TABHHDIBE"].Columns.Contains(c.Name.Substring(2))) continue;
+					if (c is NTSComboBox) c.Validated += (s, ev) => ((Control)s).DataBindings[0].ReadValue();	// left with a code its column refuses, it shows the stored one again, as .NET's binding does
 					if (c is NTSComboBox) c.DataBindings.Add("Text", dcDibe, c.Name.Substring(2).ToLower(), true, DataSourceUpdateMode.OnPropertyChanged, "");
 					else ((NTSTextBoxStr)c).NTSDbField = "tabhhdibe." + c.Name.Substring(2).ToLower();
 				}

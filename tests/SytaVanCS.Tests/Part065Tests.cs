@@ -35,5 +35,24 @@ namespace SytaVanCS.Tests
             Assert.Equal("Ortona|IT00ABC12345|BO", oCld.OpenRecordset("SELECT tb_luogospedlocalita || '|' || tb_codiceua || '|' || tb_tipoimballaggio FROM tabhhdibe").Rows[0][0]);
             Assert.Equal(new[] { "ASK: Salvare le modifiche apportate?", "ASK: Salvare le modifiche apportate?" }, oApp.Messaggi.ToArray());
         }
+
+        [Fact]
+        public void LettersInANumberComboShowTheStoredValueAgainOnLeaving()
+        {
+            HostDb.Apri(Path.Combine(Path.GetTempPath(), "sytavan-dibe-" + Guid.NewGuid().ToString("N") + ".db"));
+            var oApp = new CLE__APP { Ditta = "PROVA" };
+            var oCld = new CLD__BASE();
+            oCld.Init(oApp);
+            oCld.Execute("INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_tipologiagaranti) VALUES ('PROVA', 1, 2)");
+            HostLoader.CaricaAssembly();
+            var frm = Assert.IsType<FRM15DIBE>(HostStart.ApriForm(new CLE__MENU(oApp), "FRM15DIBE"));
+            frm.Show();
+            frm.cbTb_TipologiaGaranti.Select();
+            frm.cbTb_TipologiaGaranti.Text = "X";
+            frm.edTb_CodiceUA.Select();
+            Assert.Equal("2", frm.cbTb_TipologiaGaranti.Text);
+            frm.Close();
+            Assert.Empty(oApp.Messaggi);
+        }
     }
 }
