@@ -264,11 +264,11 @@ Partial Public Class FRM15ANCO
             grvTerreni.NTSAllowInsert = False
             grvTerreni.NTSAllowDelete = False
             ' Every edit box and combo is bound to the TABHHSOCI column its name carries (edAn_cciaa:
-            ' an_cciaa), the labels edXx_* to the member's ANAGRA data.
+            ' an_cciaa), and lbXx_codiva to xx_codiva; the labels edXx_* to the member's ANAGRA data.
             For Each c As Control In Controlli(Me, New List(Of Control))
                 Dim p As Reflection.PropertyInfo = c.GetType.GetProperty("NTSDbField")
                 If p Is Nothing OrElse c Is edAn_conto OrElse c.Name.Length < 3 Then Continue For
-                If Not (c.Name.StartsWith("ed") OrElse c.Name.StartsWith("cb") OrElse c.Name.StartsWith("ck")) Then Continue For
+                If Not (c.Name.StartsWith("ed") OrElse c.Name.StartsWith("cb") OrElse c.Name.StartsWith("ck") OrElse c Is lbXx_codiva) Then Continue For
                 p.SetValue(c, "tabhhsoci." & c.Name.Substring(2).ToLower, Nothing)
             Next
             InitControlsBeginEndInit(Me, True)

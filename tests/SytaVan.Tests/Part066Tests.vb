@@ -92,6 +92,7 @@ Public Class Part066FormTests
         frm.edAn_conto.Text = "101"
         Assert.True(frm.ApriConferente())
         Assert.Equal("Rossi Mario", frm.edXx_descr1.Text)
+        Assert.Equal("", frm.lbXx_codiva.Text)                    ' VAT code 0: no description
         For Each p As DevExpress.XtraTab.XtraTabPage In frm.tsSoci.TabPages   ' the user goes through every page and box
             frm.tsSoci.SelectedTabPage = p : Application.DoEvents()
         Next
@@ -102,6 +103,11 @@ Public Class Part066FormTests
             For Each b As Binding In c.DataBindings : b.WriteValue() : Next   ' as leaving the box does
         Next
         Assert.Equal({"INFO: Codice fiscale non corretto"}, oApp.Messaggi.Skip(1))   ' too short
+        oCld.Execute("INSERT INTO tabciva (codditt, tb_codciva, tb_aliq, tb_desciva) VALUES ('PROVA', 22, 22, 'Iva 22%')")
+        For Each v As String In {"22", "0"}
+            frm.edAn_codiva.Text = v : frm.edAn_codiva.DataBindings(0).WriteValue()
+            Assert.Equal(If(v = "22", "Iva 22%", ""), frm.lbXx_codiva.Text)
+        Next
         frm.cbAn_codselez.SelectedIndex = 1                      ' SOSP
         frm.ValidaLastControl()
         Dim dtr As DataRow = frm.dsAnco.Tables("TABHHVISO").NewRow
