@@ -274,7 +274,6 @@ Public Class CLE15DUAR
             If e.ProposedValue.ToString().Trim() <> "0" Then
                 myret = oCldTabe.LeggiVitigno(strDittaCorrente, NTSCShort(e.ProposedValue), 1, strDescr1, strDescr2)
                 If Not myret Then
-                    e.ProposedValue = e.Row.Item(e.Column.ColumnName)
                     If Not myret Then
                         ThrowRemoteEvent(New SOLNONEXEventArgs("", oApp.Tr(Me, 127792254860934760, "Codice vitigno |" & e.ProposedValue.ToString & "| non corretto")))
                         e.ProposedValue = e.Row.Item(e.Column.ColumnName)

@@ -389,7 +389,7 @@ Public Class CLD15COFA
                         "," & DataReg.Year & "," & lControp & ","
 
                 ' MOVIVA follows the same sign rule as PRINOT: positive for "D" and negative
-                ' otherwise.
+                ' otherwise. mi_importo takes the amount, mi_imponib the imponibile.
                 If strDarave = "D" Then
                     strSQL = strSQL &
                         CLN__STD.CStrSQL(strDarave) & "," &
@@ -398,7 +398,7 @@ Public Class CLD15COFA
                         CLN__STD.CDblSQL(AliquotaIva(nCodIva)) & ","
                     strSQL = strSQL &
                         "0," &
-                        CLN__STD.CDblSQL(dImporto) & ",'P','',"
+                        CLN__STD.CDblSQL(dImponib) & ",'P','',"
                 Else
                     strSQL = strSQL &
                         CLN__STD.CStrSQL(strDarave) & "," &
@@ -407,7 +407,7 @@ Public Class CLD15COFA
                         CLN__STD.CDblSQL(AliquotaIva(nCodIva)) & ","
                     strSQL = strSQL &
                         "0," &
-                        CLN__STD.CDblSQL(dImporto * -1) & ",'P','',"
+                        CLN__STD.CDblSQL(dImponib * -1) & ",'P','',"
                 End If
 
                 strSQL = strSQL & "0," &

@@ -67,7 +67,7 @@ Public Class Part055Tests
         Assert.Equal(1, CInt(ds.Tables("DUPARTICO").Rows(1)!xx_livello))
         dtr!new_hhcodviti = 1                                     ' a variety that exists is no new code
         Assert.Equal(0, CInt(dtr!new_hhcodviti))
-        Assert.Single(lMsg)
+        Assert.Equal("Codice vitigno 1 non corretto", Assert.Single(lMsg))' the message names the code typed
         dtr!new_codart = "BOTT75"                                 ' an existing article: its descriptions
         Assert.Equal("Bottiglia 0,75", dtr!new_descr)
 

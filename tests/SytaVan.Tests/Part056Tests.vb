@@ -41,7 +41,7 @@ Public Class Part056Tests
         Dim dtt As DataTable = oCld.OpenRecordset("SELECT pn_conto, pn_darave, pn_importo FROM prinot ORDER BY pn_riga")
         Assert.Equal(3, dtt.Rows.Count)
         Assert.Equal({101, 4001, 3001}, {CInt(dtt.Rows(0)!pn_conto), CInt(dtt.Rows(1)!pn_conto), CInt(dtt.Rows(2)!pn_conto)})
-        Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM moviva").Rows.Count)
+        Assert.Equal(1000, CInt(Assert.Single(oCld.OpenRecordset("SELECT mi_imponib FROM moviva").Rows)(0)))   ' the taxable, as in PRINOT
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM scaden").Rows.Count)
         Assert.Equal(New Date(2026, 12, 31), CDate(oCld.OpenRecordset("SELECT ft_datreg FROM hhtestatafatture").Rows(0)(0)))
         ' posted once: a second run finds nothing left to post
