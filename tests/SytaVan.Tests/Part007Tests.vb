@@ -166,6 +166,9 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
         Application.DoEvents()
         Assert.True(frm.edPmc_codart.Visible)
         Assert.Equal("MOSTO KG", frm.fmMostoKG.Text)
+        ' a label the layout draws narrower than its text in Mono's font is widened to it
+        Dim lb As NTSLabel = frm.lbPmc_acquisto
+        Assert.InRange(lb.Width, TextRenderer.MeasureText(lb.Text, lb.Font, Size.Empty, TextFormatFlags.NoPadding).Width, 1000)
         frm.Dispose()
     End Sub
 End Class

@@ -34,4 +34,18 @@ Public Class Part031Tests
         Assert.True(frm.IsDisposed)
         Assert.Single(oApp.Messaggi, Function(m) m.StartsWith("ASK"))
     End Sub
+
+    <Fact>
+    Public Sub CodiceVitignoPrendeSoloCifre()
+        HostDbProva.NuovoDb().Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_unmis, ar_geslotti) VALUES ('PROVA', 'VINO01', 'Vino', 'BT', 'N')")
+        Dim frm As FRM15ARTI = HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRM15ARTI", "VINO01")
+        frm.Show()
+        ' letters, and a comma in a box without decimals, typed (WM_CHAR, as from the keyboard) are ignored
+        Dim tb As TextBox = frm.edAr_hhcodviti.Controls.OfType(Of TextBox).First
+        For Each c As Char In "a5,b"
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+        Next
+        Assert.Equal("5", frm.edAr_hhcodviti.Text)
+        frm.Dispose()
+    End Sub
 End Class

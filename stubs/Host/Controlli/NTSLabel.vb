@@ -65,9 +65,14 @@ Partial Public Module CLN__STD
         End Property
 
         ''' <summary>At least a line of its font high inside its border, as Mono draws no text in a lower
-        ''' label (13 px).</summary>
+        ''' label (13 px), and at least as wide as its text (Mono's font is wider than the layouts').</summary>
         Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
-            MyBase.SetBoundsCore(x, y, width, Math.Max(height, Font.Height + If(BorderStyle = Windows.Forms.BorderStyle.None, 2, 4)), specified)
+            MyBase.SetBoundsCore(x, y, Math.Max(width, PreferredWidth), Math.Max(height, Font.Height + If(BorderStyle = Windows.Forms.BorderStyle.None, 2, 4)), specified)
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            MyBase.OnTextChanged(e)
+            If PreferredWidth > Width Then Width = PreferredWidth
         End Sub
 
         ''' <summary>Binds the text to a column of the source (read only: a label shows the value).</summary>

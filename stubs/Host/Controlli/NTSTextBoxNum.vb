@@ -33,6 +33,13 @@ Partial Public Module CLN__STD
             DataBindings.Add(b)
         End Sub
 
+        ''' <summary>Ignores the keys that can't make a number, as the host's box does (separators only
+        ''' where the format has decimals).</summary>
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse e.KeyChar = "-"c OrElse (",.".Contains(e.KeyChar) AndAlso NTSFormat.Contains("."))) Then e.Handled = True
+            MyBase.OnKeyPress(e)
+        End Sub
+
         Public Property TextDec As Decimal
             Get
                 Return NTSCDec(Text)
