@@ -70,17 +70,33 @@ Public Class FRM__CHIL
     '-------------------------------------------------------------------------------------------
     ' controls
     '-------------------------------------------------------------------------------------------
-    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the bound edit
-    ''' boxes write their values (combos and check boxes wrote theirs when changed), the grids end the
-    ''' edit of their current row.</summary>
+    ''' <summary>Ends the edits in progress, so their values reach the bound rows: the edit box being
+    ''' edited (the active one) writes its value (the others wrote theirs when left, combos and check
+    ''' boxes when changed), the grids end the edit of their current row.</summary>
     Public Sub ValidaLastControl()
-        ScriviValori(Me)
+        ScriviValori(Me, NTSFindControlFocused(Me))
     End Sub
 
-    Private Shared Sub ScriviValori(ByVal ctlPadre As Control)
+    ' True from a WM_CLOSE (&H10) to the validation its closing runs.
+    Private bChiusura As Boolean
+
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        bChiusura = (m.Msg = &H10)
+        MyBase.WndProc(m)
+    End Sub
+
+    ''' <summary>Closing validates the control being edited only, as on .NET (Mono's closing validates
+    ''' every box, and its boxes write back values nobody changed).</summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        If Not bChiusura Then Return MyBase.ValidateChildren()
+        bChiusura = False
+        Return Validate()
+    End Function
+
+    Private Shared Sub ScriviValori(ByVal ctlPadre As Control, ByVal ctlAttivo As Control)
         For Each c As Control In ctlPadre.Controls
             For Each b As Binding In c.DataBindings
-                If b.DataSourceUpdateMode <> DataSourceUpdateMode.OnValidation Then Continue For
+                If b.DataSourceUpdateMode <> DataSourceUpdateMode.OnValidation OrElse c IsNot ctlAttivo AndAlso Not c.Contains(ctlAttivo) Then Continue For
                 b.WriteValue()
                 If TypeOf b.DataSource Is BindingSource Then CType(b.DataSource, BindingSource).EndEdit()
             Next
@@ -88,7 +104,7 @@ Public Class FRM__CHIL
             If g IsNot Nothing AndAlso TypeOf g.MainView Is DevExpress.XtraGrid.Views.Grid.GridView Then
                 CType(g.MainView, DevExpress.XtraGrid.Views.Grid.GridView).UpdateCurrentRow()
             End If
-            ScriviValori(c)
+            ScriviValori(c, ctlAttivo)
         Next
     End Sub
 

@@ -66,6 +66,7 @@ Public Class Part026Tests
         Assert.True(frm.Salva())
         ' a warehouse the entity refuses: the box shows the 0 the row keeps
         frm.tlbNuovo.PerformClick()
+        frm.edTb_codmaga.Focus()
         frm.edTb_codmaga.Text = "9"
         frm.ValidaLastControl()
         Assert.Equal("0", frm.edTb_codmaga.Text)

@@ -21,8 +21,10 @@ Public Class Part031Tests
         Application.DoEvents()
         Assert.Equal("BIANCO1", CStr(frm.dsArti.Tables("ARTICO").Rows(0)!ar_codart))
         Assert.Equal(1.5D, CLN__STD.NTSCDec(frm.edAr_hhlitri.Text))
+        frm.edAr_hhlitri.Focus()
         frm.edAr_hhlitri.Text = "3"
         ' the description the entity fills for the vine code is shown
+        frm.edAr_hhcodviti.Focus()
         frm.edAr_hhcodviti.Text = "5"
         frm.ValidaLastControl()
         Assert.Equal("Montepulciano", frm.lbXx_hhcodviti.Text)
@@ -33,5 +35,18 @@ Public Class Part031Tests
         frm.Close()
         Assert.True(frm.IsDisposed)
         Assert.Single(oApp.Messaggi, Function(m) m.StartsWith("ASK"))
+    End Sub
+
+    <Fact>
+    Public Sub ApertoEChiusoNonScriveNulla()
+        Dim oCld As CLD__BASE = HostDbProva.NuovoDb()
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_hhtipoart, ar_hhmetodospu, ar_hhnaturaspu) VALUES ('PROVA', 'VINO02', 'Spumante', 'V', 'CHARMAT', 'BRUT')")
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim frm As FRM15ARTI = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ARTI", "VINO02")
+        frm.Show()
+        Application.DoEvents()
+        frm.Close()
+        Assert.Empty(oApp.Messaggi)
+        Assert.Equal("CHARMAT|BRUT", String.Join("|", oCld.OpenRecordset("SELECT ar_hhmetodospu, ar_hhnaturaspu FROM artico").Rows(0).ItemArray))
     End Sub
 End Class

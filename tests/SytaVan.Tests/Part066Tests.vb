@@ -114,4 +114,18 @@ Public Class Part066FormTests
         Assert.Equal("UVA2", oCld.OpenRecordset("SELECT vs_codiceuva FROM tabhhviso WHERE vs_conto = 101").Rows(0)(0))
         CType(frm, Form).Close()
     End Sub
+
+    <Fact>
+    Public Sub AncoOpenedAndClosedAsksNothing()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Part066Tests.Anco(oCld, oApp)
+        Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ANCO")
+        CType(frm, Form).Show()
+        frm.edAn_conto.Text = "101"
+        Assert.True(frm.ApriConferente())
+        Application.DoEvents()
+        CType(frm, Form).Close()
+        Assert.Empty(oApp.Messaggi)
+    End Sub
 End Class

@@ -24,6 +24,7 @@ namespace SytaVanCS.Tests
                 var frm = Assert.IsType<FRM15DIBE>(HostStart.ApriForm(new CLE__MENU(oApp), "FRM15DIBE"));
                 frm.Show();
                 Assert.Equal(new[] { "IT00ABC12345", "BO" }, new[] { frm.edTb_CodiceUA.Text, frm.cbTb_TipoImballaggio.Text });
+                frm.edTb_LuogoSpedLocalita.Focus();
                 frm.edTb_LuogoSpedLocalita.Text = strLocalita;
                 frm.edMatricolaBusiness.Text = "123";           // no column: unbound
                 oApp.Risposte.Enqueue(risposta);

@@ -51,10 +51,17 @@ Partial Public Module CLN__STD
 
         ''' <summary>Binds Checked to a column holding NTSCheckValue/NTSUnCheckValue.</summary>
         Public Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
-            Dim b As New Binding("Checked", bs, strCampo, True, DataSourceUpdateMode.OnPropertyChanged)
+            Dim b As New Binding("Checked", bs, strCampo, True, DataSourceUpdateMode.Never)
             AddHandler b.Format, Sub(s, e) e.Value = (NTSCStr(e.Value) = NTSCheckValue)
             AddHandler b.Parse, Sub(s, e) e.Value = If(CBool(e.Value), NTSCheckValue, NTSUnCheckValue)
             DataBindings.Add(b)
+        End Sub
+
+        ' A change writes the box's value when its row holds the other one (showing the row writes nothing).
+        Private Sub ScriviValore() Handles Me.CheckedChanged
+            For Each b As Binding In DataBindings
+                If b.BindingManagerBase IsNot Nothing AndAlso b.BindingManagerBase.Position >= 0 AndAlso NTSCStr(CType(b.BindingManagerBase.Current, DataRowView)(b.BindingMemberInfo.BindingField)) <> If(Checked, NTSCheckValue, NTSUnCheckValue) Then b.WriteValue()
+            Next
         End Sub
     End Class
 End Module

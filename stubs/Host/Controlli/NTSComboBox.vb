@@ -10,8 +10,17 @@ Partial Public Module CLN__STD
         Public Event SelectedValueChanged As EventHandler
 
         Public Sub New()
-            AddHandler SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedValueChanged(Me, e)
+            AddHandler SelectedIndexChanged, Sub(s, e) If Not MostraLaRiga() Then RaiseEvent SelectedValueChanged(Me, e)
         End Sub
+
+        ' The binding of NTSAddDataBinding; True when the combo shows the value its row holds (the
+        ' binding showing the row): nothing to write.
+        Private oLegame As Binding
+        Private Function MostraLaRiga() As Boolean
+            If oLegame Is Nothing OrElse oLegame.BindingManagerBase Is Nothing OrElse oLegame.BindingManagerBase.Position < 0 Then Return False
+            Dim drv As DataRowView = TryCast(oLegame.BindingManagerBase.Current, DataRowView)
+            Return drv IsNot Nothing AndAlso NTSCStr(drv(oLegame.BindingMemberInfo.BindingField)) = NTSCStr(SelectedValue)
+        End Function
 
         Public Property SOLNONEXDbField As String
             Get
@@ -44,7 +53,8 @@ Partial Public Module CLN__STD
         End Property
 
         Public Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
-            DataBindings.Add("SelectedValue", bs, strCampo, True, DataSourceUpdateMode.OnPropertyChanged)
+            oLegame = New Binding("SelectedValue", bs, strCampo, True, DataSourceUpdateMode.OnPropertyChanged)
+            DataBindings.Add(oLegame)
         End Sub
     End Class
 End Module
