@@ -71,8 +71,8 @@ Public Class FRM__CHIL
     ' controls
     '-------------------------------------------------------------------------------------------
     ''' <summary>Ends the edits in progress, so their values reach the bound rows: the edit box being
-    ''' edited (the active one) writes its value (the others wrote theirs when left, combos and check
-    ''' boxes when changed), the grids end the edit of their current row.</summary>
+    ''' edited (the active one) writes its value when changed (the others wrote theirs when left, combos
+    ''' and check boxes when changed), the bound rows and the grids' current rows end their edit.</summary>
     Public Sub ValidaLastControl()
         ScriviValori(Me, NTSFindControlFocused(Me))
     End Sub
@@ -85,19 +85,24 @@ Public Class FRM__CHIL
         MyBase.WndProc(m)
     End Sub
 
-    ''' <summary>Closing validates the control being edited only, as on .NET (Mono's closing validates
-    ''' every box, and its boxes write back values nobody changed).</summary>
+    ''' <summary>Closing ends the edit of the control being edited only, as .NET's closing validates the
+    ''' active control (Mono's validates every box, and its boxes write back values nobody changed).</summary>
     Public Overrides Function ValidateChildren() As Boolean
         If Not bChiusura Then Return MyBase.ValidateChildren()
         bChiusura = False
-        Return Validate()
+        ValidaLastControl()
+        Return True
     End Function
 
-    Private Shared Sub ScriviValori(ByVal ctlPadre As Control, ByVal ctlAttivo As Control)
+    ' The text each bound box showed when it last read or wrote its row: a box still showing it has no edit to end.
+    Private ReadOnly dicTesto As New Dictionary(Of Binding, String)
+
+    Private Sub ScriviValori(ByVal ctlPadre As Control, ByVal ctlAttivo As Control)
         For Each c As Control In ctlPadre.Controls
             For Each b As Binding In c.DataBindings
-                If b.DataSourceUpdateMode <> DataSourceUpdateMode.OnValidation OrElse c IsNot ctlAttivo AndAlso Not c.Contains(ctlAttivo) Then Continue For
-                b.WriteValue()
+                Dim strTesto As String = Nothing
+                If b.DataSourceUpdateMode = DataSourceUpdateMode.OnValidation AndAlso (c Is ctlAttivo OrElse c.Contains(ctlAttivo)) AndAlso
+                   Not (dicTesto.TryGetValue(b, strTesto) AndAlso strTesto = c.Text) Then b.WriteValue()
                 If TypeOf b.DataSource Is BindingSource Then CType(b.DataSource, BindingSource).EndEdit()
             Next
             Dim g As DevExpress.XtraGrid.GridControl = TryCast(c, DevExpress.XtraGrid.GridControl)
@@ -236,6 +241,11 @@ Public Class FRM__CHIL
                 If Not dv.Table.Columns.Contains(strCampo) Then Continue For
             End If
             If c.GetType.GetMethod("NTSAddDataBinding") IsNot Nothing Then CObj(c).NTSAddDataBinding(bs, strCampo)
+            For Each b As Binding In c.DataBindings
+                If dicTesto.ContainsKey(b) Then Continue For
+                dicTesto(b) = c.Text
+                AddHandler b.BindingComplete, Sub(s, e) dicTesto(e.Binding) = e.Binding.Control.Text
+            Next
         Next
     End Sub
 

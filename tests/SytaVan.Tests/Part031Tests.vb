@@ -47,6 +47,12 @@ Public Class Part031Tests
         Application.DoEvents()
         frm.Close()
         Assert.Empty(oApp.Messaggi)
-        Assert.Equal("CHARMAT|BRUT", String.Join("|", oCld.OpenRecordset("SELECT ar_hhmetodospu, ar_hhnaturaspu FROM artico").Rows(0).ItemArray))
+        ' the type the user picks is written and saved
+        frm = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ARTI", "VINO02")
+        frm.Show()
+        frm.cbAr_hhtipoart.SelectedValue = "S"
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.Close()
+        Assert.Equal("S|CHARMAT|BRUT", String.Join("|", oCld.OpenRecordset("SELECT ar_hhtipoart, ar_hhmetodospu, ar_hhnaturaspu FROM artico").Rows(0).ItemArray))
     End Sub
 End Class

@@ -125,7 +125,12 @@ Public Class Part066FormTests
         frm.edAn_conto.Text = "101"
         Assert.True(frm.ApriConferente())
         Application.DoEvents()
-        CType(frm, Form).Close()
+        Assert.True(frm.Salva(True))                             ' as closing does: nothing changed, nothing asked
+        frm.edAn_cciaa.Focus()
+        frm.edAn_cciaa.Text = "AT-1"
+        Assert.True(frm.Salva(False))
+        CType(frm, Form).Close()                                 ' right after a save
         Assert.Empty(oApp.Messaggi)
+        Assert.Equal("AT-1", oCld.OpenRecordset("SELECT an_cciaa FROM tabhhsoci").Rows(0)(0))
     End Sub
 End Class
