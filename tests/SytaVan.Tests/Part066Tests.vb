@@ -120,4 +120,23 @@ Public Class Part066FormTests
         Assert.Equal("UVA2", oCld.OpenRecordset("SELECT vs_codiceuva FROM tabhhviso WHERE vs_conto = 101").Rows(0)(0))
         CType(frm, Form).Close()
     End Sub
+
+    <Fact>
+    Public Sub AncoOpenedAndClosedAsksNothing()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Part066Tests.Anco(oCld, oApp)
+        Dim frm As Object = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ANCO")
+        CType(frm, Form).Show()
+        frm.edAn_conto.Text = "101"
+        Assert.True(frm.ApriConferente())
+        Application.DoEvents()
+        Assert.True(frm.Salva(True))                             ' as closing does: nothing changed, nothing asked
+        frm.edAn_cciaa.Focus()
+        frm.edAn_cciaa.Text = "AT-1"
+        Assert.True(frm.Salva(False))
+        CType(frm, Form).Close()                                 ' right after a save
+        Assert.Empty(oApp.Messaggi)
+        Assert.Equal("AT-1", oCld.OpenRecordset("SELECT an_cciaa FROM tabhhsoci").Rows(0)(0))
+    End Sub
 End Class
