@@ -44,10 +44,24 @@ Public Class Part031Tests
         frm.Show()
         ' letters, and a comma in a box without decimals, typed (WM_CHAR, as from the keyboard) are ignored
         Dim tb As TextBox = frm.edAr_hhcodviti.Controls.OfType(Of TextBox).First
-        For Each c As Char In "a5,b"
-            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
-        Next
+        Dim Digita = Sub(str As String)
+                         For Each c As Char In str
+                             GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+                         Next
+                     End Sub
+        Digita("a5,b")
         Assert.Equal("5", frm.edAr_hhcodviti.Text)
+        ' "-" only as the first character, once; in the litres only the machine's decimal separator, once
+        Digita("1-0")
+        tb.Select(0, 0)
+        Digita("-")
+        tb.Select(0, 0)
+        Digita("7-")
+        Assert.Equal("-510", frm.edAr_hhcodviti.Text)
+        Dim strSep As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        tb = frm.edAr_hhlitri.Controls.OfType(Of TextBox).First
+        Digita("2" & If(strSep = ".", ",", ".") & strSep & "2" & strSep & "5")
+        Assert.Equal("2" & strSep & "25", frm.edAr_hhlitri.Text)
         frm.Dispose()
     End Sub
 

@@ -33,10 +33,13 @@ Partial Public Module CLN__STD
             DataBindings.Add(b)
         End Sub
 
-        ''' <summary>Ignores the keys that can't make a number, as the host's box does (separators only
-        ''' where the format has decimals).</summary>
+        ''' <summary>Ignores the keys that can't make a number, as the host's box does ("-" only first, nothing
+        ''' before it; the machine's decimal separator once, only where the format has decimals).</summary>
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
-            If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse e.KeyChar = "-"c OrElse (",.".Contains(e.KeyChar) AndAlso NTSFormat.Contains("."))) Then e.Handled = True
+            Dim tb As TextBox = DirectCast(Inner, TextBox)
+            Dim strResto As String = Text.Remove(tb.SelectionStart, tb.SelectionLength)
+            Dim strSep As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            If Not Char.IsControl(e.KeyChar) AndAlso (tb.SelectionStart = 0 AndAlso strResto.StartsWith("-") OrElse Not (Char.IsDigit(e.KeyChar) OrElse (e.KeyChar = "-"c AndAlso tb.SelectionStart = 0 AndAlso Not strResto.Contains("-")) OrElse (e.KeyChar = strSep AndAlso NTSFormat.Contains(".") AndAlso Not strResto.Contains(strSep)))) Then e.Handled = True
             MyBase.OnKeyPress(e)
         End Sub
 
