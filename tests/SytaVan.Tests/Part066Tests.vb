@@ -57,6 +57,32 @@ Public Class Part066Tests
     End Sub
 
     <Fact>
+    Public Sub DocKilogramsSavedAsNumbersOnTheItalianMachine()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Dim oCld As CLD__BASE = NuovoDb()
+            Dim oCle As CLE15ANCO = Anco(oCld, New CLE__APP With {.Ditta = "PROVA"})
+            oCle.iConto = 101
+            Dim ds As DataSet = Nothing
+            Assert.True(oCle.Apri("PROVA", ds))
+            For Each nSup As Integer In {5200, 900}                 ' 120 q/ha: 62,4 and 10,8 kg
+                Dim dtr As DataRow = ds.Tables("TABHHVISO").NewRow
+                ds.Tables("TABHHVISO").Rows.Add(dtr)
+                dtr!vs_codiceuva = "UVA1" : dtr!vs_suptotale = nSup : dtr!vs_supvitata = nSup : dtr!vs_supdoc = nSup : dtr!vs_produttivo = "S"
+            Next
+            Assert.True(oCle.Salva(False))
+            Dim o As Object = Nothing, strErr As String = ""
+            Assert.True(NTSIstanziaDll("", "", "BN15CONF", "BD15CONF", o, strErr), strErr)
+            Dim oConf As CLD15CONF = CType(o, CLD15CONF)
+            oConf.Init(New CLE__APP With {.Ditta = "PROVA"})
+            Assert.Equal(73D, oConf.QtaDisponibile("PROVA", 101, "UVA1", True, 0))   ' 73,2 taken whole
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LookupsOfThePrintDialog()
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
