@@ -84,8 +84,8 @@ Public Class CLE__BASE
     End Sub
 
     Private Sub ColonnaCambiata(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-        ' A bound control writing back the value the row already holds is no change.
-        If Not e.Row.HasVersion(DataRowVersion.Original) OrElse Not Equals(e.Row(e.Column, DataRowVersion.Original), e.Row(e.Column)) Then bHasChanges = True
+        ' A bound control writing back the value the row already holds (a new row: its default) is no change.
+        If Not Equals(If(e.Row.HasVersion(DataRowVersion.Original), e.Row(e.Column, DataRowVersion.Original), e.Column.DefaultValue), e.Row(e.Column)) Then bHasChanges = True
         AfterColUpdate(sender, e)
     End Sub
 
@@ -111,11 +111,10 @@ Public Class CLE__BASE
         Return bHasChanges
     End Function
 
-    ''' <summary>Adds a new row (with the columns' default values).</summary>
+    ''' <summary>Adds a new row (with the columns' default values): a change from the first value written into it.</summary>
     Public Overridable Sub Nuovo()
         Try
             dsShared.Tables(strNomeTabella).Rows.Add(dsShared.Tables(strNomeTabella).NewRow())
-            bHasChanges = True
         Catch ex As Exception
             Errore(ex)
         End Try

@@ -35,6 +35,20 @@ Public Class Part026Tests
     End Sub
 
     <Fact>
+    Public Sub NuovoRegistroNonToccatoSiChiude()
+        oCld.Execute("DELETE FROM tabhhrm")
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        ' an empty table opens on a new record: closed untouched, it asks nothing and writes nothing
+        Assert.Equal(DataRowState.Added, frm.dsHhrm.Tables("TABHHRM").Rows(0).RowState)
+        frm.Close()
+        Assert.True(frm.IsDisposed)
+        Assert.Empty(oApp.Messaggi)
+        Assert.Equal(0L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tabhhrm").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub CodiceZeroEMagazzinoInesistenteSonoRifiutati()
         Dim obj As Object = Nothing, strErr As String = ""
         Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHRM", "BE15HHRM", obj, strErr, False, "", ""), strErr)
@@ -80,6 +94,7 @@ Public Class Part026Tests
         frm.Show()
         Application.DoEvents()
         frm.tlbNuovo.PerformClick()
+        frm.edTb_codhhrm.Focus()
         frm.edTb_codhhrm.Text = "3"
         frm.edTb_codmaga.Text = "1"
         Assert.False(frm.Salva())
