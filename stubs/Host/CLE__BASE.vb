@@ -106,15 +106,27 @@ Public Class CLE__BASE
         Return True
     End Function
 
-    ''' <summary>True when rows were changed since the last Apri or Salva.</summary>
+    ''' <summary>True when rows were changed since the last Apri or Salva (a new row nobody typed in is then dropped).</summary>
     Public Overridable Function RecordIsChanged() As Boolean
+        If bHasChanges Then ScartaNuoviNonToccati(Nothing)
         Return bHasChanges
     End Function
 
-    ''' <summary>Adds a new row (with the columns' default values): a change from the first value written into it.</summary>
+    ''' <summary>Drops the new rows but drTieni that hold only their columns' defaults: nobody typed in them, they are no record.</summary>
+    Private Sub ScartaNuoviNonToccati(ByVal drTieni As DataRow)
+        Dim bChanges As Boolean = bHasChanges
+        For Each dr As DataRow In dsShared.Tables(strNomeTabella).Select(Nothing, Nothing, DataViewRowState.Added)
+            If dr IsNot drTieni AndAlso dr.Table.Columns.Cast(Of DataColumn).All(Function(c) Equals(dr(c), c.DefaultValue)) Then dr.Delete()
+        Next
+        bHasChanges = bChanges
+    End Sub
+
+    ''' <summary>Adds a new row (with the columns' default values), in place of one left untouched: a change from the first value written into it.</summary>
     Public Overridable Sub Nuovo()
         Try
-            dsShared.Tables(strNomeTabella).Rows.Add(dsShared.Tables(strNomeTabella).NewRow())
+            Dim dr As DataRow = dsShared.Tables(strNomeTabella).NewRow()
+            dsShared.Tables(strNomeTabella).Rows.Add(dr)
+            ScartaNuoviNonToccati(dr)
         Catch ex As Exception
             Errore(ex)
         End Try
@@ -134,10 +146,11 @@ Public Class CLE__BASE
         End Try
     End Function
 
-    ''' <summary>Writes the changed rows (TestPreSalva first, unless deleting).</summary>
+    ''' <summary>Writes the changed rows but the untouched new ones (TestPreSalva first, unless deleting).</summary>
     Public Overridable Function Salva(ByVal bDelete As Boolean) As Boolean
         Try
             If Not bDelete AndAlso Not TestPreSalva() Then Return False
+            ScartaNuoviNonToccati(Nothing)
             Dim dt As DataTable = dsShared.Tables(strNomeTabella)
             If Not ocldBase.ScriviTabellaSemplice(strDittaCorrente, strNomeTabella, dt, strActLogProg, strActLogNomOggLog, strActLogDesLog) Then Return False
             bHasChanges = False

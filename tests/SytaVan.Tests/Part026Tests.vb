@@ -49,6 +49,28 @@ Public Class Part026Tests
     End Sub
 
     <Fact>
+    Public Sub NuovoRegistroLasciatoNonSiScrive()
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        ' a new record left untouched is no record: the register before it is changed and saved, then deleted
+        frm.tlbNuovo.PerformClick()
+        frm.tlbPrecedente.PerformClick()
+        frm.edTb_deshhrm.Text = "Registro cantina"
+        frm.edTb_deshhrm.DataBindings(0).WriteValue()
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        Assert.True(frm.Salva())
+        Assert.Equal("1|Registro cantina", String.Join(";", oCld.OpenRecordset("SELECT tb_codhhrm, tb_deshhrm FROM tabhhrm").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & r(1).ToString)))
+        frm.tlbNuovo.PerformClick()
+        frm.tlbPrecedente.PerformClick()
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbCancella.PerformClick()
+        Assert.Equal(0L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tabhhrm").Rows(0)(0)))
+        Assert.Empty(oApp.Messaggi.Where(Function(m) m.StartsWith("ERR")))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub CodiceZeroEMagazzinoInesistenteSonoRifiutati()
         Dim obj As Object = Nothing, strErr As String = ""
         Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHRM", "BE15HHRM", obj, strErr, False, "", ""), strErr)
