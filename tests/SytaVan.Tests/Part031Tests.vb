@@ -62,7 +62,11 @@ Public Class Part031Tests
         tb = frm.edAr_hhlitri.Controls.OfType(Of TextBox).First
         Digita("2" & If(strSep = ".", ",", ".") & strSep & "2" & strSep & "5")
         Assert.Equal("2" & strSep & "25", frm.edAr_hhlitri.Text)
-        frm.Dispose()
+        ' a lone "-" is no number: the vine code is left empty and the form closes
+        frm.edAr_hhcodviti.Focus()
+        frm.edAr_hhcodviti.Text = "-"
+        frm.Close()
+        Assert.True(frm.IsDisposed)
     End Sub
 
     <Fact>

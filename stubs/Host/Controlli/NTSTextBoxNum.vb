@@ -25,11 +25,11 @@ Partial Public Module CLN__STD
             NTSFormat = "0"
         End Sub
 
-        ''' <summary>Binds the text to a numeric column; an empty box leaves it empty, as under .NET
-        ''' (Mono's binding cannot read "" as a number and then keeps the focus and the form open).</summary>
+        ''' <summary>Binds the text to a numeric column; an empty box, or one holding no number ("-", ","),
+        ''' leaves it empty (Mono's binding cannot read it as a number and then keeps the focus and the form open).</summary>
         Public Overrides Sub NTSAddDataBinding(ByVal bs As BindingSource, ByVal strCampo As String)
             Dim b As New Binding("Text", bs, strCampo, True, DataSourceUpdateMode.OnValidation, "")
-            AddHandler b.Parse, Sub(s, e) If NTSCStr(e.Value).Trim = "" Then e.Value = DBNull.Value
+            AddHandler b.Parse, Sub(s, e) If Not Decimal.TryParse(NTSCStr(e.Value), Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, Nothing) Then e.Value = DBNull.Value
             DataBindings.Add(b)
         End Sub
 
