@@ -1028,24 +1028,21 @@ namespace AcciseAuto
                 using (AZIENDADB ctx = new AZIENDADB(ConnessioneAzienda))
                     {
 
-                    // Uses the same "XXXX" filter as CaricaDocumento to stamp the rows with the
-                    // sent file name. Movements and guarantees are saved in separate contexts, so
+                    // Stamps only the rows loaded by CaricaDocumento, and so written to the file,
+                    // with the sent file name. Movements and guarantees are saved in separate contexts, so
                     // a failure on the second save leaves the movements already stamped.
-                    foreach (MOVHHDAA item in ctx.dsMOVHHDAA
-                       .Where(f => f.mm_nomefile == "XXXX")
-                           .OrderBy(f => f.mm_dataspedizione)
-                               .ThenBy(f => f.mm_progressivorecord))
+                    foreach (MOVHHDAA item in MOVIMENTI)
                         {
+                        ctx.dsMOVHHDAA.Attach(item);
                         item.mm_nomefile = NomeFlusso;
                         }
                     ctx.SaveChanges();
                     }
                 using (AZIENDADB ctx = new AZIENDADB(ConnessioneAzienda))
                     {
-                    foreach (MOVHHACC item in ctx.dsMOVHHACC
-                       .Where(f => f.ma_nomefile == "XXXX")
-                           .OrderBy(f => f.ma_datagaranzia))
+                    foreach (MOVHHACC item in GARANZIE)
                         {
+                        ctx.dsMOVHHACC.Attach(item);
                         item.ma_nomefile = NomeFlusso;
                         }
                     ctx.SaveChanges();
