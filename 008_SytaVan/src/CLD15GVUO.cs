@@ -222,8 +222,8 @@ namespace SytaVan
 				{
 					if (string.Compare(CLN__STD.NTSCStr((PreRowC["tm_hhvuoto" + i])).Trim(), "", StringComparison.Ordinal) != 0)
 					{
-						// With no column filled, the statement has an empty SET and fails, and
-						// false is returned after the movements were already written.
+						// With no column filled, the statement would have an empty SET, so it
+						// is not run.
 						if (! firstLine)
 						{
 							strSql = strSql + ",";
@@ -250,7 +250,8 @@ namespace SytaVan
 				strSql = strSql + " WHERE codditt = " + CLN__STD.CStrSQL(PreRowC["codditt"]) + " AND tm_tipork = " + CLN__STD.CStrSQL(PreRowC["tm_tipork"]) + " AND tm_anno = " + CLN__STD.NTSCInt(PreRowC["tm_anno"]) + " AND tm_serie = " + CLN__STD.CStrSQL(PreRowC["tm_serie"]) + " AND tm_numdoc = " + CLN__STD.NTSCInt(PreRowC["tm_numdoc"]) + " ";
                 
                 //Update dei resi vuoti
-                this.Execute(strSql, CLE__APP.DBTIPO.DB_SECONDARIO, null);
+                if (!firstLine)
+                    this.Execute(strSql, CLE__APP.DBTIPO.DB_SECONDARIO, null);
 				
 				argOK = true;
 			}

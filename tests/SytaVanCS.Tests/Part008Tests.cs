@@ -71,10 +71,10 @@ namespace SytaVanCS.Tests
         public void ResoAZeroCancellaIlMovimentoENessunResoNonSalva()
         {
             DataSet ds = Leggi();
-            // nothing returned and no slot filled: the statement has an empty SET, Salva says false
+            // nothing returned and no slot filled: the document has no column to write, Salva succeeds
             var oApp = CLE__APP.AppCorrente;
-            Assert.False(oGvuo.Salva("PROVA", ds));
-            Assert.Contains(oApp.Messaggi, m => m.StartsWith("ERR: "));
+            Assert.True(oGvuo.Salva("PROVA", ds));
+            Assert.DoesNotContain(oApp.Messaggi, m => m.StartsWith("ERR: "));
             ds.Tables["SALHHVUO"].Select("sv_codart = 'FUSTO20'")[0]["sv_reso"] = 2;
             Assert.True(oGvuo.Salva("PROVA", ds));
             ds.Tables["SALHHVUO"].Select("sv_codart = 'FUSTO20'")[0]["sv_reso"] = 0;
