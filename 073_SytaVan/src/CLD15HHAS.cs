@@ -81,9 +81,9 @@ namespace SytaVan
 				myQuery = myQuery + " FROM tabcage";
 				// The join has no condition on tabcage, so every agent is paired with the one
 				// article row; an article code missing from artico inserts nothing.
-				myQuery = myQuery + " INNER JOIN artico ON ar_codart = "+CStrSQL(sCodart);
-				myQuery = myQuery + " WHERE tb_codcage NOT IN (SELECT tb_codhhcage FROM tabhhas";
-				myQuery = myQuery + " WHERE tb_anno = " + nAnno.ToString()+ " AND tb_codhhar = " + CStrSQL(sCodart) + ")";
+				myQuery = myQuery + " INNER JOIN artico ON ar_codart = "+CStrSQL(sCodart) + " AND artico.codditt = " + CStrSQL(strDitta);
+				myQuery = myQuery + " WHERE tabcage.codditt = " + CStrSQL(strDitta) + " AND tb_codcage NOT IN (SELECT tb_codhhcage FROM tabhhas";
+				myQuery = myQuery + " WHERE tabhhas.codditt = " + CStrSQL(strDitta) + " AND tb_anno = " + nAnno.ToString()+ " AND tb_codhhar = " + CStrSQL(sCodart) + ")";
 				Execute(myQuery);
 				// True only means the statement ran, not that any row was added.
 				esito = true;
@@ -189,6 +189,8 @@ namespace SytaVan
 				ProjectData.SetProjectError(Err);
 				Exception e = Err;
 				oThis = this;
+				if (IsInTrans) { AnnullaTrans(); }
+				if (myCnn != null) { myCnn.Close(); }
 				GestErr(e, ref oThis, myQuery);
 				esito = false;
 				ProjectData.ClearProjectError();
