@@ -49,9 +49,9 @@ Public Class CLD15HHAS
       sSQL = "INSERT INTO tabhhas (tb_anno, tb_codhhar, tb_deshhar, tb_codhhcage, tb_deshhcage, tb_qtaasse, tb_qtaord, tb_controllo, codditt) "
       sSQL &= "SELECT " & nAnno.ToString & ", " & CStrSQL(sCodart) & ", ar_descr, tb_codcage, tb_descage, 0, 0, " & CStrSQL(sControllo) & ", " & CStrSQL(strDitta)
       sSQL &= " FROM tabcage"
-      sSQL &= " INNER JOIN artico ON ar_codart = " & CStrSQL(sCodart)
-      sSQL &= " WHERE tb_codcage NOT IN (SELECT tb_codhhcage FROM tabhhas"
-      sSQL &= " WHERE tb_anno = " & nAnno.ToString
+      sSQL &= " INNER JOIN artico ON ar_codart = " & CStrSQL(sCodart) & " AND artico.codditt = " & CStrSQL(strDitta)
+      sSQL &= " WHERE tabcage.codditt = " & CStrSQL(strDitta) & " AND tb_codcage NOT IN (SELECT tb_codhhcage FROM tabhhas"
+      sSQL &= " WHERE tabhhas.codditt = " & CStrSQL(strDitta) & " AND tb_anno = " & nAnno.ToString
       sSQL &= " AND tb_codhhar = " & CStrSQL(sCodart) & ")"
 
       Execute(sSQL)
@@ -141,6 +141,8 @@ Public Class CLD15HHAS
       End If
 
     Catch ex As Exception
+      If IsInTrans Then AnnullaTrans()
+      If cnNew IsNot Nothing Then cnNew.Close()
       Throw New NTSException(GestError(ex, Me, strSQL, _
                                          oApp.InfoError))
     End Try

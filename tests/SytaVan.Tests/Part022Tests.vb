@@ -20,9 +20,13 @@ Public Class Part022Tests
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oCle As CLE15HHAS = Entita(oCld)
         oCle.strDittaCorrente = "PROVA"
+        ' another company with the same article, its own agent 3, and agent 1 already assigned there
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('ALTRA', 'VINO1', 'Altro vino')")
+        oCld.Execute("INSERT INTO tabcage (codditt, tb_codcage, tb_descage) VALUES ('ALTRA', 3, 'Verdi')")
+        oCld.Execute("INSERT INTO tabhhas (codditt, tb_anno, tb_codhhar, tb_codhhcage) VALUES ('ALTRA', 2026, 'VINO1', 1)")
         Assert.True(oCle.CaricaAgentiMancanti(2026, "VINO1", "N"))
         Assert.True(oCle.CaricaAgentiMancanti(2026, "VINO1", "N"))   ' agents already there are not added again
-        Dim dtt As DataTable = oCld.OpenRecordset("SELECT * FROM tabhhas ORDER BY tb_codhhcage")
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT * FROM tabhhas WHERE codditt = 'PROVA' ORDER BY tb_codhhcage")
         Assert.Equal(2, dtt.Rows.Count)
         Assert.Equal("Vino rosso", dtt.Rows(0)!tb_deshhar)
         Assert.Equal("Bianchi", dtt.Rows(1)!tb_deshhcage)
@@ -36,7 +40,7 @@ Public Class Part022Tests
         oCld.Execute("INSERT INTO movord (codditt, mo_tipork, mo_anno, mo_serie, mo_numord, mo_riga, mo_codart, mo_quant, mo_datcons) VALUES ('PROVA', 'O', 2026, 'A', 2, 1, 'VINO1', 9, '2026-03-01 00:00:00')")
         oCld.Execute("UPDATE tabhhas SET tb_qtaord = 99 WHERE tb_codhhcage = 2")
         Assert.True(oCle.RicalcoloPrenotato(2026))
-        dtt = oCld.OpenRecordset("SELECT tb_codhhcage, tb_qtaord FROM tabhhas ORDER BY tb_codhhcage")
+        dtt = oCld.OpenRecordset("SELECT tb_codhhcage, tb_qtaord FROM tabhhas WHERE codditt = 'PROVA' ORDER BY tb_codhhcage")
         Assert.Equal(15D, CDec(dtt.Rows(0)!tb_qtaord))
         Assert.Equal(0D, CDec(dtt.Rows(1)!tb_qtaord))
     End Sub
