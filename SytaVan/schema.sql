@@ -2766,15 +2766,14 @@ ALTER TABLE testmagc ADD COLUMN tm_hhconsvuoto60 decimal(19,4);
 ALTER TABLE testmagc ADD COLUMN tm_hhresovuoto60 decimal(19,4);
 -- end of the host standard classes' block
 
--- 041+071 (TELE), 007+029 (MOCA, PAMC): columns their SQL and rows read that the tables above lack.
+-- TELE, MOCA and PAMC: columns their SQL and rows read that the tables above lack.
 ALTER TABLE tabhhva ADD COLUMN tb_capacita decimal(19,4);
 ALTER TABLE tabhhpamc ADD COLUMN pmc_codart varchar(50);
 ALTER TABLE tabtpbf ADD COLUMN tb_tmagazz smallint;
 ALTER TABLE tabmaga ADD COLUMN tb_magconto int;
--- end of the 041/071/007/029 block
+-- end of the TELE/MOCA/PAMC block
 
--- P5: 060 (HHVI), 061 (HHCN), 069 (RECS), 070+072 (HHRI), 074 (DIBE), 044+062 (HHLC): columns their
--- SQL and rows read that the tables above lack.
+-- HHVI, HHCN, RECS, HHRI, DIBE and HHLC: columns their SQL and rows read that the tables above lack.
 ALTER TABLE tabhhcn ADD COLUMN tb_pezzi int;
 ALTER TABLE tabhhdibe ADD COLUMN tb_codfiem int;
 ALTER TABLE tabhhdibe ADD COLUMN tb_codfiri int;
@@ -2799,8 +2798,8 @@ ALTER TABLE testhhdaa ADD COLUMN tm_hhdatfat datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatacalce datetime;
 ALTER TABLE testhhdaa ADD COLUMN tm_hhdatachiusura datetime;
 ALTER TABLE movmag ADD COLUMN mm_numprogressivodaa int;
--- end of the P5 block
--- 038 040 (P4): work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
+-- end of the HHVI/HHCN/RECS/HHRI/DIBE/HHLC block
+-- HHRC: work tables of the MCR register prints, filled by the stored procedure SPStampaMCR;
 -- the project's SQL and the reports' selection name only these columns.
 CREATE TABLE tthhmmcr (
     codditt varchar(12),
@@ -2811,7 +2810,7 @@ CREATE TABLE tthhrmcr (
     instid int
 );
 
--- P6: 050 (VEHHED), 056 (COFA): columns their SQL and rows read that the tables above lack.
+-- VEHHED and COFA: columns their SQL and rows read that the tables above lack.
 ALTER TABLE tabanaz ADD COLUMN tb_uffiva varchar(255);
 ALTER TABLE tabanaz ADD COLUMN tb_reanum varchar(255);
 ALTER TABLE tabanaz ADD COLUMN tb_reacapsoc decimal(19,4);
@@ -2821,9 +2820,9 @@ ALTER TABLE tabtpbf ADD COLUMN tb_vcodcen int;
 ALTER TABLE tabtpbf ADD COLUMN tb_causec smallint;
 ALTER TABLE tabtpbf ADD COLUMN tb_testci varchar(1);
 ALTER TABLE tabcauc ADD COLUMN tb_codcauc int;
--- end of the P6 block
+-- end of the VEHHED/COFA block
 
--- P7: 020 (CLFVEBOLL/CLHVEBOLL): a customer's points promotion rows (PromoApri/PromoSalva). No file
+-- CLFVEBOLL/CLHVEBOLL: a customer's points promotion rows (PromoApri/PromoSalva). No file
 -- names its columns: the customer and row number key them; date, description and points hold a row.
 CREATE TABLE movhhpromo (
     codditt varchar(12),
@@ -2834,12 +2833,12 @@ CREATE TABLE movhhpromo (
     mpr_punti decimal(19,4),
     PRIMARY KEY (codditt, mpr_conto, mpr_riga)
 );
--- 020: the steps of a document type (TABHHTPBF) are read by the type's code.
+-- CLFVEBOLL: the steps of a document type (TABHHTPBF) are read by the type's code.
 ALTER TABLE tabhhtpbf ADD COLUMN tbf_codtpbf smallint;
--- 064 (FRMMGANLO): the company's lot option (ac_lotti2 'S': new lot numbering).
+-- FRMMGANLO: the company's lot option (ac_lotti2 'S': new lot numbering).
 CREATE TABLE anaditac (
     codditt varchar(12),
     ac_lotti2 varchar(1),
     PRIMARY KEY (codditt)
 );
--- end of the P7 block
+-- end of the CLFVEBOLL/FRMMGANLO block
