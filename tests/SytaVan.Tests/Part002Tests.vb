@@ -1,7 +1,7 @@
 Imports SytaVan
 Imports Xunit
 
-''' <summary>Entities of the P1 folders created as the host creates them (NTSIstanziaDll, strNomeDal), on a fresh database.</summary>
+''' <summary>Entities created as the host creates them (NTSIstanziaDll, strNomeDal), on a fresh database.</summary>
 Friend Module P1Prova
     Public Function Entita(Of T)(ByVal strBE As String, ByVal strTabella As String, ByVal ParamArray strSql() As String) As T
         Dim oCld As CLD__BASE = NuovoDb()

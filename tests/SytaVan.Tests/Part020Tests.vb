@@ -2,7 +2,7 @@ Imports SytaVan
 Imports Xunit
 
 ''' <summary>020: the sales document customisation CLFVEBOLL over its data customisation CLHVEBOLL
-''' (gap), created by the host in place of CLEVEBOLL/CLDVEBOLL.</summary>
+''' (written for it), created by the host in place of CLEVEBOLL/CLDVEBOLL.</summary>
 Public Class Part020Tests
     Private Shared Function Documento(ByVal oApp As CLE__APP, ByVal lMsg As List(Of String)) As CLFVEBOLL
         Dim obj As Object = Nothing, strErr As String = ""
