@@ -14,7 +14,7 @@ Public Class Part044Tests
 
     Private Shared Function Consolle() As CLE15HHLC
         Dim o As CLE15HHLC = Entita(Of CLE15HHLC)("BE15HHLC", "TESTHHDAA", strDati)
-        o.oApp.Dir = Path.Combine(Path.GetTempPath(), "p5-hhlc-" & Guid.NewGuid().ToString("N"))
+        o.oApp.Dir = Path.Combine(Path.GetTempPath(), "sytavan-hhlc-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(o.oApp.Dir)
         Return o
     End Function
