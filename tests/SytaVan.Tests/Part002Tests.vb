@@ -2,7 +2,7 @@ Imports SytaVan
 Imports Xunit
 
 ''' <summary>Entities created as the host creates them (NTSIstanziaDll, strNomeDal), on a fresh database.</summary>
-Friend Module P1Prova
+Friend Module EntitaProva
     Public Function Entita(Of T)(ByVal strBE As String, ByVal strTabella As String, ByVal ParamArray strSql() As String) As T
         Dim oCld As CLD__BASE = NuovoDb()
         For Each s As String In strSql
