@@ -27,9 +27,9 @@ namespace SytaVanCS.Tests
             object obj = null; string strErr = "";
             Assert.True(CLN__STD.NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHCN", "BE15HHCN", ref obj, ref strErr), strErr);
             oHhcn = (CLE15HHCN)obj;
-            object oScript = null, oMenu = null;
-            INT__SCRIPT s = null;
-            Assert.True(oHhcn.Init(ref oApp, ref s, ref oMenu, "TABHHCN", false, "", ""));
+            object oMenu = null;
+            INT__SCRIPT oScript = null;
+            Assert.True(oHhcn.Init(ref oApp, ref oScript, ref oMenu, "TABHHCN", false, "", ""));
             oHhcn.RemoteEvent += (object sender, ref NTSEventArgs e) => { if (e.TipoEvento == "") lMsg.Add(e.Message); };
             Assert.True(oHhcn.Apri("PROVA", ref ds));
         }
