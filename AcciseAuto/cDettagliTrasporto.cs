@@ -1,5 +1,5 @@
 /// <summary>
-/// One transport unit of an e-AD change of destination (cIE813). In the global namespace: 044
+/// One transport unit of an e-AD change of destination (cIE813). In the global namespace: the e-AD form
 /// names it Global.cDettagliTrasporto.
 /// </summary>
 public class cDettagliTrasporto

@@ -5,7 +5,7 @@ using System.Text;
 namespace AcciseAuto
 {
     /// <summary>
-    /// e-AD cancellation (IE810): one record with the ARC and the reason, in the order 044 sets
+    /// e-AD cancellation (IE810): one record with the ARC and the reason, in the order the e-AD form sets
     /// them.
     /// </summary>
     public class cIE810 : cMessaggioAccise

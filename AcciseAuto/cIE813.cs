@@ -5,7 +5,7 @@ using System.Text;
 namespace AcciseAuto
 {
     /// <summary>
-    /// e-AD change of destination (IE813): one record "M" with the fields in the order 044 sets
+    /// e-AD change of destination (IE813): one record "M" with the fields in the order the e-AD form sets
     /// them (the transmission date is in the record's start), then one record "T" for each
     /// transport unit.
     /// </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The document options that 034's CLFORGNNP reads from the document entity and that this copy of
+''' The document options that CLFORGNNP reads from the document entity and that this copy of
 ''' CLFVEBOLL lacks: the articles of the three VAT rates and the article family (ar_famprod) of the
 ''' gift packs. Like the other options of CLFVEBOLL they are the company's BSVEBOLL/Opzioni
 ''' settings; unset they are empty.

@@ -1,5 +1,5 @@
 ' Stand-in for BusinessFile.FatturaElettronica_1._1.DatiRiepilogo (outside library): the VAT summary
-' of an electronic invoice, as CLD15COFA (056) fills it.
+' of an electronic invoice, as CLD15COFA fills it.
 Namespace BusinessFile.FatturaElettronica_1._1
 
     Public Class DatiRiepilogo

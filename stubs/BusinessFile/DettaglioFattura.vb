@@ -1,5 +1,5 @@
 ' Stand-in for BusinessFile.FatturaElettronica_1._1.DettaglioFattura (outside library): one line of
-' an electronic invoice, as CLD15COFA (056) fills it.
+' an electronic invoice, as CLD15COFA fills it.
 Namespace BusinessFile.FatturaElettronica_1._1
 
     Public Class DettaglioFattura

@@ -1,5 +1,5 @@
 ' Stand-in for the enums of BusinessFile.FatturaElettronica_1._1 (outside library): only the values
-' CLD15COFA (056) uses.
+' CLD15COFA uses.
 Namespace BusinessFile.FatturaElettronica_1._1
 
     Public Enum TipoDocumentoEnum

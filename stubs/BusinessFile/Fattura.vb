@@ -1,5 +1,5 @@
 ' Stand-in for BusinessFile.FatturaElettronica_1._1.Fattura (outside library, not in the repo): the
-' electronic invoice that CLD15COFA (056) fills and writes. Only the members it uses; its parts are
+' electronic invoice that CLD15COFA fills and writes. Only the members it uses; its parts are
 ' nested here. ScriviXML writes the invoice as XML (XmlSerializer) into the file named.
 Imports System.IO
 Imports System.Xml.Serialization

@@ -6,7 +6,7 @@ using Xunit;
 namespace AcciseAuto.Tests
 {
     /// <summary>
-    /// The e-AD messages as 044 fills and sends them. The company's TABHHDIBE is on SQL Server,
+    /// The e-AD messages as the e-AD forms fill and send them. The company's TABHHDIBE is on SQL Server,
     /// which this machine lacks: each class below takes the settings from the test instead. Each
     /// test leaves the office's outcome in the stand-in; the client reads the part after the
     /// user's (AB12) line into MessaggioRitorno.

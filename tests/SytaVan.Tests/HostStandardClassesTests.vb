@@ -146,7 +146,7 @@ Public Class HostStandardClassesTests
     End Sub
     <Fact>
     Public Sub ReasonsFormAddsAReason()
-        ' FRMMGCAUM with 052's FROMGCAUM in its place: Nuovo, then Salva writes the reason (TABCAUM)
+        ' FRMMGCAUM with FROMGCAUM in its place: Nuovo, then Salva writes the reason (TABCAUM)
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
         HostLoader.CaricaAssembly()

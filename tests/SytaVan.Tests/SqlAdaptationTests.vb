@@ -5,7 +5,7 @@ Imports Xunit
 Public Class SqlAdaptationTests
     <Fact>
     Public Sub TopIsNullGetDateAndFunctions()
-        ' 007 CLD15MOCA
+        ' CLD15MOCA
         Assert.Equal("SELECT tm_conto FROM testmag WHERE codditt = 'PROVA' AND tm_tipork = 'Z' LIMIT 1",
                      HostSql.Adatta("SELECT TOP 1 tm_conto FROM testmag WHERE codditt = 'PROVA' AND tm_tipork = 'Z'"))
         Assert.Equal("SELECT IFNULL(MAX(tm_numpar), 0) AS Ultimo FROM testmag WHERE tm_note = 'ISNULL('",
@@ -13,7 +13,7 @@ Public Class SqlAdaptationTests
         ' a TOP inside a subquery ends at its parenthesis
         Assert.Equal("SELECT a FROM t WHERE b = (SELECT b FROM u ORDER BY b LIMIT 1)",
                      HostSql.Adatta("SELECT a FROM t WHERE b = (SELECT TOP 1 b FROM u ORDER BY b)"))
-        ' 073 CLD15HHAS, 006 CLD15TELE, 048 CLD15HHRV
+        ' CLD15HHAS, CLD15TELE, CLD15HHRV
         Assert.Equal("SELECT 1 WHERE CAST(strftime('%Y', [mo_datcons]) AS INTEGER)= 2024",
                      HostSql.Adatta("SELECT 1 WHERE YEAR([mo_datcons])= 2024"))
         Assert.Equal("SELECT substr(tb_tipodocumento, 1, 4) FROM t LEFT JOIN u ON 1", HostSql.Adatta("SELECT LEFT(tb_tipodocumento, 4) FROM t LEFT JOIN u ON 1"))
@@ -22,7 +22,7 @@ Public Class SqlAdaptationTests
 
     <Fact>
     Public Sub DeleteWithoutFrom()
-        ' 018 CLD15ANCO, 006 CLD15TELE
+        ' CLD15ANCO, CLD15TELE
         Assert.Equal("DELETE FROM tabhhviso WHERE codditt = 'PROVA' AND vs_conto = 5", HostSql.Adatta("DELETE tabhhviso WHERE codditt = 'PROVA' AND vs_conto = 5"))
         Assert.Equal("DELETE FROM TTHHREGISTRI AS TT WHERE TT.codditt = 'PROVA' AND instid = 1",
                      HostSql.Adatta("DELETE TTHHREGISTRI FROM TTHHREGISTRI TT WHERE TT.codditt = 'PROVA' AND instid = 1"))
@@ -31,17 +31,17 @@ Public Class SqlAdaptationTests
 
     <Fact>
     Public Sub UpdateFromJoin()
-        ' 038 CLD15HHRC: the target leaves the FROM list, the join condition goes to WHERE
+        ' CLD15HHRC: the target leaves the FROM list, the join condition goes to WHERE
         Assert.Equal("UPDATE movmag SET mm_hhstarmcr = 'N' FROM testmag WHERE (testmag.codditt = movmag.codditt AND tm_numdoc = mm_numdoc) AND (movmag.codditt = 'PROVA')",
                      HostSql.Adatta("UPDATE movmag SET mm_hhstarmcr = 'N' FROM movmag INNER JOIN testmag ON testmag.codditt = movmag.codditt AND tm_numdoc = mm_numdoc WHERE movmag.codditt = 'PROVA'"))
-        ' 025 CLD15HHRV: FROM the target alone
+        ' CLD15HHRV: FROM the target alone
         Assert.Equal("UPDATE MOVHHCANT SET mc_stampato = 'S' WHERE (MOVHHCANT.codditt = 'PROVA')",
                      HostSql.Adatta("UPDATE MOVHHCANT SET mc_stampato = 'S' FROM MOVHHCANT WHERE MOVHHCANT.codditt = 'PROVA'"))
-        ' 069 CLD15RECS: aliased target, qualified SET columns
+        ' CLD15RECS: aliased target, qualified SET columns
         Assert.Equal("UPDATE TABHHVI AS T SET tb_obsoleto = S.tb_obsoleto FROM TABHHVISTO S WHERE (S.codditt = T.codditt) AND (S.codditt = 'PROVA')",
                      HostSql.Adatta("UPDATE TABHHVI SET TABHHVI.tb_obsoleto = S.tb_obsoleto FROM TABHHVI T INNER JOIN TABHHVISTO S ON S.codditt = T.codditt WHERE S.codditt = 'PROVA'"))
 
-        ' 048 CLD15HHRV (target in the middle of the joins), run on the database
+        ' CLD15HHRV (target in the middle of the joins), run on the database
         Dim oCld As CLD__BASE = NuovoDb()
         oCld.Execute("INSERT INTO keymag (codditt, km_tipork, km_anno, km_serie, km_numdoc, km_riga, km_magaz, km_causale) VALUES ('PROVA', 'B', 2024, 'A', 1, 1, 1, 7)")
         oCld.Execute("INSERT INTO tabcaum (tb_codcaum, tb_hhstvinif) VALUES (7, 'S')")
@@ -50,7 +50,7 @@ Public Class SqlAdaptationTests
         Assert.Equal("S", oCld.OpenRecordset("SELECT mm_hhstarvin FROM movmag WHERE mm_numdoc = 1").Rows(0)(0))
         Assert.Equal("N", oCld.OpenRecordset("SELECT mm_hhstarvin FROM movmag WHERE mm_numdoc = 2").Rows(0)(0))
 
-        ' 006 CLD15TELE: WITH saldi AS (...) UPDATE ... FROM the target INNER JOIN saldi
+        ' CLD15TELE: WITH saldi AS (...) UPDATE ... FROM the target INNER JOIN saldi
         oCld.Execute("INSERT INTO keymag (codditt, km_tipork, km_anno, km_serie, km_numdoc, km_riga, km_magaz, km_codart, km_lotto, km_carscar) VALUES ('PROVA', 'B', 2024, 'A', 1, 1, 1, 'VINO', 7, -1), ('PROVA', 'B', 2024, 'A', 2, 1, 1, 'VINO', 7, 1)")
         oCld.Execute("UPDATE movmag SET mm_quant = 10 WHERE mm_numdoc = 1; UPDATE movmag SET mm_quant = 25 WHERE mm_numdoc = 2")
         oCld.Execute("INSERT INTO tthhregistri (codditt, instid, tb_codart, tb_lotto, tb_precedente) VALUES ('PROVA', 3, 'VINO', 7, 100), ('PROVA', 3, 'VINO', 8, 100)")
@@ -65,27 +65,27 @@ Public Class SqlAdaptationTests
     <Fact>
     Public Sub IfExistsElseAndBatches()
         Dim oCld As CLD__BASE = NuovoDb()
-        ' 010 CLE15DICA: the first row is inserted, the second time it is added to
+        ' CLE15DICA: the first row is inserted, the second time it is added to
         Dim strSQL As String = "IF EXISTS (SELECT tt_codhhcn FROM TTHHSTIMB WHERE instid = 1 AND codditt = 'PROVA' AND tt_codhhcn = 3) " &
                                "UPDATE TTHHSTIMB SET tt_colli = tt_colli + 4 WHERE instid = 1 AND codditt = 'PROVA' AND tt_codhhcn = 3 " &
                                "ELSE INSERT INTO TTHHSTIMB (codditt, instid, tt_codhhcn, tt_colli) VALUES ('PROVA', 1, 3, 4)"
         oCld.Execute(strSQL)
         oCld.Execute(strSQL)
         Assert.Equal(8, CInt(oCld.OpenRecordset("SELECT tt_colli FROM TTHHSTIMB").Rows(0)(0)))
-        ' 006 CLD15TELE: IF NOT EXISTS ... INSERT; then SELECT, in one batch read as a recordset
+        ' CLD15TELE: IF NOT EXISTS ... INSERT; then SELECT, in one batch read as a recordset
         Dim strLeggi As String = "IF NOT EXISTS(SELECT tb_codhhit FROM TABHHIT WHERE codditt = 'PROVA' AND tb_codhhit = 'X1') " &
                                  "INSERT INTO TABHHIT (codditt, tb_codhhit, tb_deshhit, tb_idinterno) VALUES ('PROVA', 'X1', 'Vino', 'X1'); " &
                                  "SELECT * FROM TABHHIT WHERE codditt = 'PROVA' AND tb_codhhit = 'X1'"
         Assert.Equal(1, oCld.OpenRecordset(strLeggi).Rows.Count)
         Assert.Equal(1, oCld.OpenRecordset(strLeggi).Rows.Count)
-        ' 069 CLD15RECS: IF EXISTS without ELSE
+        ' CLD15RECS: IF EXISTS without ELSE
         Assert.Equal(0, oCld.Execute("IF EXISTS (SELECT tb_ultriga FROM TABHHVISTO WHERE codditt = 'PROVA') DELETE TABHHVISTO WHERE codditt = 'PROVA'"))
     End Sub
 
     <Fact>
     Public Sub WhatSQLiteCannotRunIsNamed()
         Dim oCld As CLD__BASE = NuovoDb()
-        ' 006 CLD15TELE, 048 CLD15HHRV, 038 CLD15HHRC
+        ' CLD15TELE, CLD15HHRV, CLD15HHRC
         Dim ex As NTSException = Assert.Throws(Of NTSException)(Function() oCld.Execute("DECLARE @IdTelematico varchar(30); SELECT @IdTelematico = ar_hhidtelematico FROM artico"))
         Assert.Contains("DECLARE", ex.Message)
         ex = Assert.Throws(Of NTSException)(Function() oCld.OpenRecordset("SELECT (SELECT RTRIM(tb_deshhvr) + '  ' FROM tabhhvr FOR XML PATH('')) AS Descrizione"))

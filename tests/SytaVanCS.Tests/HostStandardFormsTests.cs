@@ -6,7 +6,7 @@ using Xunit;
 
 namespace SytaVanCS.Tests
 {
-    /// <summary>The host's article search FRMMGHLAR with the project's FROMGHLAR (009) in its place.</summary>
+    /// <summary>The host's article search FRMMGHLAR with the project's FROMGHLAR in its place.</summary>
     public class HostStandardFormsTests
     {
         [Fact]

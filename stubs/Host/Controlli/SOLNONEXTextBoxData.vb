@@ -1,5 +1,5 @@
 ' Stand-in for the host's NTSTextBoxData: the control itself is class SOLNONEXTextBoxData (NTSTextBoxData.vb), the same
-' control under its other name; NTSTextBoxData derives from it, as 044's FRM15HH13 keeps NTSTextBoxData controls in SOLNONEXTextBoxData fields.
+' control under its other name; NTSTextBoxData derives from it, as FRM15HH13 keeps NTSTextBoxData controls in SOLNONEXTextBoxData fields.
 Partial Public Module CLN__STD
     Public Class NTSTextBoxData
         Inherits SOLNONEXTextBoxData

@@ -1,0 +1,96 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports SytaVan
+Imports Xunit
+
+''' <summary>EDI with the retail chains (FRMVEHHED, CLEVEHHED, CLDVEHHED): invoices written as
+''' EDIFACT INVOIC or as flat EURITMO records.</summary>
+Public Class VEHHEDTests
+    Private ReadOnly strDir As String = Path.Combine(Path.GetTempPath(), "sytavan-edi-" & Guid.NewGuid().ToString("N"))
+
+    ''' <summary>Two invoices to ESSELUNGA (VAT 04916380159) in December 2026, the export folder and file name.</summary>
+    Private Function Dati(ByVal strTipoFile As String) As CLD__BASE
+        Dim oCld As CLD__BASE = NuovoDb()
+        For Each s As String In {
+            "INSERT INTO tabanaz (codditt, tb_codanaz, tb_azpiva, tb_escomp, tb_uffiva, tb_reanum, tb_reacapsoc) VALUES ('PROVA', 1, '01234560789', 2026, 'MI', '123456', 100000)",
+            "INSERT INTO anagra (codditt, an_conto, an_descr1, an_pariva, an_indir, an_citta, an_cap, an_prov) VALUES ('PROVA', 1001, 'ESSELUNGA SPA', '04916380159', 'Via Esselunga 1', 'Milano', '20100', 'MI')",
+            "INSERT INTO tabciva (codditt, tb_codciva, tb_aliq) VALUES ('PROVA', 22, 22)",
+            "INSERT INTO tabpaga (codditt, tb_codpaga, tb_despaga) VALUES ('PROVA', 1, 'RIMESSA DIRETTA')",
+            "INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_conto, tm_datdoc, tm_totdoc, tm_datsca_1, tm_impsca_1, tm_codpaga, tm_numfat, tm_alffat, tm_annfat, tm_tiporkfat) VALUES ('PROVA', 'D', 2026, ' ', 15, 1001, '2026-12-05 00:00:00', 122, '2027-01-31 00:00:00', 122, 1, 15, ' ', 2026, 'D')",
+            "INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_conto, tm_datdoc, tm_totdoc, tm_datsca_1, tm_impsca_1, tm_codpaga, tm_numfat, tm_alffat, tm_annfat, tm_tiporkfat) VALUES ('PROVA', 'D', 2026, ' ', 16, 1001, '2026-12-10 00:00:00', 61, '2027-01-31 00:00:00', 61, 1, 16, ' ', 2026, 'D')",
+            "INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_prezzo, mm_valore, mm_codiva, mm_flkit) VALUES ('PROVA', 'D', 2026, ' ', 15, 1, 'BARB75', 'Barbera 0,75', 'NR', 12, 5, 60, 22, ' ')",
+            "INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_prezzo, mm_valore, mm_codiva, mm_flkit) VALUES ('PROVA', 'D', 2026, ' ', 15, 2, 'DOLC75', 'Dolcetto 0,75', 'NR', 10, 4, 40, 22, ' ')",
+            "INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_prezzo, mm_valore, mm_codiva, mm_flkit) VALUES ('PROVA', 'D', 2026, ' ', 16, 1, 'BARB75', 'Barbera 0,75', 'NR', 10, 5, 50, 22, ' ')"}
+            oCld.Execute(s)
+        Next
+        oCld.SaveSettingBus("BSVEHHED", "Opzioni", ".", "PercorsoFatture", strDir, " ", False, True, False)
+        oCld.SaveSettingBus("BSVEHHED", "Opzioni", ".", "FileFatture_ESSELUNGA", "FATT_#DINI.txt", " ", False, True, False)
+        oCld.SaveSettingBus("BSVEHHED", "Opzioni", ".", "TIPOFILE_ESSELUNGA", strTipoFile, " ", False, True, False)
+        Return oCld
+    End Function
+
+    ''' <summary>Opens FRMVEHHED from the host start on December 2026 (Italian dates) and runs Elabora.</summary>
+    Private Function Esporta(ByVal nCliente As Integer) As String
+        Dim oCult As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Try
+            Using frm As FRMVEHHED = CType(HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRMVEHHED"), FRMVEHHED)
+                frm.Show()
+                frm.cbCliente.SelectedIndex = nCliente
+                frm.edDatini.Text = "01/12/2026"
+                frm.edDatfin.Text = "31/12/2026"
+                frm.tlbElabora_ItemClick(Nothing, Nothing)
+                Return frm.edTrasmessi.Text
+            End Using
+        Finally
+            Thread.CurrentThread.CurrentCulture = oCult
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub FattureEdifactFromTheForm()
+        Dim oCld As CLD__BASE = Dati("1")
+        Assert.Equal("2", Esporta(0))
+        Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
+        Assert.Equal("UNA:+.? '", righe(0))
+        Assert.StartsWith("UNB+UNOB:1+", righe(1))
+        Assert.Equal(2, righe.Count(Function(r) r.StartsWith("UNH+FTE2026")))
+        Assert.Contains("BGM+380:FATTURA+16+261210'", righe)
+        Assert.Contains("PAT+03++270131:1+++++RIMESSA DIRETTA'", righe)
+        Assert.Contains("TMA+122.00+0.00+0.00+0.00++122.00'", righe)
+        ' the interchange number is kept for the next run
+        Assert.Equal("1", oCld.GetSettingBus("BSVEHHED", "RECENT", ".", "ProgressivoEDI_ESSELUNGA", " ", " ", "0"))
+    End Sub
+
+    <Fact>
+    Public Sub FattureFlatAndAChainWithoutInvoices()
+        Dati("0")
+        Assert.Equal("0", Esporta(2))      ' CONAD: no invoice, no file
+        Assert.False(Directory.Exists(strDir) AndAlso Directory.GetFiles(strDir).Length > 0)
+        Assert.Equal("2", Esporta(0))
+        Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
+        Assert.Equal(2, righe.Count(Function(r) r.StartsWith("BGM01234560789")))
+        Assert.Equal(3, righe.Count(Function(r) r.StartsWith("DET")))
+        Assert.Contains(righe, Function(r) r.StartsWith("TMA+000000000122000"))
+    End Sub
+
+    <Fact>
+    Public Sub SegmentsOfAnInvoiceLine()
+        Dim oCld As CLD__BASE = Dati("1")
+        Dim o As Object = Nothing, strErr As String = ""
+        Assert.True(NTSIstanziaDll("", "", "BNVEHHED", "BDVEHHED", o, strErr), strErr)
+        Dim oHhed As CLDVEHHED = CType(o, CLDVEHHED)
+        oHhed.Init(New CLE__APP With {.Ditta = "PROVA"})
+        Dim rw As DataRow = oCld.OpenRecordset("SELECT * FROM movmag WHERE mm_numdoc = 15 AND mm_riga = 1").Rows(0)
+        Dim oCult As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Try
+            Assert.Equal("TRI+VAT:IVA+S+22'", oHhed.CreaTRI(rw))
+            Assert.Equal("QTY+12:12.000:PCE'", oHhed.CreaQTY1(rw, "12"))
+            Assert.Equal("MEA+PD+AAB+PCE:12.000'", oHhed.CreaMEA(rw))
+        Finally
+            Thread.CurrentThread.CurrentCulture = oCult
+        End Try
+    End Sub
+End Class
