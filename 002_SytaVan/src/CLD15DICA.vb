@@ -43,7 +43,7 @@ Public Class CLD15DICA
     Public Overridable Function CaricaImpegni(ByVal strDitta As String, ByVal strWHERE As String, ByRef ds As DataSet) As Boolean
         Dim bEsito As Boolean = False
         Dim sSQL As String = ""
-        Dim sCodice As String = ""
+        Dim sDescr As String = ""
         Dim nSeq As Integer
         Dim objRow As DataRow
 
@@ -64,8 +64,8 @@ Public Class CLD15DICA
                 nSeq = nSeq + 1
                 objRow("xx_sequenza") = nSeq
                 '----------------------------------------------
-                If ValCodiceDb(NTSCStr(objRow("td_conto")), strDitta, "ANAGRA", "N", sCodice) Then
-                    objRow("xx_conto") = sCodice
+                If ValCodiceDb(NTSCStr(objRow("td_conto")), strDitta, "ANAGRA", "N", sDescr) Then
+                    objRow("xx_conto") = sDescr
                 Else
                     objRow("xx_conto") = ""
                 End If
@@ -75,8 +75,8 @@ Public Class CLD15DICA
                 End If
                 '-------------------------------
                 If NTSCInt(objRow("td_vettor")) > 0 Then
-                    If ValCodiceDb(NTSCStr(objRow("td_vettor")), strDitta, "tabvett", "N", sCodice) Then
-                        objRow("xx_vettor") = sCodice
+                    If ValCodiceDb(NTSCStr(objRow("td_vettor")), strDitta, "tabvett", "N", sDescr) Then
+                        objRow("xx_vettor") = sDescr
                     End If
                 End If
                 '----------------------------------------------
@@ -95,7 +95,7 @@ Public Class CLD15DICA
     Public Overridable Function CaricaImpegni(ByVal strDitta As String, ByVal nDistinta As Integer, ByRef ds As DataSet) As Boolean
         Dim bEsito As Boolean = False
         Dim sSQL As String = ""
-        Dim sCodice As String = ""
+        Dim sDescr As String = ""
         Dim nSeq As Integer
         Dim objRow As DataRow
 
@@ -116,8 +116,8 @@ Public Class CLD15DICA
                 nSeq = nSeq + 1
                 objRow("xx_sequenza") = nSeq
                 '----------------------------------------------
-                If ValCodiceDb(NTSCStr(objRow("td_conto")), strDitta, "ANAGRA", "N", sCodice) Then
-                    objRow("xx_conto") = sCodice
+                If ValCodiceDb(NTSCStr(objRow("td_conto")), strDitta, "ANAGRA", "N", sDescr) Then
+                    objRow("xx_conto") = sDescr
                 Else
                     objRow("xx_conto") = ""
                 End If
@@ -127,8 +127,8 @@ Public Class CLD15DICA
                 End If
                 '-------------------------------
                 If NTSCInt(objRow("td_vettor")) > 0 Then
-                    If ValCodiceDb(NTSCStr(objRow("td_vettor")), strDitta, "tabvett", "N", sCodice) Then
-                        objRow("xx_vettor") = sCodice
+                    If ValCodiceDb(NTSCStr(objRow("td_vettor")), strDitta, "tabvett", "N", sDescr) Then
+                        objRow("xx_vettor") = sDescr
                     End If
                 End If
                 '----------------------------------------------

@@ -287,13 +287,13 @@ Public Class CLE15RACC
             Dim lSaldoTmp As Decimal = dSaldo
             Dim lProgressivoOriginale As Integer = lProg
             Dim lProgressivoDefinitivo As Integer = lProg
-            Dim curosore As DataTable = Nothing
-            oCld.LeggiDocumenti(strDittaCorrente, DataInizo, DataFine, curosore)
-            If Not IsNothing(curosore) AndAlso curosore.Rows.Count > 0 Then
-                For Each documento As DataRow In curosore.Rows
+            Dim dttDocumenti As DataTable = Nothing
+            oCld.LeggiDocumenti(strDittaCorrente, DataInizo, DataFine, dttDocumenti)
+            If Not IsNothing(dttDocumenti) AndAlso dttDocumenti.Rows.Count > 0 Then
+                For Each documento As DataRow In dttDocumenti.Rows
 
-                    Dim riga As DataTable = Nothing
-                    oCld.LeggiMovimenti(strDittaCorrente, NTSCStr(documento.Item("tm_tipork")), NTSCInt(documento.Item("tm_anno")), NTSCStr(documento.Item("tm_serie")), NTSCInt(documento.Item("tm_numdoc")), riga)
+                    Dim dttRighe As DataTable = Nothing
+                    oCld.LeggiMovimenti(strDittaCorrente, NTSCStr(documento.Item("tm_tipork")), NTSCInt(documento.Item("tm_anno")), NTSCStr(documento.Item("tm_serie")), NTSCInt(documento.Item("tm_numdoc")), dttRighe)
                     ' The rate table is rebuilt for each document, so totals never carry over from
                     ' one document to the next.
                     ReDim ArrayAliquota(0)
@@ -305,7 +305,7 @@ Public Class CLE15RACC
                     ' CercaAliquota, and the value from the last line that finds one is kept for
                     ' the document's rows.
                     lStato = oCld.CercaStato(strDittaCorrente, NTSCInt(documento.Item("tm_conto")), NTSCInt(documento.Item("tm_coddest2")), lMateria)
-                    For Each movimento As DataRow In riga.Rows
+                    For Each movimento As DataRow In dttRighe.Rows
                         dHlitri = 0
                         nRet = oCld.CercaAliquota(strDittaCorrente, lStato, NTSCStr(movimento.Item("mm_codart")), NTSCDate(documento.Item("tm_datdoc")), dHlitri, lResponsabile)
                         ' -1 means no rate was found for the item, state and date; the line is
@@ -343,19 +343,19 @@ Public Class CLE15RACC
                     End If
                 Next documento
             End If
-            Dim c_accise As DataTable = Nothing
-            oCld.LeggiLiberazioni(strDittaCorrente, DataInizo, DataFine, c_accise)
-            If Not IsNothing(c_accise) AndAlso c_accise.Rows.Count > 0 Then
-                For Each riga_accise As DataRow In c_accise.Rows
-                    Dim riga As DataTable = Nothing
-                    oCld.LeggiMovimenti(strDittaCorrente, NTSCStr(riga_accise.Item("tm_tipork")), NTSCInt(riga_accise.Item("tm_anno")), NTSCStr(riga_accise.Item("tm_serie")), NTSCInt(riga_accise.Item("tm_numdoc")), riga)
+            Dim dttLiberazioni As DataTable = Nothing
+            oCld.LeggiLiberazioni(strDittaCorrente, DataInizo, DataFine, dttLiberazioni)
+            If Not IsNothing(dttLiberazioni) AndAlso dttLiberazioni.Rows.Count > 0 Then
+                For Each riga_accise As DataRow In dttLiberazioni.Rows
+                    Dim dttRighe As DataTable = Nothing
+                    oCld.LeggiMovimenti(strDittaCorrente, NTSCStr(riga_accise.Item("tm_tipork")), NTSCInt(riga_accise.Item("tm_anno")), NTSCStr(riga_accise.Item("tm_serie")), NTSCInt(riga_accise.Item("tm_numdoc")), dttRighe)
                     ReDim ArrayAliquota(0)
                     ArrayAliquota(0).dAliquota = 0
                     ArrayAliquota(0).dHlitri = 0
                     lMateria = ""
                     lResponsabile = ""
                     lStato = oCld.CercaStato(strDittaCorrente, NTSCInt(riga_accise.Item("tm_conto")), NTSCInt(riga_accise.Item("tm_coddest2")), lMateria)
-                    For Each movimento As DataRow In riga.Rows
+                    For Each movimento As DataRow In dttRighe.Rows
                         dHlitri = 0
                         nRet = oCld.CercaAliquota(strDittaCorrente, lStato, NTSCStr(movimento.Item("mm_codart")), NTSCDate(riga_accise.Item("tm_datdoc")), dHlitri, lResponsabile)
                         If nRet <> -1 Then

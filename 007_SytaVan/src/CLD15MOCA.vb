@@ -47,7 +47,7 @@ Public Class CLD15MOCA
     ' ritorna TRUE se il documento esiste almeno con un componente. FALSE altrimenti
     Public Overridable Function EsisteDoc(strDitta As String, strTipork As String, nAnno As Integer, strSerie As String, lNumdoc As Integer) As Boolean
         Dim strSQL As String = ""
-        Dim CF As New DataTable
+        Dim dtbDoc As New DataTable
 
         Try
             strSQL = "SELECT TOP 1 tm_conto FROM testmag " &
@@ -58,18 +58,18 @@ Public Class CLD15MOCA
             " AND tm_numdoc = " & lNumdoc.ToString()
             ' One row is enough to prove the document exists. If an exception occurs, the
             ' function returns False.
-            CF = Me.OpenRecordset(strSQL, DBTIPO.GENERICO, Nothing)
-            If CF.Rows.Count = 0 Then
+            dtbDoc = Me.OpenRecordset(strSQL, DBTIPO.GENERICO, Nothing)
+            If dtbDoc.Rows.Count = 0 Then
                 EsisteDoc = False
                 Exit Function
             End If
-            CF.Clear()
+            dtbDoc.Clear()
 
             EsisteDoc = True
         Catch ex As Exception
             GestErr(ex, Me, strSQL)
         Finally
-            CF.Clear()
+            dtbDoc.Clear()
         End Try
     End Function
 
@@ -150,10 +150,10 @@ Public Class CLD15MOCA
             ' it only links a delivery to a document of the same year.
             strsql &= String.Format(" WHERE codditt = {0} AND cu_anno = {1} AND cu_centro = {2} AND cu_numreg = {3}", CStrSQL(strDitta), nAnno, Centro, NumReg)
 
-            Dim nes As Integer = Me.Execute(strsql, DBTIPO.GENERICO, Nothing)
+            Dim nRighe As Integer = Me.Execute(strsql, DBTIPO.GENERICO, Nothing)
             ' Only -1 counts as failure. An update that matches no delivery still returns
             ' True. An exception returns False.
-            If nes = -1 Then
+            If nRighe = -1 Then
                 Return False
             Else
                 Return True

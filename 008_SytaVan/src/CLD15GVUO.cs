@@ -26,7 +26,7 @@ namespace SytaVan
 		/// </summary>
 		public virtual bool GetData(string strDitta, string Tipork, int AnnoDoc, string SerieDoc, int NumDoc, ref DataSet ds)
 		{
-			bool argOK = false;
+			bool bOk = false;
 			string strSql = "";
 			
 			try
@@ -65,7 +65,7 @@ namespace SytaVan
 					ds = this.OpenRecordset(strSql, CLE__APP.DBTIPO.DB_SECONDARIO, "MOVHHVUO", ref ds, null);
 				}
 				
-				argOK = true;
+				bOk = true;
 				
 			}
 			catch (Exception ex)
@@ -74,7 +74,7 @@ namespace SytaVan
                 CLN__STD.GestErr(ex, ref self, strSql);
 			}
 			
-			return argOK;
+			return bOk;
 		}
 		
 		/// <summary>
@@ -84,10 +84,10 @@ namespace SytaVan
 		public virtual string GetCampoTabella(string NomeTabella, string NomeCampo, string ClausolaWhere)
 		{
 			string argObjCtx = "";
-			var Campi_ObjSql = "";
+			var strSql = "";
 			DataTable objRec = null;
 			DbConnection cnn = default(DbConnection);
-			string argOut_Object = "0";
+			string strValore = "0";
 			
 			try
 			{
@@ -97,13 +97,13 @@ namespace SytaVan
 				
 				// Table, field and where clause are inserted into the SQL as given, so callers
 				// must pass already quoted values.
-				Campi_ObjSql = "SELECT " + NomeCampo + " AS ValoreCampo FROM " + NomeTabella + " WHERE " + ClausolaWhere;
-				objRec = this.OpenRecordset(Campi_ObjSql, CLE__APP.DBTIPO.DB_SECONDARIO, (DbConnection)null);
+				strSql = "SELECT " + NomeCampo + " AS ValoreCampo FROM " + NomeTabella + " WHERE " + ClausolaWhere;
+				objRec = this.OpenRecordset(strSql, CLE__APP.DBTIPO.DB_SECONDARIO, (DbConnection)null);
 				if (objRec.Rows.Count > 0)
 				{
 					if (!Convert.IsDBNull(objRec.Rows[0]["ValoreCampo"]))
 					{
-						argOut_Object = objRec.Rows[0]["ValoreCampo"].ToString();
+						strValore = objRec.Rows[0]["ValoreCampo"].ToString();
 					}
 				}
 				objRec.Clear();
@@ -112,7 +112,7 @@ namespace SytaVan
 				this.ChiudiTrans();
 				cnn.Close();
 				
-				return argOut_Object;
+				return strValore;
 				
 			}
 			catch (Exception ex)
@@ -120,7 +120,7 @@ namespace SytaVan
 				if (this.IsInTrans)
 					this.AnnullaTrans();
 				object self = this;
-                CLN__STD.GestErr(ex, ref self, Campi_ObjSql);
+                CLN__STD.GestErr(ex, ref self, strSql);
 			}
 			
 			return argObjCtx;
@@ -133,10 +133,10 @@ namespace SytaVan
 		public virtual bool Salva(string strDitta, DataSet ds)
 		{
 			var strSql = "";
-			bool argOK = false;
+			bool bOk = false;
 			DataRow PreRow = default(DataRow);
 			DataRow PreRowC = default(DataRow);
-            string esiste;
+            string strDescr;
 			
 			try
 			{
@@ -180,8 +180,8 @@ namespace SytaVan
 								PreRowC["tm_hhvuoto" + i] = CLN__STD.NTSCStr(NewRow["sv_codart"]);
 								// The description is read through its own connection and
 								// transaction, outside the Execute calls of this save.
-								esiste = GetCampoTabella("ARTICO", "ar_descr", "codditt = " + CLN__STD.CStrSQL(strDitta) + " AND ar_codart=" + CLN__STD.CStrSQL((NewRow["sv_codart"])));
-								PreRowC["tm_hhdesvuoto" + i] = esiste;
+								strDescr = GetCampoTabella("ARTICO", "ar_descr", "codditt = " + CLN__STD.CStrSQL(strDitta) + " AND ar_codart=" + CLN__STD.CStrSQL((NewRow["sv_codart"])));
+								PreRowC["tm_hhdesvuoto" + i] = strDescr;
 								PreRowC["tm_hhprzvuoto" + i] = CLN__STD.NTSCDec(NewRow["sv_prezzo"]);
 								PreRowC["tm_hhresovuoto" + i] = CLN__STD.NTSCInt(NewRow["sv_reso"]);
 								break;
@@ -253,7 +253,7 @@ namespace SytaVan
                 if (!firstLine)
                     this.Execute(strSql, CLE__APP.DBTIPO.DB_SECONDARIO, null);
 				
-				argOK = true;
+				bOk = true;
 			}
 			catch (Exception ex)
 			{
@@ -261,7 +261,7 @@ namespace SytaVan
                 CLN__STD.GestErr(ex, ref self, strSql);
 			}
 			
-			return argOK;
+			return bOk;
 		}
 	}
 }

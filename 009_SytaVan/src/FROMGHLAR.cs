@@ -27,9 +27,9 @@ namespace SytaVan {
 		
 
 		public override bool CreaQuery(ref string strQuery) {
-			bool functionReturnValue = false;
-			functionReturnValue = base.CreaQuery(ref strQuery);
-			if (functionReturnValue) {
+			bool bRet = false;
+			bRet = base.CreaQuery(ref strQuery);
+			if (bRet) {
 				try {
 					// Only a value other than empty, "S" or "N" is read as a filter spec, split on
 					// "|" into a category list and an optional physical state.
@@ -51,13 +51,13 @@ namespace SytaVan {
 						}
 					}
 				}
-				catch( Exception _e_ )
+				catch( Exception ex )
 				{
 					object objForm = this;
-					CLN__STD.GestErr(_e_, ref objForm, "");
+					CLN__STD.GestErr(ex, ref objForm, "");
 				}
 			}
-			return functionReturnValue;
+			return bRet;
 		}
 		
 	}

@@ -81,7 +81,7 @@ Public Class CLE15RDAA
   End Function
 
   Public Overridable Function edCentro_Validated(ByVal nCod As Integer, ByRef strDescr As String, ByRef strErr As String) As Boolean      'Blocco Campo 
-    Dim nRet As Boolean = False
+    Dim bRet As Boolean = False
 
     Try
       ' Zero means no code entered: accepted, with an empty description.
@@ -91,20 +91,20 @@ Public Class CLE15RDAA
       End If
       If Not oCld.ValCodiceDb(nCod.ToString, strDittaCorrente, "TABHHRA", "N", strDescr, Nothing) Then
         strErr = oApp.Tr(Me, 128846877415886000, "Codice centro raccolta non corretto")
-        nRet = False
+        bRet = False
       Else
-        nRet = True
+        bRet = True
       End If
     Catch Exce As Exception
       If GestErrorCallThrow() Then Throw New SOLNONEXException(GestError(Exce, Me, "", oApp.InfoError, "", False))
       ThrowRemoteEvent(New SOLNONEXEventArgs("", GestError(Exce, Me, "", oApp.InfoError, "", False)))
       Return False
     End Try
-    Return nRet
+    Return bRet
   End Function
 
   Public Overridable Function edConto_Validated(ByVal nCod As Integer, ByRef strDescr As String, ByRef strErr As String) As Boolean      'Blocco Campo 
-    Dim nRet As Boolean = False
+    Dim bRet As Boolean = False
 
     Try
       If nCod = 0 Then
@@ -113,20 +113,20 @@ Public Class CLE15RDAA
       End If
       If Not oCld.ValCodiceDb(nCod.ToString, strDittaCorrente, "ANAGRAF", "N", strDescr, Nothing) Then
         strErr = oApp.Tr(Me, 128846877415886048, "Codice conferente non corretto")
-        nRet = False
+        bRet = False
       Else
-        nRet = True
+        bRet = True
       End If
     Catch Exce As Exception
       If GestErrorCallThrow() Then Throw New SOLNONEXException(GestError(Exce, Me, "", oApp.InfoError, "", False))
       ThrowRemoteEvent(New SOLNONEXEventArgs("", GestError(Exce, Me, "", oApp.InfoError, "", False)))
       Return False
     End Try
-    Return nRet
+    Return bRet
   End Function
 
   Public Overridable Function edCodart_Validated(ByVal sCod As String, ByRef strDescr As String, ByRef strErr As String) As Boolean      'Blocco Campo 
-    Dim nRet As Boolean = False
+    Dim bRet As Boolean = False
 
     Try
       ' A blank code is accepted, with an empty description.
@@ -137,16 +137,16 @@ Public Class CLE15RDAA
 
       If Not oCld.ValCodiceDb(sCod, strDittaCorrente, "ARTICO", "S", strDescr, Nothing) Then
         strErr = oApp.Tr(Me, 128846877415886000, "Codice articolo non corretto")
-        nRet = False
+        bRet = False
       Else
-        nRet = True
+        bRet = True
       End If
     Catch Exce As Exception
       If GestErrorCallThrow() Then Throw New SOLNONEXException(GestError(Exce, Me, "", oApp.InfoError, "", False))
       ThrowRemoteEvent(New SOLNONEXEventArgs("", GestError(Exce, Me, "", oApp.InfoError, "", False)))
       Return False
     End Try
-    Return nRet
+    Return bRet
   End Function
 
 

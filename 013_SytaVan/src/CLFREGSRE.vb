@@ -463,9 +463,9 @@ Inherits CLEREGSRE
     Public Overridable Sub PDB_TrovaVuoto(ByVal strCodart As String, ByVal dQtaArt As Decimal, ByVal bStorna As Boolean, ByVal intContenitore As Integer, ByVal dColli As Decimal)
         Try
             Dim dQtaArtComp As Decimal = dQtaArt
-            Dim strArt As String = ""
-            PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(strCodart), strArt)
-            If strArt = "S" Then
+            Dim strVuoto As String = ""
+            PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(strCodart), strVuoto)
+            If strVuoto = "S" Then
                 'Articolo vuoto con minorazione al deposito
                 Call PDB_InserVuotoCastelletto(strCodart, dQtaArtComp, bStorna)
             Else
@@ -476,9 +476,9 @@ Inherits CLEREGSRE
             If intContenitore > 0 Then
                 Dim strArtCont As String = ""
                 PDB_vCampo(strDittaCorrente, "TABHHCN", "tb_codart", "tb_codhhcn=" & intContenitore.ToString, strArtCont)
-                strArt = ""
-                PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(strArtCont), strArt)
-                If strArt = "S" Then
+                strVuoto = ""
+                PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(strArtCont), strVuoto)
+                If strVuoto = "S" Then
                     'Articolo vuoto con minorazione al deposito
                     Call PDB_InserVuotoCastelletto(strArtCont, dColli, bStorna)
                 End If
@@ -493,7 +493,7 @@ Inherits CLEREGSRE
     ''' quantity. If the component lookup fails, any message is shown and nothing is added.
     ''' </summary>
     Private Sub PDB_ScorreDistintaBase(ByVal strCodart As String, ByVal dQta As Decimal, ByVal bStorna As Boolean)
-        Dim strArt As String = ""
+        Dim strVuoto As String = ""
         Dim dttTmp As DataTable = New DataTable
         Dim dttFigli As DataTable = New DataTable
         Dim strMsg As String = ""
@@ -517,11 +517,11 @@ Inherits CLEREGSRE
             End If
         Else
             For Each DataRowFigli As DataRow In dttTmp.Rows
-                strArt = "N"
+                strVuoto = "N"
                 ' The "N" preset is kept when the component code has no ARTICO row, so that
                 ' component is treated as not an empty and its own bill of materials is searched.
-                PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(DataRowFigli("md_codfigli")), strArt)
-                If strArt = "S" Then
+                PDB_vCampo(strDittaCorrente, "ARTICO", "ar_hhvuoto", "ar_codart=" & CStrSQL(DataRowFigli("md_codfigli")), strVuoto)
+                If strVuoto = "S" Then
                     'Articolo vuoto con minorazione al deposito
                     Call PDB_InserVuotoCastelletto(NTSCStr(DataRowFigli("md_codfigli")), NTSCDec(DataRowFigli("md_quant")), bStorna)
                 Else
@@ -537,11 +537,11 @@ Inherits CLEREGSRE
     Public Sub PDB_InserVuotoCastelletto(ByVal strCodart As String, ByVal dQtaArt As Decimal, ByVal bStorna As Boolean)
         Try
             Dim intQtaVuoto As Integer = 1
-            Dim data_prezzo, qta_reso As Decimal
-            data_prezzo = 0
+            Dim dPrzVuoto, qta_reso As Decimal
+            dPrzVuoto = 0
             qta_reso = 0
             Dim ind As Integer = 0
-            Dim strArt As String = ""
+            Dim strVuoto As String = ""
             Dim PDB_RESO As Boolean = False
             If NTSCStr(dttEt.Rows(0)("et_tipork")) = "M" Then 'Per i documenti di magazzino leggo su quale causale segna reso
                 Dim PDB_RESO_CAUM As Decimal = 0
@@ -550,7 +550,7 @@ Inherits CLEREGSRE
             End If
             'NB i correttivi anagrafici non generano vuoti
             If NTSCStr(dttEt.Rows(0)("et_tipork")) <> "N" Then
-                data_prezzo = 0
+                dPrzVuoto = 0
                 qta_reso = 0
                 ind = 0
                 If TestClienteVuoti() = PDB_ADDEBITOVUOTI Then
@@ -576,9 +576,9 @@ Inherits CLEREGSRE
                     If (DirectCast(oCleComm, CLELBMENU)).CercaCondCommerciali(CondComm) = False Then
                         ' Nothing on a Decimal is 0, so an empty with no commercial condition is
                         ' priced at zero.
-                        data_prezzo = Nothing
+                        dPrzVuoto = Nothing
                     Else
-                        data_prezzo = CondComm.OutputPrezzo.dPrezzo
+                        dPrzVuoto = CondComm.OutputPrezzo.dPrezzo
                     End If
                 End If
                 If Not bStorna Then
@@ -591,7 +591,7 @@ Inherits CLEREGSRE
                             ' Each call overwrites the slot price with this line's lookup. When a
                             ' code appears on several lines, the last line's price is used for all
                             ' of them.
-                            dttEtc.Rows(0)("tm_hhprzvuoto" & inx.ToString) = data_prezzo
+                            dttEtc.Rows(0)("tm_hhprzvuoto" & inx.ToString) = dPrzVuoto
                             If PDB_RESO Then
                                 ' On a returning causale the delivered quantity is subtracted, so
                                 ' tm_hhconsvuoto can go negative.
@@ -664,19 +664,19 @@ Inherits CLEREGSRE
     ''' </summary>
     Public Overridable Function PDB_vCampo(ByVal sDitta As String, ByVal sTabella As String, ByVal sCampo As String, ByVal sCondizione As String, ByRef oValore As Object) As Boolean
         Dim dsTmp As DataSet
-        Dim iRet As Boolean = False
+        Dim bRet As Boolean = False
         Try
             dsTmp = Nothing
             Call oClhGsre.LeggiTabellaSemplice(sDitta, sTabella, dsTmp, False, sCondizione)
             If dsTmp.Tables(0).Rows.Count = 1 Then
                 oValore = dsTmp.Tables(0).Rows(0).Item(sCampo)
-                iRet = True
+                bRet = True
             End If
         Catch ex As Exception
             GestErr(ex, Me)
-            iRet = False
+            bRet = False
         End Try
-        Return iRet
+        Return bRet
     End Function
 
 

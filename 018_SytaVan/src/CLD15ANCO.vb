@@ -37,10 +37,10 @@ Public Class CLD15ANCO
 
         Dim myT As DataTable
         Dim sSQL As String = ""
-        Dim PresoDalName As String = "TABHHSOCI"
+        Dim sNomeTabella As String = "TABHHSOCI"
         Dim myR As DataRow
-        Dim newRow As DataRow
-        Dim sWhere As String = ""
+        Dim dtrUva As DataRow
+        Dim sDescr As String = ""
         Dim desRapp As String
         Dim sSQLInsert As String
 
@@ -49,7 +49,7 @@ Public Class CLD15ANCO
         Try
             ' The account must exist in ANAGRA. Otherwise the method returns False and ds is left
             ' as the caller passed it.
-            If ValCodiceDb(iConto.ToString, strDitta, "ANAGRA", "N", sWhere) Then
+            If ValCodiceDb(iConto.ToString, strDitta, "ANAGRA", "N", sDescr) Then
 
                 sSQL = "SELECT tabhhsoci.*, "
                 sSQL += "anagra.an_descr1 AS xx_descr1, anagra.an_descr2 AS xx_descr2, anagra.an_indir AS xx_indir, anagra.an_cap AS xx_cap, anagra.an_citta AS xx_citta, "
@@ -59,7 +59,7 @@ Public Class CLD15ANCO
                 sSQL += "INNER JOIN anagra ON tabhhsoci.codditt = anagra.codditt AND tabhhsoci.an_conto = anagra.an_conto "
                 sSQL += String.Format("WHERE tabhhsoci.codditt = {0} AND tabhhsoci.an_conto = {1}", CLN__STD.CStrSQL(strDitta), iConto)
 
-                ds = OpenRecordset(sSQL, CLE__APP.DBTIPO.PRINCIPALE, PresoDalName)
+                ds = OpenRecordset(sSQL, CLE__APP.DBTIPO.PRINCIPALE, sNomeTabella)
 
                 ' A member with no cooperative record yet gets an empty row (company and account
                 ' only), then the query is re-run, so a valid account always comes back with one
@@ -69,7 +69,7 @@ Public Class CLD15ANCO
                     sSQLInsert = "INSERT INTO tabhhsoci(codditt, an_conto) "
                     sSQLInsert += String.Format("VALUES ({0}, {1})", CLN__STD.CStrSQL(strDitta), iConto.ToString)
                     Execute(sSQLInsert, CLE__APP.DBTIPO.PRINCIPALE)
-                    ds = OpenRecordset(sSQL, CLE__APP.DBTIPO.PRINCIPALE, PresoDalName)
+                    ds = OpenRecordset(sSQL, CLE__APP.DBTIPO.PRINCIPALE, sNomeTabella)
                 End If
 
                 'Creazione delle colonne che conterranno le descrizioni dei codici IVA
@@ -86,20 +86,20 @@ Public Class CLD15ANCO
                         .Item("xx_codiva") = ""
                         .Item("xx_rappresentante") = ""
                         If CLN__STD.NTSCInt(.Item("an_codiva")) > 0 Then
-                            ' ValCodiceDb hands the description back through sWhere. It is cleared
+                            ' ValCodiceDb hands the description back through sDescr. It is cleared
                             ' before each lookup so a value from an earlier row or field is never
                             ' carried in.
-                            sWhere = ""
-                            If ValCodiceDb(.Item("an_codiva").ToString, strDitta, "TABCIVA", "N", sWhere) Then
-                                .Item("xx_codiva") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("an_codiva").ToString, strDitta, "TABCIVA", "N", sDescr) Then
+                                .Item("xx_codiva") = sDescr
                             End If
                         End If
 
                         If CLN__STD.NTSCInt(.Item("an_rappresentante")) > 0 Then
-                            sWhere = ""
+                            sDescr = ""
                             ' myT is reused for each representative lookup. Its contents are used
                             ' only when exactly one matching account comes back.
-                            If ValCodiceDb(.Item("an_rappresentante").ToString, strDitta, "ANAGRA", "N", sWhere, myT) Then
+                            If ValCodiceDb(.Item("an_rappresentante").ToString, strDitta, "ANAGRA", "N", sDescr, myT) Then
                                 If myT.Rows.Count = 1 Then
 
                                     ' The representative block is four lines: name, second name,
@@ -147,40 +147,40 @@ Public Class CLD15ANCO
                         ' Each of the six variety codes is looked up on its own. An empty code
                         ' leaves its description empty.
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva") = sDescr
                             End If
                         End If
 
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva1")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva1").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva1") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva1").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva1") = sDescr
                             End If
                         End If
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva2")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva2").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva2") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva2").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva2") = sDescr
                             End If
                         End If
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva3")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva3").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva3") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva3").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva3") = sDescr
                             End If
                         End If
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva4")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva4").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva4") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva4").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva4") = sDescr
                             End If
                         End If
                         If CLN__STD.NTSCStr(.Item("vs_codiceuva5")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("vs_codiceuva5").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_desuva5") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("vs_codiceuva5").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_desuva5") = sDescr
                             End If
                         End If
                     End With
@@ -197,13 +197,13 @@ Public Class CLD15ANCO
                     .Add(New DataColumn("xx_descrizione", GetType(String)))
                 End With
 
-                For Each newRow In ds.Tables("TABUVA").Rows
-                    With newRow
+                For Each dtrUva In ds.Tables("TABUVA").Rows
+                    With dtrUva
                         .Item("xx_descrizione") = ""
                         If CLN__STD.NTSCStr(.Item("tb_coduva")) > "" Then
-                            sWhere = ""
-                            If ValCodiceDb(.Item("tb_coduva").ToString, strDitta, "ARTICO", "S", sWhere) Then
-                                .Item("xx_descrizione") = sWhere
+                            sDescr = ""
+                            If ValCodiceDb(.Item("tb_coduva").ToString, strDitta, "ARTICO", "S", sDescr) Then
+                                .Item("xx_descrizione") = sDescr
                             End If
                         End If
                     End With
@@ -229,7 +229,7 @@ Public Class CLD15ANCO
         Dim sSQLValue As String = ""
 
         Dim CnTrans As DbConnection = Nothing
-        Dim bExecute As Integer = 0
+        Dim nRighe As Integer = 0
         Dim dr As DataRow
 
         Try
@@ -242,10 +242,10 @@ Public Class CLD15ANCO
             sSQL = "DELETE tabhhviso "
             sSQL += String.Format("WHERE codditt = {0} AND vs_conto = {1}", CLN__STD.CStrSQL(strDitta), iConto)
 
-            bExecute = Execute(sSQL, CLE__APP.DBTIPO.PRINCIPALE, CnTrans)
+            nRighe = Execute(sSQL, CLE__APP.DBTIPO.PRINCIPALE, CnTrans)
             ' Execute reports failure as -1. Rollback and close happen here, before the throw,
             ' because the exception escapes to the catch below.
-            If bExecute = -1 Then
+            If nRighe = -1 Then
                 If IsInTrans Then AnnullaTrans()
                 CnTrans.Close()
                 Throw New NTSException(oApp.Tr(Me, 1277912213696871212, "Si è verificato un errore in fase di salvataggio conferente."))
@@ -262,8 +262,8 @@ Public Class CLD15ANCO
 
                     sSQLValue = GetQueryInsertValue(ds.Tables("TABHHVISO"), dr, "vs_", "", "vs_")
 
-                    bExecute = Execute(sSQL + " VALUES " + sSQLValue, CLE__APP.DBTIPO.PRINCIPALE, CnTrans)
-                    If bExecute = -1 Then
+                    nRighe = Execute(sSQL + " VALUES " + sSQLValue, CLE__APP.DBTIPO.PRINCIPALE, CnTrans)
+                    If nRighe = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         CnTrans.Close()
                         Throw New NTSException(oApp.Tr(Me, 1277912213696871212, "Si è verificato un errore in fase di scrittura conferimento: Conferimento non salvato"))

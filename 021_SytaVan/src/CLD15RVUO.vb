@@ -146,18 +146,18 @@ Public Class CLD15RVUO
 
         Dim ok As Boolean = False
         Dim Rec As Integer = 0
-        Dim c As String
+        Dim sSQL As String
 
         Try
 
-            c = ""
+            sSQL = ""
 
-            c = "UPDATE movhhvuo"
-            c &= " SET mvv_flreg = 'N'"
+            sSQL = "UPDATE movhhvuo"
+            sSQL &= " SET mvv_flreg = 'N'"
             ' Releases every registered movement from DataSblocco onward, that date included.
-            c &= String.Format(" WHERE codditt = {0} AND mvv_flreg = 'S' AND mvv_datreg >= {1}", CStrSQL(strDitta), CDataSQL(DataSblocco))
+            sSQL &= String.Format(" WHERE codditt = {0} AND mvv_flreg = 'S' AND mvv_datreg >= {1}", CStrSQL(strDitta), CDataSQL(DataSblocco))
 
-            Rec = Execute(c, DBTIPO.PRINCIPALE)
+            Rec = Execute(sSQL, DBTIPO.PRINCIPALE)
 
             ' A row count of -1 is treated as failure. Zero rows released still counts as success.
             If Rec = -1 Then

@@ -229,7 +229,7 @@ Partial Public Class FRM15RVUO
     ''' back to oApp.Ditta.
     ''' </summary>
     Public Function Init(ByRef Menu As CLE__MENU, ByRef Param As CLE__CLDP, Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT = Nothing) As Boolean
-        Dim GctlFileName As String = ""
+        Dim sErrore As String = ""
         Dim ClassEntity As Object = Nothing
 
         oMenu = Menu
@@ -251,8 +251,8 @@ Partial Public Class FRM15RVUO
 
 
         ''ISTANZIA ENTITY
-        If NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15RVUO", "BE15RVUO", ClassEntity, GctlFileName, False, "", "") = False Then
-            oApp.MsgBoxErr(oApp.Tr(Me, 128589409211093750, "ERRORE in fase di creazione Entity:" + vbCrLf + "|" + GctlFileName + "|"))
+        If NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15RVUO", "BE15RVUO", ClassEntity, sErrore, False, "", "") = False Then
+            oApp.MsgBoxErr(oApp.Tr(Me, 128589409211093750, "ERRORE in fase di creazione Entity:" + vbCrLf + "|" + sErrore + "|"))
             Return False
         Else
             oCleRvuo = CType(ClassEntity, CLE15RVUO)
