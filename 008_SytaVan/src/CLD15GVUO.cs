@@ -83,7 +83,6 @@ namespace SytaVan
 		/// </summary>
 		public virtual string GetCampoTabella(string NomeTabella, string NomeCampo, string ClausolaWhere)
 		{
-			string argObjCtx = "";
 			var strSql = "";
 			DataTable objRec = null;
 			DbConnection cnn = default(DbConnection);
@@ -123,7 +122,7 @@ namespace SytaVan
                 CLN__STD.GestErr(ex, ref self, strSql);
 			}
 			
-			return argObjCtx;
+			return "";
 		}
 		
 		/// <summary>
@@ -136,7 +135,6 @@ namespace SytaVan
 			bool bOk = false;
 			DataRow PreRow = default(DataRow);
 			DataRow PreRowC = default(DataRow);
-            string strDescr;
 			
 			try
 			{
@@ -180,8 +178,7 @@ namespace SytaVan
 								PreRowC["tm_hhvuoto" + i] = CLN__STD.NTSCStr(NewRow["sv_codart"]);
 								// The description is read through its own connection and
 								// transaction, outside the Execute calls of this save.
-								strDescr = GetCampoTabella("ARTICO", "ar_descr", "codditt = " + CLN__STD.CStrSQL(strDitta) + " AND ar_codart=" + CLN__STD.CStrSQL((NewRow["sv_codart"])));
-								PreRowC["tm_hhdesvuoto" + i] = strDescr;
+								PreRowC["tm_hhdesvuoto" + i] = GetCampoTabella("ARTICO", "ar_descr", "codditt = " + CLN__STD.CStrSQL(strDitta) + " AND ar_codart=" + CLN__STD.CStrSQL((NewRow["sv_codart"])));
 								PreRowC["tm_hhprzvuoto" + i] = CLN__STD.NTSCDec(NewRow["sv_prezzo"]);
 								PreRowC["tm_hhresovuoto" + i] = CLN__STD.NTSCInt(NewRow["sv_reso"]);
 								break;
