@@ -1544,11 +1544,9 @@ Public Class CLFVEBOLL
 
         Catch Err As Exception
 
-            Dim objErr As Exception = Err
-
             ' Unlike the other methods, this one always rethrows, whatever GestErrorCallThrow
             ' returns.
-            Throw New NTSException(GestError(objErr, Me, "", oApp.InfoError, "", False))
+            Throw New NTSException(GestError(Err, Me, "", oApp.InfoError, "", False))
 
         End Try
     End Function
