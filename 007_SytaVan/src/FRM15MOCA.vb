@@ -225,7 +225,7 @@ Public Class FRM15MOCA
     End Function
 
     Public Overridable Sub Stampa(ByVal nDestin As Integer)
-        Dim nPage As Object
+        Dim oRepo As Object
         Dim nPrint As Integer = 0
         Dim sFilterFormula As String = ""
 
@@ -243,22 +243,22 @@ Public Class FRM15MOCA
                 sFilterFormula = sFilterFormula & " AND {testmag.tm_numpar} = " & sFiltroPartita
             End If
 
-            nPage = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15MOCA", "Reports1", " ", 0, nDestin, "BSVIMCAN.RPT", False, "Movimenti di cantina", False)
-            If nPage Is Nothing Then Exit Sub
-            ' Each column of nPage is one report job. Row 0 holds the job handle and row 2 holds
+            oRepo = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15MOCA", "Reports1", " ", 0, nDestin, "BSVIMCAN.RPT", False, "Movimenti di cantina", False)
+            If oRepo Is Nothing Then Exit Sub
+            ' Each column of oRepo is one report job. Row 0 holds the job handle and row 2 holds
             ' its stored formula, which is merged with sFilterFormula.
-            For i = LBound(nPage, 2) To UBound(nPage, 2)
-                nPrint = oMenu.PESetSelectionFormula(NTSCInt(CType(nPage, Array).GetValue(0, i)), CrpeResolveFormula(Me, CStr(CType(nPage, Array).GetValue(2, i)), sFilterFormula))
-                nPrint = oMenu.ReportPEVai(NTSCInt(CType(nPage, Array).GetValue(0, i)))
+            For i = LBound(oRepo, 2) To UBound(oRepo, 2)
+                nPrint = oMenu.PESetSelectionFormula(NTSCInt(CType(oRepo, Array).GetValue(0, i)), CrpeResolveFormula(Me, CStr(CType(oRepo, Array).GetValue(2, i)), sFilterFormula))
+                nPrint = oMenu.ReportPEVai(NTSCInt(CType(oRepo, Array).GetValue(0, i)))
             Next
 
             ' The summary report uses the same filter. It is never printed if the detail report
             ' did not start, because of the Exit Sub above.
-            nPage = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15MOCA", "Reports2", " ", 0, nDestin, "BSVIMCAR.RPT", False, "Movimenti di cantina riepilogo", False)
-            If nPage Is Nothing Then Exit Sub
-            For i = LBound(nPage, 2) To UBound(nPage, 2)
-                nPrint = oMenu.PESetSelectionFormula(NTSCInt(CType(nPage, Array).GetValue(0, i)), CrpeResolveFormula(Me, CStr(CType(nPage, Array).GetValue(2, i)), sFilterFormula))
-                nPrint = oMenu.ReportPEVai(NTSCInt(CType(nPage, Array).GetValue(0, i)))
+            oRepo = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15MOCA", "Reports2", " ", 0, nDestin, "BSVIMCAR.RPT", False, "Movimenti di cantina riepilogo", False)
+            If oRepo Is Nothing Then Exit Sub
+            For i = LBound(oRepo, 2) To UBound(oRepo, 2)
+                nPrint = oMenu.PESetSelectionFormula(NTSCInt(CType(oRepo, Array).GetValue(0, i)), CrpeResolveFormula(Me, CStr(CType(oRepo, Array).GetValue(2, i)), sFilterFormula))
+                nPrint = oMenu.ReportPEVai(NTSCInt(CType(oRepo, Array).GetValue(0, i)))
             Next
         Catch ex As Exception
             CLN__STD.GestErr(ex, Me, "")

@@ -334,7 +334,7 @@ Public Class FRM15CASO
     ''' nDestin is 1 for the printer and 0 for the screen, as passed by the toolbar buttons.
     ''' </summary>
     Public Overridable Sub Stampa(ByVal nDestin As Integer)
-        Dim i As Object
+        Dim oRepo As Object
         Dim j As Integer = 0
         Dim sFiltro As String = ""
 
@@ -352,19 +352,19 @@ Public Class FRM15CASO
             sFiltro = sFiltro & " AND {HHCAPITALESOCIALE.cs_kg} > 0"
             sFiltro = sFiltro & " AND {HHCAPITALESOCIALE.cs_conto} >= " & NTSCInt(edDaSocio.Text).ToString & " AND {HHCAPITALESOCIALE.cs_conto} <= " & NTSCInt(edASocio.Text).ToString
 
-            i = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15CASO", sSottoGruppo, " ", 0, nDestin, sReport, False, sTitolo, False)
+            oRepo = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15CASO", sSottoGruppo, " ", 0, nDestin, sReport, False, sTitolo, False)
 
             ' If no report job was set up, nothing is printed.
-            If i Is Nothing Then Exit Sub
+            If oRepo Is Nothing Then Exit Sub
 
             ' Report jobs are read from index 1 of the second dimension. GetValue(0, k) is the job
             ' handle used by both calls, and GetValue(2, k) is the formula that gets combined with
             ' sFiltro.
-            For k As Integer = 1 To UBound(CType(i, Array), 2)
+            For k As Integer = 1 To UBound(CType(oRepo, Array), 2)
                 'Selection Formula
-                j = oMenu.PESetSelectionFormula(NTSCInt(CType(i, Array).GetValue(0, k)), CrpeResolveFormula(Me, CStr(CType(i, Array).GetValue(2, k)), sFiltro))
+                j = oMenu.PESetSelectionFormula(NTSCInt(CType(oRepo, Array).GetValue(0, k)), CrpeResolveFormula(Me, CStr(CType(oRepo, Array).GetValue(2, k)), sFiltro))
 
-                j = oMenu.ReportPEVai(NTSCInt(CType(i, Array).GetValue(0, k)))
+                j = oMenu.ReportPEVai(NTSCInt(CType(oRepo, Array).GetValue(0, k)))
             Next k
 
         Catch ex As Exception
@@ -377,7 +377,7 @@ Public Class FRM15CASO
     ''' The share-capital report has the same destination values as Stampa.
     ''' </summary>
     Public Overridable Sub Stampa2(ByVal nDestin As Integer)
-        Dim i As Object
+        Dim oRepo As Object
         Dim j As Integer = 0
         Dim sFiltro As String = ""
 
@@ -395,15 +395,15 @@ Public Class FRM15CASO
             sFiltro = sFiltro & " AND ({tabhhsoci.an_capsoc} > 0 OR {tabhhsoci.an_quotaanno} > 0)"
             sFiltro = sFiltro & " AND {tabhhsoci.an_conto} >= " & NTSCInt(edDaSocio.Text).ToString & " AND {tabhhsoci.an_conto} <= " & NTSCInt(edASocio.Text).ToString
 
-            i = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15CASO", sSottoGruppo, " ", 0, nDestin, sReport, False, sTitolo, False)
+            oRepo = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15CASO", sSottoGruppo, " ", 0, nDestin, sReport, False, sTitolo, False)
 
-            If i Is Nothing Then Exit Sub
+            If oRepo Is Nothing Then Exit Sub
 
-            For k As Integer = 1 To UBound(CType(i, Array), 2)
+            For k As Integer = 1 To UBound(CType(oRepo, Array), 2)
                 'Selection Formula
-                j = oMenu.PESetSelectionFormula(NTSCInt(CType(i, Array).GetValue(0, k)), CrpeResolveFormula(Me, CStr(CType(i, Array).GetValue(2, k)), sFiltro))
+                j = oMenu.PESetSelectionFormula(NTSCInt(CType(oRepo, Array).GetValue(0, k)), CrpeResolveFormula(Me, CStr(CType(oRepo, Array).GetValue(2, k)), sFiltro))
 
-                j = oMenu.ReportPEVai(NTSCInt(CType(i, Array).GetValue(0, k)))
+                j = oMenu.ReportPEVai(NTSCInt(CType(oRepo, Array).GetValue(0, k)))
             Next k
 
         Catch ex As Exception

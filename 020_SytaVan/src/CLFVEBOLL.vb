@@ -1482,8 +1482,8 @@ Public Class CLFVEBOLL
                     MyBase.ThrowRemoteEvent(New NTSEventArgs("", MyBase.oApp.Tr(Me, 128679568125475724, "Non è stata specificata la posizione del programma AcciseAuto.EXE (PDB_CartellaProgrammaAccise). Non è possibile generare il documento EAD.")))
                 Else
                     ' AcciseAuto.exe must exist in the configured folder.
-                    Dim CartellaProgramma As String = Path.Combine(PDB_CartellaProgrammaAccise, "AcciseAuto.exe")
-                    If Not File.Exists(CartellaProgramma) Then
+                    Dim FileProgramma As String = Path.Combine(PDB_CartellaProgrammaAccise, "AcciseAuto.exe")
+                    If Not File.Exists(FileProgramma) Then
                         VerificaDatiEAD = False
                         MyBase.ThrowRemoteEvent(New NTSEventArgs("", MyBase.oApp.Tr(Me, 128679568125475725, "Programma AcciseAuto.EXE non trovato (PDB_CartellaProgrammaAccise). Non è possibile generare il documento EAD.")))
                     End If
