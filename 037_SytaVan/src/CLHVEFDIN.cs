@@ -36,7 +36,6 @@ namespace SytaVan
 			}
 			catch (Exception e)
 			{
-				Exception tmpException = e;
 				functionReturnValue = false;
 				object tmpObject = this;
 				CLN__STD.GestErr(e, ref tmpObject, strSQL);
@@ -58,7 +57,6 @@ namespace SytaVan
 			}
 			catch (Exception e)
 			{
-				Exception tmpException = e;
 				functionReturnValue = false;
 				object tmpObject = this;
 				throw new NTSException(CLN__STD.GestErr(e, ref tmpObject, ""));
@@ -105,7 +103,6 @@ namespace SytaVan
 				}
 				catch (Exception e)
 				{
-					Exception tmpException = e;
 					functionReturnValue = false;
 					object tmpObject = this;
 					throw new NTSException(CLN__STD.GestErr(e, ref tmpObject, ""));
@@ -141,7 +138,6 @@ namespace SytaVan
 				}
 				catch (Exception e)
 				{
-					Exception tmpException = e;
 					functionReturnValue = false;
 					object tmpObject = this;
 					throw new NTSException(CLN__STD.GestErr(e, ref tmpObject, ""));

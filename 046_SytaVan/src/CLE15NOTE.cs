@@ -124,9 +124,8 @@ namespace SytaVan
 			try
 			{
 			}
-			catch ( Exception e )
+			catch ( Exception ex )
 			{
-				Exception ex = e;
 				object oThis = this;
 				// Errors are either thrown as NTSException or sent as a remote event, never both.
 				if (CLN__STD.GestErrorCallThrow())
@@ -154,9 +153,8 @@ namespace SytaVan
                 // Uses strDittaCorrente, so it is only meaningful after Apri has set the company.
                 ds.Tables["HHNOTEC"].Columns["codditt"].DefaultValue = strDittaCorrente;
             }
-            catch (Exception e)
+            catch (Exception ex)
             {
-                Exception ex = e;
                 object oThis = this;
                 if (CLN__STD.GestErrorCallThrow())
                     throw new SytaVan.NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
@@ -209,9 +207,8 @@ namespace SytaVan
                 bHasChanges = false;
                 functionReturnValue = true;
             }
-            catch (Exception e)
+            catch (Exception ex)
             {
-                Exception ex = e;
                 object oThis = this;
                 if (CLN__STD.GestErrorCallThrow())
                     throw new SytaVan.NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
@@ -347,9 +344,8 @@ namespace SytaVan
 					}
 				}
 			}
-            catch (Exception e)
+            catch (Exception ex)
             {
-                Exception ex = e;
                 if (CLN__STD.GestErrorCallThrow())
                     throw new SytaVan.NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
                 else
@@ -454,9 +450,8 @@ namespace SytaVan
 
                 functionReturnValue = true;
 			}
-            catch (Exception e)
+            catch (Exception ex)
             {
-                Exception ex = e;
                 if (CLN__STD.GestErrorCallThrow())
                     throw new SytaVan.NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
                 else
@@ -483,9 +478,8 @@ namespace SytaVan
 				// There is no rule before deleting, so a deletion is always allowed.
 				functionReturnValue = true;
 			}
-            catch (Exception e)
+            catch (Exception ex)
             {
-                Exception ex = e;
                 object oThis = this;
                 if (CLN__STD.GestErrorCallThrow())
                     throw new SytaVan.NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));

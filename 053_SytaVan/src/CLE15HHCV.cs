@@ -91,9 +91,8 @@ namespace SytaVan
 				ds.Tables["tabhhcv"].Columns["tb_deshhcv"].DefaultValue = " ";
 				// New rows take the company currently in use as their owner.
 				ds.Tables["tabhhcv"].Columns["codditt"].DefaultValue = strDittaCorrente;
-			} catch (Exception exc) {
-				ProjectData.SetProjectError(exc);
-				Exception ex = exc;
+			} catch (Exception ex) {
+				ProjectData.SetProjectError(ex);
 				object oThis = this;
 				// Depending on CLN__STD.GestErrorCallThrow, errors are either rethrown as
 				// NTSException or sent to the caller as a remote event. In the event case,
@@ -126,9 +125,8 @@ namespace SytaVan
 					}
 				}
 				return true;
-			} catch (Exception exc) {
-				ProjectData.SetProjectError(exc);
-				Exception ex = exc;
+			} catch (Exception ex) {
+				ProjectData.SetProjectError(ex);
 				object oThis = this;
 				if (CLN__STD.GestErrorCallThrow()) {
 					throw new NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
@@ -164,9 +162,8 @@ namespace SytaVan
 						e
 					});
 				}
-			} catch (Exception exc) {
-				ProjectData.SetProjectError(exc);
-				Exception ex = exc;
+			} catch (Exception ex) {
+				ProjectData.SetProjectError(ex);
 				object oThis = this;
 				if (CLN__STD.GestErrorCallThrow()) {
 					throw new NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
@@ -189,9 +186,8 @@ namespace SytaVan
 						e
 					});
 				}
-			} catch (Exception exc) {
-				ProjectData.SetProjectError(exc);
-				Exception ex = exc;
+			} catch (Exception ex) {
+				ProjectData.SetProjectError(ex);
 				object oThis = this;
 				if (CLN__STD.GestErrorCallThrow()) {
 					throw new NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
@@ -222,9 +218,8 @@ namespace SytaVan
 					this.ThrowRemoteEvent(ref evtCod);
 					return;
 				}
-			} catch (Exception exc) {
-				ProjectData.SetProjectError(exc);
-				Exception ex = exc;
+			} catch (Exception ex) {
+				ProjectData.SetProjectError(ex);
 				object oThis = this;
 				if (CLN__STD.GestErrorCallThrow()) {
 					throw new NTSException(CLN__STD.GestError(ex, ref oThis, "", oApp.InfoError, "", false));
