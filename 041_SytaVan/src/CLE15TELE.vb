@@ -91,9 +91,9 @@ Public Class CLE15TELE
 			' Depending on this flag, the error is either thrown as NTSException or raised as a
 			' remote event.
 			If GestErrorCallThrow() Then
-				Throw New NTSException(GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False))
+				Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
 			Else
-				ThrowRemoteEvent(New NTSEventArgs("", GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False)))
+				ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
 			End If
 		End Try
 	End Sub
@@ -115,9 +115,9 @@ Public Class CLE15TELE
 			Return True
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
-				Throw New NTSException(GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False))
+				Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
 			Else
-				ThrowRemoteEvent(New NTSEventArgs("", GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False)))
+				ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
 			End If
 		End Try
 		
@@ -141,9 +141,9 @@ Public Class CLE15TELE
 			Return True
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
-				Throw New NTSException(GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False))
+				Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
 			Else
-				ThrowRemoteEvent(New NTSEventArgs("", GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False)))
+				ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
 				' False is returned only when the error is raised as a remote event rather than
 				' thrown.
 				ElaboraRegistroTelematico = False
@@ -174,9 +174,9 @@ Public Class CLE15TELE
 			End If
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
-				Throw New NTSException(GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False))
+				Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
 			Else
-				ThrowRemoteEvent(New NTSEventArgs("", GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False)))
+				ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
 				Return False
 			End If
 		End Try
@@ -204,9 +204,9 @@ Public Class CLE15TELE
 			End If
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
-				Throw New NTSException(GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False))
+				Throw New NTSException(GestError(ex, Me, "", oApp.InfoError, "", False))
 			Else
-				ThrowRemoteEvent(New NTSEventArgs("", GestError(CType(ex, Exception), Me, "", oApp.InfoError, "", False)))
+				ThrowRemoteEvent(New NTSEventArgs("", GestError(ex, Me, "", oApp.InfoError, "", False)))
 				Return False
 			End If
 		End Try

@@ -383,7 +383,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
 
                 ' Code 0 is the "Selezionare un elemento" row loaded in CaricaCombo, so leaving
                 ' the outcome unselected stops the send.
-                If CType(NTSCStr(Me.cbEsitoGlobaleRicezione.SelectedValue).Trim, String) = "0" Then
+                If NTSCStr(Me.cbEsitoGlobaleRicezione.SelectedValue).Trim = "0" Then
                     Ritorno = False
                     oApp.MsgBoxInfo(oApp.Tr(Me, 128679568125475706, "Non è stato indicato l'esito della spedizione. Non è possibile generare il file."))
                 End If

@@ -71,7 +71,7 @@ Public Class CLE15HHRV
     MyBase.Init(App, oScriptEngine, oCleLbmenu, strTabella, False, "", "")
 
     ' This cast requires the base Init to have created a CLD15HHRV as ocldBase.
-    oCldHhrv = CType(CObj(ocldBase), CLD15HHRV)
+    oCldHhrv = CType(ocldBase, CLD15HHRV)
     '
     oCldHhrv.Init(oApp)
 
