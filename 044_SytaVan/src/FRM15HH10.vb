@@ -192,10 +192,10 @@ Partial Public Class FRM15HH10
     Public Overridable Sub InvioFlusso(InvioReale As Boolean)
         Try
             If VerificaDatiFlusso() Then
-                ' The folder name passed to cIE810 is the only thing that tells a test send
+                ' The environment passed to cIE810 is the only thing that tells a test send
                 ' ("PROVA") from a real one ("REALE").
-                Dim dirPath As String = IIf(InvioReale, "REALE", "PROVA").ToString()
-                Dim aIE As New cIE810(dirPath, oApp.DbAp.Connect, oApp.Db.Connect)
+                Dim strAmbiente As String = IIf(InvioReale, "REALE", "PROVA").ToString()
+                Dim aIE As New cIE810(strAmbiente, oApp.DbAp.Connect, oApp.Db.Connect)
 
                 ' The company code comes from oCleHhlc, not from this form's DittaCorrente.
                 aIE.CodiceDitta = oCleHhlc.strDittaCorrente

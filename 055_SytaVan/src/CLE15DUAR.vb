@@ -296,8 +296,8 @@ Public Class CLE15DUAR
     Public Overrides Sub AfterColUpdate(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
         Try
             ' Same name-based dispatch as BeforeColUpdate, using the AfterColUpdate_ prefix.
-            Dim strErr As String = "AfterColUpdate_" & e.Column.ColumnName.ToLower
-            Dim method As System.Reflection.MethodInfo = Me.GetType().GetMethod(strErr)
+            Dim strMetodo As String = "AfterColUpdate_" & e.Column.ColumnName.ToLower
+            Dim method As System.Reflection.MethodInfo = Me.GetType().GetMethod(strMetodo)
             If (method IsNot Nothing) Then
                 method.Invoke(Me, New Object() {sender, e})
             End If
