@@ -91,7 +91,7 @@ Public Class FRM15HHRC
         ' ------------------------------------------------------------
         ' ritorna True se la entity è pronta per l'uso
         ' ------------------------------------------------------------
-        Dim lResult As Boolean
+        Dim bResult As Boolean
         Dim strError As String
         Dim TmpObj As Object
 
@@ -114,8 +114,8 @@ Public Class FRM15HHRC
 
         ' --- Creazione del bo+entity
         strError = ""
-        lResult = NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHRC", "BE15HHRC", TmpObj, strError)
-        If Not lResult Then
+        bResult = NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15HHRC", "BE15HHRC", TmpObj, strError)
+        If Not bResult Then
             oApp.MsgBoxErr(oApp.Tr(Me, 128589409211093750, "ERRORE in fase di creazione Entity:" & vbCrLf & _
                                    "|" & strError & "|"))
             Init = False

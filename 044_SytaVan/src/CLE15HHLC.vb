@@ -72,16 +72,16 @@ Public Class CLE15HHLC
         Return True
     End Function
     Public Function GetData(ByVal strDitta As String, ByRef Tipork As String, ByRef StatoEad As String, ByRef DaData As Date, ByRef AData As Date, ByRef ds As DataSet) As Boolean
-        Dim nRet As Boolean = False
+        Dim bRet As Boolean = False
 
         Try
             ' This is set first because SetDefaultValue uses it as the codditt default, and saves
             ' and lookups use it later.
             strDittaCorrente = strDitta
-            nRet = oCldHhlc.GetData(strDitta, Tipork, StatoEad, DaData, AData, ds)
+            bRet = oCldHhlc.GetData(strDitta, Tipork, StatoEad, DaData, AData, ds)
             ' On failure the method returns False, with no defaults, handlers or log settings
             ' applied.
-            If nRet = False Then Exit Function
+            If bRet = False Then Exit Function
             'Imposto i default
             oCldHhlc.SetTableDefaultValueFromDB(strNomeTabella, ds)
             SetDefaultValue(ds)
@@ -108,12 +108,12 @@ Public Class CLE15HHLC
 
             ' Loading does not count as a change.
             bHasChanges = False
-            nRet = True
+            bRet = True
         Catch ex As Exception
             CLN__STD.GestErr(ex, Me, "")
         End Try
 
-        Return nRet
+        Return bRet
     End Function
     Public Overrides Sub Nuovo()
         Try
@@ -129,7 +129,7 @@ Public Class CLE15HHLC
     Public Overrides Function Ripristina(ByVal nRow As Integer, ByVal strFilter As String) As Boolean
         ' nRow indexes the rows matching strFilter, not the whole table. Any error returns False,
         ' while a missing dataset still returns True.
-        Dim nRet As Boolean = False
+        Dim bRet As Boolean = False
 
         Try
 
@@ -138,11 +138,11 @@ Public Class CLE15HHLC
             End If
             ' The change flag is cleared for the whole table, even if other rows still hold edits.
             bHasChanges = False
-            nRet = True
+            bRet = True
         Catch
         End Try
 
-        Return nRet
+        Return bRet
     End Function
     ''' <summary>
     ''' Deletions skip TestPreSalva, and an exception returns False.
