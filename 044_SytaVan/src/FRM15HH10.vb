@@ -122,19 +122,19 @@ Partial Public Class FRM15HH10
             cbLinguaInformazioni.ValueMember = "cod"
             cbLinguaInformazioni.DisplayMember = "val"
 
-            Dim dt2 As New DataTable
-            dt2.Columns.Add("cod", GetType(System.String))
-            dt2.Columns.Add("val", GetType(System.String))
+            Dim dtMotivoAnnullamento As New DataTable
+            dtMotivoAnnullamento.Columns.Add("cod", GetType(System.String))
+            dtMotivoAnnullamento.Columns.Add("val", GetType(System.String))
             ' Codes "0" to "4" are what is sent as MotivoAnnullamento. The placeholder "" must
             ' stay so the checks in VerificaDatiFlusso still work.
-            dt2.Rows.Add(New Object() {"", "Selezionare un elemento"})
-            dt2.Rows.Add(New Object() {"0", "Altro"})
-            dt2.Rows.Add(New Object() {"1", "Errore di trascrizione"})
-            dt2.Rows.Add(New Object() {"2", "Transazione commerciale interrotta"})
-            dt2.Rows.Add(New Object() {"3", "Messaggio DAA elettronico duplicato"})
-            dt2.Rows.Add(New Object() {"4", "La movimentazione non è iniziata alla data di spedizione"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"", "Selezionare un elemento"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"0", "Altro"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"1", "Errore di trascrizione"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"2", "Transazione commerciale interrotta"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"3", "Messaggio DAA elettronico duplicato"})
+            dtMotivoAnnullamento.Rows.Add(New Object() {"4", "La movimentazione non è iniziata alla data di spedizione"})
 
-            cbMotivoAnnullamento.DataSource = dt2
+            cbMotivoAnnullamento.DataSource = dtMotivoAnnullamento
             cbMotivoAnnullamento.ValueMember = "cod"
             cbMotivoAnnullamento.DisplayMember = "val"
         Catch Err As Exception

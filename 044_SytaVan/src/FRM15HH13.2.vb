@@ -125,22 +125,22 @@ Partial Public Class FRM15HH13
             cbTrasportatoreLingua.DisplayMember = "val"
 
 
-            Dim dt1 As DataTable
-            dt1 = New DataTable
-            dt1.Columns.Add("cod", GetType(Short))
-            dt1.Columns.Add("val", GetType(String))
-            dt1.Rows.Add(0, "Selezionare un elemento")
-            dt1.Rows.Add(1, "Ricezione accettata e soddisfacente")
-            dt1.Rows.Add(2, "Ricezione accettata anche se insoddisfacente")
-            dt1.Rows.Add(3, "Ricezione rifiutata")
-            dt1.Rows.Add(4, "Ricezione parzialmente rifiutata")
-            dt1.Rows.Add(5, "Ricezione accettata e soddisfacente di una partita cumulativa")
-            dt1.Rows.Add(21, "Uscita accettata e soddisfacente")
-            dt1.Rows.Add(22, "Uscita accettata anche se insoddisfacente")
-            dt1.Rows.Add(23, "Uscita rifiutata")
+            Dim dtEsito As DataTable
+            dtEsito = New DataTable
+            dtEsito.Columns.Add("cod", GetType(Short))
+            dtEsito.Columns.Add("val", GetType(String))
+            dtEsito.Rows.Add(0, "Selezionare un elemento")
+            dtEsito.Rows.Add(1, "Ricezione accettata e soddisfacente")
+            dtEsito.Rows.Add(2, "Ricezione accettata anche se insoddisfacente")
+            dtEsito.Rows.Add(3, "Ricezione rifiutata")
+            dtEsito.Rows.Add(4, "Ricezione parzialmente rifiutata")
+            dtEsito.Rows.Add(5, "Ricezione accettata e soddisfacente di una partita cumulativa")
+            dtEsito.Rows.Add(21, "Uscita accettata e soddisfacente")
+            dtEsito.Rows.Add(22, "Uscita accettata anche se insoddisfacente")
+            dtEsito.Rows.Add(23, "Uscita rifiutata")
 
 
-            cbModalitaTrasporto.DataSource = dt1
+            cbModalitaTrasporto.DataSource = dtEsito
             cbModalitaTrasporto.ValueMember = "cod"
             cbModalitaTrasporto.DisplayMember = "val"
 
@@ -179,52 +179,52 @@ Partial Public Class FRM15HH13
             cbUMTrasporto.DataSource = dtTempUMTrasporto
             cbUMTrasporto.ValueMember = "cod"
             cbUMTrasporto.DisplayMember = "val"
-            Dim dt3 As DataTable
-            dt3 = New DataTable
+            Dim dtResponsabileTrasporto As DataTable
+            dtResponsabileTrasporto = New DataTable
             ' Transport responsibility codes run from 1 to 4, with 0 as the placeholder.
-            dt3.Columns.Add("cod", GetType(Short))
-            dt3.Columns.Add("val", GetType(String))
-            dt3.Rows.Add(0, "Selezionare un elemento")
-            dt3.Rows.Add(1, "Speditore")
-            dt3.Rows.Add(2, "Destinatario")
-            dt3.Rows.Add(3, "Proprietario dei prodotti")
-            dt3.Rows.Add(4, "Altro")
-            cbResponsabileTrasporto.DataSource = dt3
+            dtResponsabileTrasporto.Columns.Add("cod", GetType(Short))
+            dtResponsabileTrasporto.Columns.Add("val", GetType(String))
+            dtResponsabileTrasporto.Rows.Add(0, "Selezionare un elemento")
+            dtResponsabileTrasporto.Rows.Add(1, "Speditore")
+            dtResponsabileTrasporto.Rows.Add(2, "Destinatario")
+            dtResponsabileTrasporto.Rows.Add(3, "Proprietario dei prodotti")
+            dtResponsabileTrasporto.Rows.Add(4, "Altro")
+            cbResponsabileTrasporto.DataSource = dtResponsabileTrasporto
             cbResponsabileTrasporto.ValueMember = "cod"
             cbResponsabileTrasporto.DisplayMember = "val"
 
-            Dim dt2 As DataTable
-            dt2 = New DataTable
+            Dim dtModalitaTrasporto As DataTable
+            dtModalitaTrasporto = New DataTable
             ' This list has no placeholder row. Code 0 is a real choice, "Altro", and 6 is absent,
             ' so a zero read from the record selects "Altro".
-            dt2.Columns.Add("cod", GetType(Short))
-            dt2.Columns.Add("val", GetType(String))
-            dt2.Rows.Add(0, "Altro")
-            dt2.Rows.Add(1, "Trasporto marittimo")
-            dt2.Rows.Add(2, "Trasporto ferroviario")
-            dt2.Rows.Add(3, "Trasporto stradale")
-            dt2.Rows.Add(4, "Trasporto aereo")
-            dt2.Rows.Add(5, "Spedizione postale")
-            dt2.Rows.Add(7, "Installazioni di trasporto fisse (oleodotto, ecc.)")
-            dt2.Rows.Add(8, "Trasporto per vie navigabili interne")
+            dtModalitaTrasporto.Columns.Add("cod", GetType(Short))
+            dtModalitaTrasporto.Columns.Add("val", GetType(String))
+            dtModalitaTrasporto.Rows.Add(0, "Altro")
+            dtModalitaTrasporto.Rows.Add(1, "Trasporto marittimo")
+            dtModalitaTrasporto.Rows.Add(2, "Trasporto ferroviario")
+            dtModalitaTrasporto.Rows.Add(3, "Trasporto stradale")
+            dtModalitaTrasporto.Rows.Add(4, "Trasporto aereo")
+            dtModalitaTrasporto.Rows.Add(5, "Spedizione postale")
+            dtModalitaTrasporto.Rows.Add(7, "Installazioni di trasporto fisse (oleodotto, ecc.)")
+            dtModalitaTrasporto.Rows.Add(8, "Trasporto per vie navigabili interne")
 
-            cbModalitaTrasporto.DataSource = dt2
+            cbModalitaTrasporto.DataSource = dtModalitaTrasporto
             cbModalitaTrasporto.ValueMember = "cod"
             cbModalitaTrasporto.DisplayMember = "val"
 
             ' Vehicle type codes run from 1 to 5, with 0 as the placeholder.
-            Dim dt22 As DataTable
-            dt22 = New DataTable
-            dt22.Columns.Add("cod", GetType(Short))
-            dt22.Columns.Add("val", GetType(String))
-            dt22.Rows.Add(0, "Selezionare un elemento")
-            dt22.Rows.Add(1, "Container")
-            dt22.Rows.Add(2, "Veicolo")
-            dt22.Rows.Add(3, "Rimorchio")
-            dt22.Rows.Add(4, "Trattore")
-            dt22.Rows.Add(5, "Installazioni di trasporto fisse (Oleodotti, Gasdotti)")
+            Dim dtMezzoTrasporto As DataTable
+            dtMezzoTrasporto = New DataTable
+            dtMezzoTrasporto.Columns.Add("cod", GetType(Short))
+            dtMezzoTrasporto.Columns.Add("val", GetType(String))
+            dtMezzoTrasporto.Rows.Add(0, "Selezionare un elemento")
+            dtMezzoTrasporto.Rows.Add(1, "Container")
+            dtMezzoTrasporto.Rows.Add(2, "Veicolo")
+            dtMezzoTrasporto.Rows.Add(3, "Rimorchio")
+            dtMezzoTrasporto.Rows.Add(4, "Trattore")
+            dtMezzoTrasporto.Rows.Add(5, "Installazioni di trasporto fisse (Oleodotti, Gasdotti)")
 
-            cbMezzoTrasporto.DataSource = dt22
+            cbMezzoTrasporto.DataSource = dtMezzoTrasporto
             cbMezzoTrasporto.ValueMember = "cod"
             cbMezzoTrasporto.DisplayMember = "val"
 
