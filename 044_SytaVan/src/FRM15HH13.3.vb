@@ -292,13 +292,13 @@ Partial Public Class FRM15HH13
         End If
 
         ' The component folder must exist and contain AcciseAuto.DLL before a send is attempted.
-        Dim SpoolComponenti As String = oApp.CmbDir
-        If Not Directory.Exists(SpoolComponenti) Then
+        Dim CartellaComponenti As String = oApp.CmbDir
+        If Not Directory.Exists(CartellaComponenti) Then
           VerificaDatiFlusso = False
           oApp.MsgBoxInfo(oApp.Tr(Me, 128679568125475724,
                                                        "Non è stata specificata la posizione del programma AcciseAuto.DLL. Non è possibile generare il file."))
         Else
-          Dim AcciseDll As String = Path.Combine(SpoolComponenti, "AcciseAuto.DLL")
+          Dim AcciseDll As String = Path.Combine(CartellaComponenti, "AcciseAuto.DLL")
           If Not File.Exists(AcciseDll) Then
             VerificaDatiFlusso = False
             oApp.MsgBoxInfo(oApp.Tr(Me, 128679568125475725,

@@ -320,38 +320,38 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
 
             ' IIf returns Object, so the mode string "REALE" or "PROVA" is taken through ToString.
             ' Both connections, DbAp and Db, are handed to cIE818.
-            Dim ConsignorIE818 As New AcciseAuto.cIE818(IIf(InvioReale, "REALE", "PROVA").ToString(), CType(oApp.DbAp, CLA__DBAS).Connect, CType(oApp.Db, CLA__DBAS).Connect)
-            ConsignorIE818.CodiceDitta = oCleHhlc.strDittaCorrente
+            Dim oIE818 As New AcciseAuto.cIE818(IIf(InvioReale, "REALE", "PROVA").ToString(), CType(oApp.DbAp, CLA__DBAS).Connect, CType(oApp.Db, CLA__DBAS).Connect)
+            oIE818.CodiceDitta = oCleHhlc.strDittaCorrente
 
-            ConsignorIE818.Ricevimento.ARCRiferimento = NTSCStr(Me.edArcRiferimento.Text)
-            ConsignorIE818.Ricevimento.DataArrivoProdotti = NTSCDate(Me.edDataArrivoProdotti.Text)
-            ConsignorIE818.Ricevimento.DataTrasmissione = NTSCDate(Me.edDataElaborazione.Text)
-            ConsignorIE818.Ricevimento.DestinatarioCAP = NTSCStr(Me.edDestinatarioCap.Text)
-            ConsignorIE818.Ricevimento.DestinatarioCitta = NTSCStr(Me.edDestinatarioCitta.Text)
-            ConsignorIE818.Ricevimento.DestinatarioCodiceIdentificativo = NTSCStr(Me.edDestinatarioCodiceIdentificativo.Text)
-            ConsignorIE818.Ricevimento.DestinatarioDenominazione = NTSCStr(Me.edDestinatarioDenominazione.Text)
-            ConsignorIE818.Ricevimento.DestinatarioIndirizzo = NTSCStr(Me.edDestinatarioIndirizzo.Text)
-            ConsignorIE818.Ricevimento.DestinatarioLinguaDescrizioni = NTSCStr(Me.cbDestinatarioLinguaDescrizioni.SelectedValue)
-            ConsignorIE818.Ricevimento.DestinatarioNumeroCivico = NTSCStr(Me.edDestinatarioNumeroCivico.Text)
+            oIE818.Ricevimento.ARCRiferimento = NTSCStr(Me.edArcRiferimento.Text)
+            oIE818.Ricevimento.DataArrivoProdotti = NTSCDate(Me.edDataArrivoProdotti.Text)
+            oIE818.Ricevimento.DataTrasmissione = NTSCDate(Me.edDataElaborazione.Text)
+            oIE818.Ricevimento.DestinatarioCAP = NTSCStr(Me.edDestinatarioCap.Text)
+            oIE818.Ricevimento.DestinatarioCitta = NTSCStr(Me.edDestinatarioCitta.Text)
+            oIE818.Ricevimento.DestinatarioCodiceIdentificativo = NTSCStr(Me.edDestinatarioCodiceIdentificativo.Text)
+            oIE818.Ricevimento.DestinatarioDenominazione = NTSCStr(Me.edDestinatarioDenominazione.Text)
+            oIE818.Ricevimento.DestinatarioIndirizzo = NTSCStr(Me.edDestinatarioIndirizzo.Text)
+            oIE818.Ricevimento.DestinatarioLinguaDescrizioni = NTSCStr(Me.cbDestinatarioLinguaDescrizioni.SelectedValue)
+            oIE818.Ricevimento.DestinatarioNumeroCivico = NTSCStr(Me.edDestinatarioNumeroCivico.Text)
             ' The outcome and destination-type codes are Short columns, which is why NTSCShort is
             ' used here instead of NTSCStr.
-            ConsignorIE818.Ricevimento.EsitoGlobaleRicezione = NTSCShort(Me.cbEsitoGlobaleRicezione.SelectedValue)
-            ConsignorIE818.Ricevimento.LinguaRicevimentoInformazioni = NTSCStr(Me.cbLinguaInformazioni.SelectedValue)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneCAP = NTSCStr(Me.edLuogoDestinazioneCap.Text)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneCitta = NTSCStr(Me.edLuogoDestinazioneCitta.Text)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneCodiceIdentificativo = NTSCStr(Me.edLuogoDestinazioneCodiceIdentificativo.Text)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneDenominazione = NTSCStr(Me.edLuogoDestinazioneDenominazione.Text)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneIndirizzo = NTSCStr(Me.edLuogoDestinazioneIndirizzo.Text)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneLinguaDescrizioni = NTSCStr(Me.cbLuogoDestinazioneLinguaDescrizioni.SelectedValue)
-            ConsignorIE818.Ricevimento.LuogoDestinazioneNumeroCivico = NTSCStr(Me.edLuogoDestinazioneNumeroCivico.Text)
-            ConsignorIE818.Ricevimento.NumeroProgressivoDAA = NTSCShort(Me.edProgressivoDaa.Text)
-            ConsignorIE818.Ricevimento.RicevimentoInformazioni = NTSCStr(Me.edRicevimentoInformazioni.Text)
-            ConsignorIE818.Ricevimento.TipoDestinazione = NTSCShort(Me.cbTipoDestinazione.SelectedValue)
+            oIE818.Ricevimento.EsitoGlobaleRicezione = NTSCShort(Me.cbEsitoGlobaleRicezione.SelectedValue)
+            oIE818.Ricevimento.LinguaRicevimentoInformazioni = NTSCStr(Me.cbLinguaInformazioni.SelectedValue)
+            oIE818.Ricevimento.LuogoDestinazioneCAP = NTSCStr(Me.edLuogoDestinazioneCap.Text)
+            oIE818.Ricevimento.LuogoDestinazioneCitta = NTSCStr(Me.edLuogoDestinazioneCitta.Text)
+            oIE818.Ricevimento.LuogoDestinazioneCodiceIdentificativo = NTSCStr(Me.edLuogoDestinazioneCodiceIdentificativo.Text)
+            oIE818.Ricevimento.LuogoDestinazioneDenominazione = NTSCStr(Me.edLuogoDestinazioneDenominazione.Text)
+            oIE818.Ricevimento.LuogoDestinazioneIndirizzo = NTSCStr(Me.edLuogoDestinazioneIndirizzo.Text)
+            oIE818.Ricevimento.LuogoDestinazioneLinguaDescrizioni = NTSCStr(Me.cbLuogoDestinazioneLinguaDescrizioni.SelectedValue)
+            oIE818.Ricevimento.LuogoDestinazioneNumeroCivico = NTSCStr(Me.edLuogoDestinazioneNumeroCivico.Text)
+            oIE818.Ricevimento.NumeroProgressivoDAA = NTSCShort(Me.edProgressivoDaa.Text)
+            oIE818.Ricevimento.RicevimentoInformazioni = NTSCStr(Me.edRicevimentoInformazioni.Text)
+            oIE818.Ricevimento.TipoDestinazione = NTSCShort(Me.cbTipoDestinazione.SelectedValue)
 
             ' The file is prepared and sent first. Only then is the returned message passed to
             ' ElaboraEsito.
-            ConsignorIE818.PreparaInviaFile()
-            oCleHhlc.ElaboraEsito(ConsignorIE818.MessaggioRitorno)
+            oIE818.PreparaInviaFile()
+            oCleHhlc.ElaboraEsito(oIE818.MessaggioRitorno)
             ' The log opens in Notepad only when ElaboraEsito reports an error.
             If oCleHhlc.LogError Then
                 NTSProcessStart("notepad", oCleHhlc.LogFileName)
