@@ -522,7 +522,7 @@ Public Class CLD15COFA
 
         Dim strSQL As String = ""
         Dim Res As Boolean = False
-        Dim Create As Integer = 0
+        Dim nRetExec As Integer = 0
         Dim numRec As Integer
         Dim Tipget As Integer
         Dim mNumeroProtocollo As Integer
@@ -747,8 +747,8 @@ Public Class CLD15COFA
                     ' again if the batch is rolled back.
                     strSQL = "UPDATE HHTESTATAFATTURE SET ft_datreg = " & CLN__STD.CDataSQL(DatReg) & " "
                     strSQL = strSQL & "WHERE ID =" & CLN__STD.NTSCInt(rowPrbF("ID"))
-                    Create = Execute(strSQL, , dbConn)
-                    If Create = -1 Then
+                    nRetExec = Execute(strSQL, , dbConn)
+                    If nRetExec = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
                         Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
@@ -906,8 +906,8 @@ Public Class CLD15COFA
 
                     strSQL = "UPDATE HHTESTATAFATTURE SET ft_datreg = " & CLN__STD.CDataSQL(DatReg) & " "
                     strSQL = strSQL & "WHERE ID =" & CLN__STD.NTSCInt(rowPrbF("ID"))
-                    Create = Execute(strSQL, , dbConn)
-                    If Create = -1 Then
+                    nRetExec = Execute(strSQL, , dbConn)
+                    If nRetExec = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
                         Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
@@ -1020,14 +1020,14 @@ FineElabora:
 
         Dim strSQL As String = ""
         Dim Res As Boolean = False
-        Dim Create As Integer = 0
+        Dim nRetExec As Integer = 0
 
 
         Try
             strSQL = "UPDATE HHTESTATAFATTURE SET ft_datreg = " & CLN__STD.CDataSQL(DatReg) & ", ft_flcontab = 'S' "
             strSQL = strSQL & "WHERE ID =" & IdFattura
-            Create = Execute(strSQL, )
-            If Create = -1 Then
+            nRetExec = Execute(strSQL, )
+            If nRetExec = -1 Then
                 Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
             End If
 
@@ -1055,7 +1055,7 @@ FineElabora:
         Dim strSQL As String = ""
         Dim Res As Boolean = False
         Dim bTrans As Boolean
-        Dim Create As Integer = 0
+        Dim nRetExec As Integer = 0
         Dim RS As DataTable
         Dim RsSocio As DataTable
         Dim RSTabIVA As DataTable
@@ -1094,8 +1094,8 @@ FineElabora:
 
                         strSQL = "UPDATE HHTESTATAFATTURE SET ft_datreg = " & CLN__STD.CDataSQL(DatReg) & " "
                         strSQL = strSQL & "WHERE ID =" & CLN__STD.NTSCInt(rowPrbF("ID"))
-                        Create = Execute(strSQL, , dbConn)
-                        If Create = -1 Then
+                        nRetExec = Execute(strSQL, , dbConn)
+                        If nRetExec = -1 Then
                             If IsInTrans Then AnnullaTrans()
                             dbConn.Close()
                             Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
@@ -1131,8 +1131,8 @@ FineElabora:
 
                         strSQL = "UPDATE HHTESTATAFATTURE SET ft_datreg = " & CLN__STD.CDataSQL(DatReg) & " "
                         strSQL = strSQL & "WHERE ID =" & CLN__STD.NTSCInt(rowPrbF("ID"))
-                        Create = Execute(strSQL, , dbConn)
-                        If Create = -1 Then
+                        nRetExec = Execute(strSQL, , dbConn)
+                        If nRetExec = -1 Then
                             If IsInTrans Then AnnullaTrans()
                             dbConn.Close()
                             Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
@@ -1409,7 +1409,7 @@ FineElabora:
     Private Function ScriviFatturaBF(rw As DataRow, dbConn As DbConnection, strDitta As String, tipoDoc As String, FileXML As String) As Boolean
         Dim bRes As Boolean = False
         Dim strSQL As String = ""
-        Dim Create As Integer = 0
+        Dim nRetExec As Integer = 0
 
         Try
 
@@ -1509,9 +1509,9 @@ FineElabora:
             strSQL &= " ,'N'"
             strSQL &= " ,0)"
 
-            Create = Execute(strSQL, , dbConn)
+            nRetExec = Execute(strSQL, , dbConn)
 
-            If Create = -1 Then
+            If nRetExec = -1 Then
                 If IsInTrans Then AnnullaTrans()
                 Throw New NTSException(oApp.Tr(Me, 1277912213085947621, "Si è verificato un errore in fase di inserimento fattura: Elaborazione interrotta."))
             End If
