@@ -538,8 +538,8 @@ Public Class FRM15DUAR
     ''' Handles Validating, so it runs before focus leaves the field.
     ''' </summary>
     Private Sub edCodart_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles edCodart.Validating
-        Dim xx As String = ""
-        Dim oMsg As String = ""
+        Dim strDescr As String = ""
+        Dim strMsg As String = ""
         Try
             ' oCleTabe is set only in Init. This skips validation that fires before the entity
             ' exists.
@@ -548,14 +548,14 @@ Public Class FRM15DUAR
             edCodart.Text = edCodart.Text.ToUpper()
             ' On a rejected code, the field and its description are cleared and the grid keeps its
             ' previous rows.
-            If Not oCleTabe.edCodart_Validated(edCodart.Text, xx, oMsg) Then
-                oApp.MsgBoxErr(oMsg)
+            If Not oCleTabe.edCodart_Validated(edCodart.Text, strDescr, strMsg) Then
+                oApp.MsgBoxErr(strMsg)
                 edCodart.Text = ""
                 xxCodart.Text = ""
                 Exit Sub
             End If
 
-            xxCodart.Text = xx
+            xxCodart.Text = strDescr
 
             ' Reloads the duplication rows for the validated item. Unlike Load, no AcceptChanges
             ' follows here.
