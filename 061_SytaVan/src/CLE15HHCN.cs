@@ -144,16 +144,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -173,16 +172,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -232,16 +230,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -274,16 +271,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -326,16 +322,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 					return false;
@@ -366,16 +361,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -405,16 +399,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -441,16 +434,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}
@@ -492,16 +484,15 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception err = Err;
 				object oThis = this;
 				//***** Giro di prova x ritornare la Exception al chiamante
 				if (CLN__STD.GestErrorCallThrow())
 				{
-					throw new NTSException(CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					throw new NTSException(CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 				}
 				else
 				{
-					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(err, ref oThis, "", this.oApp.InfoError, "", false));
+					NTSEventArgs evtErr = new NTSEventArgs("", CLN__STD.GestError(Err, ref oThis, "", this.oApp.InfoError, "", false));
 					this.ThrowRemoteEvent(ref evtErr);
 					ProjectData.ClearProjectError();
 				}

@@ -49,10 +49,9 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				object oThis = this;
 				// When the lookup fails, the error goes to GestErr and the method returns false.
-				GestErr(e, ref oThis, myQuery);
+				GestErr(Err, ref oThis, myQuery);
 				ProjectData.ClearProjectError();
 			}
 			finally
@@ -91,9 +90,8 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				object oThis = this;
-				GestErr(e, ref oThis, myQuery);
+				GestErr(Err, ref oThis, myQuery);
 				ProjectData.ClearProjectError();
 			}
 			return esito;
@@ -187,11 +185,10 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				oThis = this;
 				if (IsInTrans) { AnnullaTrans(); }
 				if (myCnn != null) { myCnn.Close(); }
-				GestErr(e, ref oThis, myQuery);
+				GestErr(Err, ref oThis, myQuery);
 				esito = false;
 				ProjectData.ClearProjectError();
 			}

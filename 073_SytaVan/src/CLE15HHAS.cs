@@ -113,9 +113,8 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				oThis = this;
-				GestErr(e, ref oThis,"");
+				GestErr(Err, ref oThis,"");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -300,9 +299,8 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				oThis = this;
-				GestErr(e, ref oThis,"");
+				GestErr(Err, ref oThis,"");
 				esito = false;
 				ProjectData.ClearProjectError();
 			}
@@ -322,9 +320,8 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				object oThis = this;
-				GestErr(e, ref oThis, "");
+				GestErr(Err, ref oThis, "");
 				esito = false;
 				ProjectData.ClearProjectError();
 			}
@@ -342,9 +339,8 @@ namespace SytaVan
 			catch (Exception Err)
 			{
 				ProjectData.SetProjectError(Err);
-				Exception e = Err;
 				object oThis = this;
-				GestErr(e, ref oThis, "");
+				GestErr(Err, ref oThis, "");
 				esito = false;
 				ProjectData.ClearProjectError();
 			}
