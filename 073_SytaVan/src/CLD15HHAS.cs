@@ -153,13 +153,13 @@ namespace SytaVan
 						if(TmpRec2.Rows.Count == 1)
 						{
 							// 2022/03/24 non faccio nulla se non ci sono ordini
-							int intData = NTSCInt(TmpRec2.Rows[0]["Totale"]);
+							int nTotale = NTSCInt(TmpRec2.Rows[0]["Totale"]);
 							// A zero total needs no update because the reset already left 0.
 							// Example: order lines of 5 and 3 for agent 12 and one article give
 							// tb_qtaord 8.
-							if(intData != 0)
+							if(nTotale != 0)
 							{
-								myQuery = "UPDATE TABHHAS SET tb_qtaord = "+intData.ToString()+" WHERE codditt = "+CStrSQL(strDitta)+" AND tb_anno = "+  nAnno.ToString() +" AND tb_codhhcage = "+NTSCShort(Dtr["tb_codhhcage"]).ToString()+" AND tb_codhhar = "+CStrSQL(Dtr["tb_codhhar"])+";";
+								myQuery = "UPDATE TABHHAS SET tb_qtaord = "+nTotale.ToString()+" WHERE codditt = "+CStrSQL(strDitta)+" AND tb_anno = "+  nAnno.ToString() +" AND tb_codhhcage = "+NTSCShort(Dtr["tb_codhhcage"]).ToString()+" AND tb_codhhar = "+CStrSQL(Dtr["tb_codhhar"])+";";
 								retVal = Execute(myQuery, CLE__APP.DBTIPO.ERP, myCnn);
 								if(retVal == -1)
 								{
