@@ -42,7 +42,7 @@ Public Class CLD15TELE
 
     Public Overridable Sub RaggruppaArticoli(ditta As String)
         Dim sSQL As String = ""
-        Dim rawdati As New Dictionary(Of String, List(Of String))
+        Dim articoliPerChiave As New Dictionary(Of String, List(Of String))
         Dim dizionarioChiavi As New Dictionary(Of String, String)
         Dim dtArticoli As New DataTable
         Dim dtPap As New DataTable
@@ -145,28 +145,28 @@ Public Class CLD15TELE
                     End If
                     ' The first article that yields a given key opens the group and keeps its own
                     ' id. Every later article with the same key gets ar_hhidtelematico set to the
-                    ' first article's code, which is rawdati(key)(0), not that article's id. For
+                    ' first article's code, which is articoliPerChiave(key)(0), not that article's id. For
                     ' example, if A1 and A2 share a key, A2's id becomes 'A1'. Which article comes
                     ' first depends on the row order the query returns, because it has no ORDER
                     ' BY.
-                    If Not rawdati.ContainsKey(chiaveTelematica) Then
-                        rawdati.Add(chiaveTelematica, New List(Of String))
+                    If Not articoliPerChiave.ContainsKey(chiaveTelematica) Then
+                        articoliPerChiave.Add(chiaveTelematica, New List(Of String))
                     Else
                         sSQL = String.Format("Update artico set ar_hhidtelematico = {0} " +
                                                                 "from artico " +
                                                                 "where codditt={1} AND ar_codart = {2}",
-                                                                CLN__STD.CStrSQL(rawdati(chiaveTelematica)(0)).Trim,
+                                                                CLN__STD.CStrSQL(articoliPerChiave(chiaveTelematica)(0)).Trim,
                                                                 CLN__STD.CStrSQL(ditta),
                                                                 CLN__STD.CStrSQL(ar.Item("ar_codart")))
                         Execute(sSQL)
                     End If
-                    rawdati(chiaveTelematica).Add(CLN__STD.NTSCStr(ar.Item("ar_codart")))
+                    articoliPerChiave(chiaveTelematica).Add(CLN__STD.NTSCStr(ar.Item("ar_codart")))
                 Next
 
                 ' Stores the shared key on every article of each group. This is the value compared
                 ' on the next run.
-                For Each el In rawdati
-                    For Each art In rawdati(el.Key)
+                For Each el In articoliPerChiave
+                    For Each art In articoliPerChiave(el.Key)
                         sSQL = "Update artico set ar_hhchiavetelematico=" & CLN__STD.CStrSQL(el.Key) &
                         " where codditt=" & CLN__STD.CStrSQL(ditta) & " and ar_codart=" & CLN__STD.CStrSQL(art)
                         Execute(sSQL)
@@ -194,15 +194,15 @@ Public Class CLD15TELE
             percorsoFile = Path.Combine(Percorso, NomeFile)
             ' An existing log is deleted, so each write keeps only the current messages.
             If File.Exists(percorsoFile) Then File.Delete(percorsoFile)
-            Dim nntsW As New StreamWriter(percorsoFile)
-            nntsW.Write("ESITO TRASMISSIONI" & vbNewLine)
-            nntsW.Write(" " & vbNewLine)
+            Dim swEsiti As New StreamWriter(percorsoFile)
+            swEsiti.Write("ESITO TRASMISSIONI" & vbNewLine)
+            swEsiti.Write(" " & vbNewLine)
             For Each el As String In esiti
                 ret = True
-                nntsW.Write(el)
-                nntsW.Write(" " & vbNewLine)
+                swEsiti.Write(el)
+                swEsiti.Write(" " & vbNewLine)
             Next
-            nntsW.Close()
+            swEsiti.Close()
             ' Notepad is opened only when at least one message was written. The returned value
             ' tells the caller whether there were any.
             If ret Then
@@ -321,7 +321,7 @@ Public Class CLD15TELE
         Dim sSQL As String = ""
         Dim dtDatiMovMag As New DataTable
         Dim dtDatiMovMag1 As New DataTable
-        Dim stru As Stampe
+        Dim rigaStampa As Stampe
         Dim Soggetto As cSoggetto
         Dim VasoVinario As cVasoVinario
         Dim Vigna As cVigna
@@ -355,8 +355,8 @@ Public Class CLD15TELE
         Dim Quantita As Decimal = 0
         Dim trovato As Boolean = True
         Dim dtComun As New DataTable
-        Dim codfisPiva As String = ""
-        Dim codCliente As String = ""
+        Dim codfisAzienda As String = ""
+        Dim pivaAzienda As String = ""
         Dim esisteSoggetto As Boolean = False
 
         Try
@@ -377,8 +377,8 @@ Public Class CLD15TELE
             ' stay "", and then a counterparty with an empty tax code or VAT number also counts as
             ' the company.
             If dtAzienda.Rows.Count = 1 Then
-                codCliente = CLN__STD.NTSCStr(dtAzienda.Rows(0).Item("tb_azpiva"))
-                codfisPiva = CLN__STD.NTSCStr(dtAzienda.Rows(0).Item("tb_azcodf"))
+                pivaAzienda = CLN__STD.NTSCStr(dtAzienda.Rows(0).Item("tb_azpiva"))
+                codfisAzienda = CLN__STD.NTSCStr(dtAzienda.Rows(0).Item("tb_azcodf"))
             End If
 
             If Tipobf = 0 Then
@@ -523,7 +523,7 @@ Public Class CLD15TELE
                                 ' The counterparty is treated as the company itself when its tax
                                 ' code matches the company's tb_azcodf or its VAT number matches
                                 ' tb_azpiva. For such documents CodFornitore is left unset.
-                                If codfisPiva = CLN__STD.NTSCStr(.Item("an_codfis")) OrElse codCliente = CLN__STD.NTSCStr(.Item("an_pariva")) Then esisteSoggetto = True
+                                If codfisAzienda = CLN__STD.NTSCStr(.Item("an_codfis")) OrElse pivaAzienda = CLN__STD.NTSCStr(.Item("an_pariva")) Then esisteSoggetto = True
                                 If Soggetti.Contains(Soggetto) Then
                                 Else
                                     Soggetti.Add(Soggetto)
@@ -531,9 +531,9 @@ Public Class CLD15TELE
                             End With
                         End If
                     End If
-                    stru = New Stampe
-                    stru.Conto = CLN__STD.NTSCInt(r.Item("tm_conto"))
-                    stru.NumOperazione = NumOperazione
+                    rigaStampa = New Stampe
+                    rigaStampa.Conto = CLN__STD.NTSCInt(r.Item("tm_conto"))
+                    rigaStampa.NumOperazione = NumOperazione
 
                     ' The vessel is looked up only for a nonzero mm_hhvasca, and is not added when
                     ' the vessel table has no row for it.
@@ -614,16 +614,16 @@ Public Class CLD15TELE
                     ' different certificates therefore become separate products.
                     Dim idtelematico As String = componiIdTelematico(CLN__STD.NTSCStr(r.Item("ar_hhidtelematico")).Trim, CLN__STD.NTSCInt(r.Item("mm_lotto")), CLN__STD.NTSCStr(r.Item("mm_codart"))).Trim
 
-                    Dim lotacc As Boolean = False
-                    Dim prodx As New cAnagraficaProdotto
-                    prodx.id = idtelematico.Trim
+                    Dim prodottoPresente As Boolean = False
+                    Dim prodCercato As New cAnagraficaProdotto
+                    prodCercato.id = idtelematico.Trim
                     ' The probe carries only id. It finds an existing product only if
                     ' cAnagraficaProdotto equality compares id. When it matches, the product's
                     ' attributes are not read again for this row.
-                    If AnagraficaProdotti.Contains(prodx) Then
-                        lotacc = True
+                    If AnagraficaProdotti.Contains(prodCercato) Then
+                        prodottoPresente = True
                     End If
-                    If Not lotacc Then
+                    If Not prodottoPresente Then
 
                         Prodotto = New cAnagraficaProdotto
                         With r
@@ -699,25 +699,25 @@ Public Class CLD15TELE
 
 
                     Select Case CLN__STD.NTSCStr(r.Item("tm_tipork"))
-                        Case "B" : stru.Documento = "DDT emesso n.  "
-                        Case "A" : stru.Documento = "Fatt.emessa n. "
-                        Case "N" : stru.Documento = "Nota cred. n.  "
-                        Case "Z" : stru.Documento = "Mov.int. n.    "
-                        Case "L" : stru.Documento = "Fatt.ric. n.   "
-                        Case "M" : stru.Documento = "DDT ric. n.    "
-                        Case "T" : stru.Documento = "Car.prod. n.   "
-                        Case "U" : stru.Documento = "Scar.prod. n.  "
+                        Case "B" : rigaStampa.Documento = "DDT emesso n.  "
+                        Case "A" : rigaStampa.Documento = "Fatt.emessa n. "
+                        Case "N" : rigaStampa.Documento = "Nota cred. n.  "
+                        Case "Z" : rigaStampa.Documento = "Mov.int. n.    "
+                        Case "L" : rigaStampa.Documento = "Fatt.ric. n.   "
+                        Case "M" : rigaStampa.Documento = "DDT ric. n.    "
+                        Case "T" : rigaStampa.Documento = "Car.prod. n.   "
+                        Case "U" : rigaStampa.Documento = "Scar.prod. n.  "
                     End Select
 
                     If CLN__STD.NTSCStr(r.Item("tm_serie")).Trim & "X" = "X" Then
-                        stru.Documento &= CLN__STD.NTSCStr(r.Item("tm_numdoc")) & " del " & CLN__STD.NTSCDate(r.Item("tm_datdoc")).ToShortDateString
+                        rigaStampa.Documento &= CLN__STD.NTSCStr(r.Item("tm_numdoc")) & " del " & CLN__STD.NTSCDate(r.Item("tm_datdoc")).ToShortDateString
                     Else
-                        stru.Documento &= CLN__STD.NTSCStr(r.Item("tm_numdoc")) & "/" & CLN__STD.NTSCStr(r.Item("tm_serie")) & " del " & CLN__STD.NTSCDate(r.Item("tm_datdoc")).ToShortDateString
+                        rigaStampa.Documento &= CLN__STD.NTSCStr(r.Item("tm_numdoc")) & "/" & CLN__STD.NTSCStr(r.Item("tm_serie")) & " del " & CLN__STD.NTSCDate(r.Item("tm_datdoc")).ToShortDateString
                     End If
-                    stru.Articolo = CLN__STD.NTSCStr(r.Item("mm_codart"))
-                    stru.CategoriaArticolo = CLN__STD.NTSCStr(r.Item("ar_hhcodcategoria")) & ": " & CLN__STD.NTSCStr(GetCampoTabella("TABHHCT", "tb_deshhct", _
+                    rigaStampa.Articolo = CLN__STD.NTSCStr(r.Item("mm_codart"))
+                    rigaStampa.CategoriaArticolo = CLN__STD.NTSCStr(r.Item("ar_hhcodcategoria")) & ": " & CLN__STD.NTSCStr(GetCampoTabella("TABHHCT", "tb_deshhct", _
                                                                                                                                     "tb_codhhct=" & CLN__STD.CStrSQL(r.Item("ar_hhcodcategoria"))))
-                    stru.TipoDocumento = CLN__STD.NTSCStr(r.Item("tb_hhcodope")) & ": " & CLN__STD.NTSCStr(r.Item("tb_destpbf"))
+                    rigaStampa.TipoDocumento = CLN__STD.NTSCStr(r.Item("tb_hhcodope")) & ": " & CLN__STD.NTSCStr(r.Item("tb_destpbf"))
 
                     'determinazione unità di misura movimento
                     'controllo se nei movimenti c'è una variazione della unità di misura
@@ -768,11 +768,11 @@ Public Class CLD15TELE
                     ' tb_esist values 0 and 1 both count as a load. Any other value counts as an
                     ' unload. The converted quantity goes to exactly one side.
                     If CLN__STD.NTSCInt(r.Item("tb_esist")) = 1 Or CLN__STD.NTSCInt(r.Item("tb_esist")) = 0 Then
-                        stru.Scarico = 0
-                        stru.Carico = Quantita
+                        rigaStampa.Scarico = 0
+                        rigaStampa.Carico = Quantita
                     Else
-                        stru.Scarico = Quantita
-                        stru.Carico = 0
+                        rigaStampa.Scarico = Quantita
+                        rigaStampa.Carico = 0
                     End If
                     Operazione = New cOperazione
                     Operazione.OperationType = CLN__STD.NTSCStr(r.Item("tb_hhcodope"))
@@ -798,15 +798,15 @@ Public Class CLD15TELE
                     End Select
 
                     Operazione.DataOperazione = CLN__STD.NTSCDate(r.Item("tm_datdoc"))
-                    Dim cerca As Boolean = True
+                    Dim nuovaOperazione As Boolean = True
                     ' When an equal operation is already listed, this row's product is appended to
-                    ' that stored instance instead of being added as a new operation. cerca =
+                    ' that stored instance instead of being added as a new operation. nuovaOperazione =
                     ' False stops both the re-creation of its product list and a second Add. Which
                     ' operations count as equal is decided by cOperazione's Equals, because
                     ' List.Contains and IndexOf use it.
                     If Operazioni.Contains(Operazione) Then
                         Operazione = Operazioni(Operazioni.IndexOf(Operazione))
-                        cerca = False
+                        nuovaOperazione = False
                     End If
                     Operazione.EsoneroDeroga = CLN__STD.NTSCStr(r.Item("tm_codhhod")).Trim
                     ' A nonzero tm_numpar makes the counterparty document the justification.
@@ -830,7 +830,7 @@ Public Class CLD15TELE
                     Operazione.Note = CLN__STD.NTSCStr(r.Item("tm_note"))
                     ' The product list is created only for a new operation. A reused operation
                     ' keeps the products already added by earlier rows.
-                    If cerca Then Operazione.Prodotto = New List(Of cProdotto)
+                    If nuovaOperazione Then Operazione.Prodotto = New List(Of cProdotto)
                     cProdottoScarico = New cProdotto
                     cProdottoScarico.Partita = New List(Of String)
                     cProdottoScarico.CodRecipiente = New List(Of String)
@@ -863,8 +863,8 @@ Public Class CLD15TELE
 
 
                     Operazione.Prodotto.Add(cProdottoScarico)
-                    If cerca Then Operazioni.Add(Operazione)
-                    stampa.Add(stru)
+                    If nuovaOperazione Then Operazioni.Add(Operazione)
+                    stampa.Add(rigaStampa)
                     ' posizione counts rows within the document and restarts at 1 on a new
                     ' document. GIIN and the USSD type C case also set it back to 1.
                     posizione += 1
