@@ -92,7 +92,7 @@ Public Class CLD15HHRI
         Dim nIndice As Integer = 0
         Dim nIndiceMovimento As Integer = 0
         Dim bMovimentoEsistente As Boolean = False
-        Dim sSQL As String = ""
+        Dim sValore As String = ""
 
         ' The index for a new row is taken before the search, and the array grows only when no
         ' match is found.
@@ -249,67 +249,67 @@ Public Class CLD15HHRI
         If lLottoCar > 0 Then
             ' "" and "0" both count as missing because GetCampoTabella returns "0" for a lot with
             ' no row or a NULL field. A stored value of "0" therefore prints blank as well.
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strDesLottoCar = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strDesLottoCar = sSQL
+                ArrayMovimenti(nIndiceMovimento).strDesLottoCar = sValore
             End If
 
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strLottoXCar = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strLottoXCar = sSQL
+                ArrayMovimenti(nIndiceMovimento).strLottoXCar = sValore
             End If
         End If
         ' Each lookup runs its own query through GetCampoTabella, so a new row with both lots
         ' costs eight reads while a merged row costs none.
         If lLotto > 0 Then
             'Descrizione lotto
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strDesLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strDesLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strDesLotto = sValore
             End If
             'Codice alfa
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_codalf", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_codalf", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strAlfLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strAlfLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strAlfLotto = sValore
             End If
             'Codice LottoX
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strLottoX = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strLottoX = sSQL
+                ArrayMovimenti(nIndiceMovimento).strLottoX = sValore
             End If
 
             'Data preparazione
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtprep", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtprep", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
             ' The date is kept only if IsDate accepts the text; anything else becomes a space.
-            If IsDate(sSQL) Then
-                ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = sSQL
+            If IsDate(sValore) Then
+                ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = sValore
             Else
                 ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = " "
             End If
 
             'Data scadenza
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtscad", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If IsDate(sSQL) Then
-                ArrayMovimenti(nIndiceMovimento).strDtScadLotto = sSQL
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtscad", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If IsDate(sValore) Then
+                ArrayMovimenti(nIndiceMovimento).strDtScadLotto = sValore
             Else
                 ArrayMovimenti(nIndiceMovimento).strDtScadLotto = " "
             End If
             'Note
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_note", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_note", "codditt = " & CStrSQL(strDitta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strNoteLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strNoteLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strNoteLotto = sValore
             End If
         End If
 
@@ -398,7 +398,7 @@ Public Class CLD15HHRI
         Dim nIndice As Integer = 0
         Dim nIndiceMovimento As Integer = 0
         Dim bMovimentoEsistente As Boolean = False
-        Dim sSQL As String = ""
+        Dim sValore As String = ""
 
         nIndiceMovimento = UBound(ArrayMovimenti) + 1
 
@@ -505,64 +505,64 @@ Public Class CLD15HHRI
         ArrayMovimenti(nIndiceMovimento).strNoteLotto = " "
 
         If lLottoCar > 0 Then
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strDesLottoCar = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strDesLottoCar = sSQL
+                ArrayMovimenti(nIndiceMovimento).strDesLottoCar = sValore
             End If
 
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodartCar) & " AND alo_lotto = " & lLottoCar))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strLottoXCar = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strLottoXCar = sSQL
+                ArrayMovimenti(nIndiceMovimento).strLottoXCar = sValore
             End If
         End If
         If lLotto > 0 Then
             'Descrizione lotto
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_descr", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strDesLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strDesLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strDesLotto = sValore
             End If
             'Codice alfa
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_codalf", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_codalf", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strAlfLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strAlfLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strAlfLotto = sValore
             End If
             'Codice LottoX
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_lottox", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strLottoX = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strLottoX = sSQL
+                ArrayMovimenti(nIndiceMovimento).strLottoX = sValore
             End If
 
             'Data preparazione
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtprep", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If IsDate(sSQL) Then
-                ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = sSQL
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtprep", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If IsDate(sValore) Then
+                ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = sValore
             Else
                 ArrayMovimenti(nIndiceMovimento).strDtPrepLotto = " "
             End If
 
             'Data scadenza
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtscad", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If IsDate(sSQL) Then
-                ArrayMovimenti(nIndiceMovimento).strDtScadLotto = sSQL
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_dtscad", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If IsDate(sValore) Then
+                ArrayMovimenti(nIndiceMovimento).strDtScadLotto = sValore
             Else
                 ArrayMovimenti(nIndiceMovimento).strDtScadLotto = " "
             End If
             'Note
-            sSQL = NTSCStr(GetCampoTabella("ANALOTTI", "alo_note", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
-            If sSQL = "" Or sSQL = "0" Then
+            sValore = NTSCStr(GetCampoTabella("ANALOTTI", "alo_note", "codditt = " & CStrSQL(strditta) & " AND alo_codart=" & CStrSQL(sCodart) & " AND alo_lotto = " & lLotto))
+            If sValore = "" Or sValore = "0" Then
                 ArrayMovimenti(nIndiceMovimento).strNoteLotto = " "
             Else
-                ArrayMovimenti(nIndiceMovimento).strNoteLotto = sSQL
+                ArrayMovimenti(nIndiceMovimento).strNoteLotto = sValore
             End If
         End If
 
@@ -623,8 +623,8 @@ Public Class CLD15HHRI
         Try
             strSQL = "DELETE FROM " & NomeTabella & " where " & sTTID & "=" & lIITTid
             Execute(strSQL)
-        Catch Globales As System.Exception
-            Throw New NTSException(GestError(Globales, Me, "DELETE FROM " & NomeTabella & " where " & sTTID & "=" & lIITTid, oApp.InfoError))
+        Catch ex As System.Exception
+            Throw New NTSException(GestError(ex, Me, "DELETE FROM " & NomeTabella & " where " & sTTID & "=" & lIITTid, oApp.InfoError))
         End Try
     End Sub
 
@@ -642,7 +642,7 @@ Public Class CLD15HHRI
         Dim dt As New DataTable
         Dim i As Integer = 0
         Dim y As Integer = 0
-        Dim val1 As Boolean = False
+        Dim bRigheInserite As Boolean = False
         Dim SommaCalo As Decimal
         Dim SommaPren As Decimal
         Dim SommaImbo As Decimal
@@ -801,7 +801,7 @@ Public Class CLD15HHRI
 
             ' After the loop i is UBound + 1, so i > 1 exactly when at least one print row was
             ' written. With three rows i ends at 4; with none it stays 1.
-            If i > 1 Then val1 = True
+            If i > 1 Then bRigheInserite = True
 
             'aggiornamento del record di tabhhdibe
             If TipoStampa = "DEF" Then
@@ -811,7 +811,7 @@ Public Class CLD15HHRI
                 Execute(strSQL)
             End If
 
-            Return val1
+            Return bRigheInserite
 
         Catch err As Exception
             ' strSQL holds the last statement built, which is not always the one that failed.
@@ -886,8 +886,8 @@ Public Class CLD15HHRI
             If nValore = -1 Then Throw New NTSException(oApp.Tr(Me, 1277912213696871213, "Si è verificato un errore in fase aggiornamento movimenti"))
 
             bRetVal = True
-        Catch Globales As System.Exception
-            Throw New NTSException(GestError(Globales, Me, "", oApp.InfoError))
+        Catch ex As System.Exception
+            Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))
         End Try
 
         Return bRetVal
