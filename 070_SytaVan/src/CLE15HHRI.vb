@@ -120,8 +120,7 @@ Public Class CLE15HHRI
 
             bHasChanges = True
 
-            Dim ArgsBef As New NTSEventArgs("GRIAGG", e.Column.Table.TableName & "§" & e.Column.ColumnName)
-            ThrowRemoteEvent(ArgsBef)
+            ThrowRemoteEvent(New NTSEventArgs("GRIAGG", e.Column.Table.TableName & "§" & e.Column.ColumnName))
 
             e.Row.EndEdit()
             e.Row.EndEdit()
@@ -187,7 +186,7 @@ Public Class CLE15HHRI
             ' o meno la somma delle giornate imbibe per i festivi devidendo un giorno per ogni festivo
             ' per questori in fase di inserimento delle ore hh su tthh0
 
-            Dim Dividogiorni As String = oCldHhri.GetSettingBus("BS15HHRI", "Opzioni", ".", "PDB_SOMMADAMIGIANE", " ", " ", "N")
+            Dim SommaDamigiane As String = oCldHhri.GetSettingBus("BS15HHRI", "Opzioni", ".", "PDB_SOMMADAMIGIANE", " ", " ", "N")
 
 
 
@@ -256,19 +255,19 @@ Public Class CLE15HHRI
                 TipoDoc = "40"
             End If
 
-            Dim bDividogiorni As Boolean
+            Dim bSommaDamigiane As Boolean
             ' Only an exact uppercase "S" enables the option; "s", "N" or the default all
             ' disable it.
-            If Dividogiorni = "S" Then
-                bDividogiorni = True
+            If SommaDamigiane = "S" Then
+                bSommaDamigiane = True
             Else
-                bDividogiorni = False
+                bSommaDamigiane = False
             End If
 
 
             ' qui caricare le variabili rif. e poi chiamare la stampa
             ' passando la costante globale 
-            oCldHhri.InserDatiTTHH0(lIITTreim, strDittaCorrente, TipoStampa, TipoDoc, datini, datfin, bDividogiorni)
+            oCldHhri.InserDatiTTHH0(lIITTreim, strDittaCorrente, TipoStampa, TipoDoc, datini, datfin, bSommaDamigiane)
             ' True means no exception occurred. The data layer's own return value is not read.
             bRet = True
         Catch Err As Exception
