@@ -1231,15 +1231,15 @@ Public Class CLE15ANCO
 	
     Public Overrides Function Apri(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
 
-        Dim mr As Boolean = False
+        Dim bRet As Boolean = False
 
         Try
 
             strDittaCorrente = strDitta
 
-            mr = oCldAnco.GetData(strDittaCorrente, iConto, ds)
+            bRet = oCldAnco.GetData(strDittaCorrente, iConto, ds)
 
-            If mr = False Then
+            If bRet = False Then
                 Apri = False
                 Exit Function
             End If

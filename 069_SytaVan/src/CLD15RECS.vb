@@ -62,20 +62,20 @@ Public Class CLD15RECS
         Dim dbconn As DbConnection = Nothing
         Dim datadefin As Date = New Date(1900, 1, 1)
         Dim ultrigain As Integer = 0
-        Dim dtrmin As DataTable
+        Dim dtRmaf As DataTable
 
         EseguiElaborazione = True
 
         Try
 
-            dtrmin = New DataTable
-            GetDatiRmaf(sDitta, nRegistro, nMagazzino, dtrmin)
+            dtRmaf = New DataTable
+            GetDatiRmaf(sDitta, nRegistro, nMagazzino, dtRmaf)
 
             ' The register row is used only when exactly one row matches. Otherwise the defaults
             ' above stay in place.
-            If dtrmin.Rows.Count = 1 Then
-                datadefin = NTSCDate(dtrmin.Rows(0)("tb_progdata"))
-                ultrigain = NTSCInt(dtrmin.Rows(0)("tb_progreg"))
+            If dtRmaf.Rows.Count = 1 Then
+                datadefin = NTSCDate(dtRmaf.Rows(0)("tb_progdata"))
+                ultrigain = NTSCInt(dtRmaf.Rows(0)("tb_progreg"))
             End If
 
             dbconn = ApriDB()
