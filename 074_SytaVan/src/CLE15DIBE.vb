@@ -244,13 +244,13 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codfiem(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			' NTSCInt turns zero or non-numeric input into 0 or less, so those values skip the
 			' TABHHTD lookup and are accepted as they are.
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					' Putting the current value back into ProposedValue cancels the edit without
 					' throwing, so the user only sees the message.
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
@@ -258,10 +258,10 @@ Public Class CLE15DIBE
 				End If
 			End If
 			' The xx_ column is written on every real change. A zero or non-numeric code leaves
-			' strCodice empty and clears the shown description. Writing it raises a nested
+			' strDescr empty and clears the shown description. Writing it raises a nested
 			' ColumnChanging and ColumnChanged for the xx_ column, which has no handler here but
 			' still triggers AfterColUpdate and a GRIAGG event.
-			e.Row.Item("xx_codfiem") = strCodice
+			e.Row.Item("xx_codfiem") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -274,16 +274,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codfiri(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codfiri") = strCodice
+			e.Row.Item("xx_codfiri") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -296,16 +296,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codddtem(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codddtem") = strCodice
+			e.Row.Item("xx_codddtem") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -317,16 +317,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codddtri(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codddtri") = strCodice
+			e.Row.Item("xx_codddtri") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -339,16 +339,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codcorem(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codcorem") = strCodice
+			e.Row.Item("xx_codcorem") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -359,16 +359,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codnadem(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codnadem") = strCodice
+			e.Row.Item("xx_codnadem") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -379,16 +379,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codnacem(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codnacem") = strCodice
+			e.Row.Item("xx_codnacem") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -400,16 +400,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codnacri(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codnacri") = strCodice
+			e.Row.Item("xx_codnacri") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -420,16 +420,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codcp(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codcp") = strCodice
+			e.Row.Item("xx_codcp") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -441,16 +441,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codsp(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codsp") = strCodice
+			e.Row.Item("xx_codsp") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -461,16 +461,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codnp(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codnp") = strCodice
+			e.Row.Item("xx_codnp") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -480,16 +480,16 @@ Public Class CLE15DIBE
 		End Try
 	End Sub
 	Public Overridable Sub BeforeColUpdate_tb_codbmi(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codbmi") = strCodice
+			e.Row.Item("xx_codbmi") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -500,16 +500,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codop(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codop") = strCodice
+			e.Row.Item("xx_codop") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -520,16 +520,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codof(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codof") = strCodice
+			e.Row.Item("xx_codof") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -540,16 +540,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codp(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codp") = strCodice
+			e.Row.Item("xx_codp") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -561,16 +561,16 @@ Public Class CLE15DIBE
 	
 	
 	Public Overridable Sub BeforeColUpdate_tb_codic(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codic") = strCodice
+			e.Row.Item("xx_codic") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -581,16 +581,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codit(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codit") = strCodice
+			e.Row.Item("xx_codit") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
@@ -601,16 +601,16 @@ Public Class CLE15DIBE
 	End Sub
 	
 	Public Overridable Sub BeforeColUpdate_tb_codip(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-		Dim strCodice As String = ""
+		Dim strDescr As String = ""
 		
 		Try
 			If NTSCInt(e.ProposedValue) > 0 Then
-				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strCodice, Nothing, "", "", "") Then
+				If Not oCldDibe.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHTD", "N", strDescr, Nothing, "", "", "") Then
 					e.ProposedValue = e.Row.Item(e.Column.ColumnName)
 					ThrowRemoteEvent(New NTSEventArgs(, "Codice documento 15Gradi inesistente"))
 				End If
 			End If
-			e.Row.Item("xx_codip") = strCodice
+			e.Row.Item("xx_codip") = strDescr
 			
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
