@@ -48,14 +48,11 @@ Public Class fAzienda
 	End Function
 
 	Protected Overrides Sub PreparaCampi()
-		Dim tmp As DataGridViewTextBoxColumn
-
 		MyBase.PreparaCampi()
 
 		dgvLista.Columns.AddRange(Azienda, Descrizione)
 
-		tmp = Azienda
-		With tmp
+		With Azienda
 			.HeaderText = "Azienda"
 			.Name = "Azienda"
 			.ReadOnly = True
@@ -63,8 +60,7 @@ Public Class fAzienda
 			.Width = 90
 		End With
 
-		tmp = Descrizione
-		With tmp
+		With Descrizione
 			.HeaderText = "Descrizione"
 			.Name = "Descrizione"
 			.ReadOnly = True
