@@ -75,17 +75,17 @@ Partial Public Class FRM15ELFA
         ' Taken after InitializeComponent, so the form cannot shrink below its designed size.
         Me.MinimumSize = Me.Size
 
-        Dim oEsito As String = ""
-        Dim oMyClass As Object = Nothing
+        Dim strErr As String = ""
+        Dim VarEntity As Object = Nothing
 
         'controllo che il file istanziato sia quello giusto..
-        If Not NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15ELFA", "BE15ELFA", oMyClass, oEsito) Then
-            oApp.MsgBoxErr(oApp.Tr(Me, 127791222114375000, "ERRORE in fase di creazione Entity:" & vbCrLf & "|" & oEsito & "|"))
+        If Not NTSIstanziaDll(oApp.ServerDir, oApp.NetDir, "BN15ELFA", "BE15ELFA", VarEntity, strErr) Then
+            oApp.MsgBoxErr(oApp.Tr(Me, 127791222114375000, "ERRORE in fase di creazione Entity:" & vbCrLf & "|" & strErr & "|"))
             Return False
         End If
 
         'istanzio la classe
-        oCleTabe = oMyClass
+        oCleTabe = VarEntity
 
         'associa agli eventi la funzione da eseguire
         AddHandler oCleTabe.RemoteEvent, New NTSEventHandler(AddressOf GestisciEventiEntity)
