@@ -420,7 +420,7 @@ Public Class CLE15ANCO
 
 	Public Overridable Sub BeforeColUpdate_an_codiva(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 		
-		Dim strError As String = ""
+		Dim strDescr As String = ""
 		Dim rstTemp As New DataTable
 		
 		Try 
@@ -429,8 +429,8 @@ Public Class CLE15ANCO
 				Exit Sub
 			End If
 			
-			If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABCIVA", "N", strError, rstTemp) Then
-				e.Row.Item("xx_codiva") = strError
+			If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABCIVA", "N", strDescr, rstTemp) Then
+				e.Row.Item("xx_codiva") = strDescr
 			Else
 				ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice IVA inesistente")))
 				e.ProposedValue = e.Row.Item("an_codiva")
@@ -499,7 +499,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_istat(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -512,8 +512,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_comune") = ""
             Else
-                If oCldAnco.LeggiComuneIstat(strDittaCorrente, e.ProposedValue.ToString, strError) Then
-                    e.Row.Item("vs_comune") = strError
+                If oCldAnco.LeggiComuneIstat(strDittaCorrente, e.ProposedValue.ToString, strDescr) Then
+                    e.Row.Item("vs_comune") = strDescr
                 Else
                     e.Row.Item("vs_comune") = ""
                 End If
@@ -533,7 +533,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -548,8 +548,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva")
@@ -571,7 +571,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva1(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -586,8 +586,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva1") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva1") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva1") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva1")
@@ -609,7 +609,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva2(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -624,8 +624,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva2") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva2") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva2") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva2")
@@ -647,7 +647,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva3(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -662,8 +662,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva3") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva3") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva3") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva3")
@@ -686,7 +686,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva4(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -701,8 +701,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva4") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva4") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva4") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva4")
@@ -724,7 +724,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdateVIGNETI_vs_codiceuva5(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -739,8 +739,8 @@ Public Class CLE15ANCO
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("xx_desuva5") = ""
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
-                    e.Row.Item("xx_desuva5") = strError
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
+                    e.Row.Item("xx_desuva5") = strDescr
                 Else
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381603613858000, "Codice articolo inesistente")))
                     e.ProposedValue = e.Row.Item("vs_codiceuva5")
@@ -763,14 +763,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -792,14 +792,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva1(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc1") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc1") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -819,14 +819,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva2(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc2") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc2") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -846,14 +846,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva3(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc3") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc3") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -874,14 +874,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva4(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc4") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc4") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -901,14 +901,14 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_codiceuva5(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If e.ProposedValue.ToString.Trim = "" Then
                 e.Row.Item("vs_qlidoc5") = 0
             Else
-                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc5") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.Row.Item("vs_supdoc"))) / 10000
                 End If
             End If
@@ -948,43 +948,43 @@ Public Class CLE15ANCO
 
     Public Overridable Sub AfterColUpdateVIGNETI_vs_supdoc(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
             If NTSCDec(e.ProposedValue) = 0 OrElse NTSCStr(e.Row.Item("vs_codiceuva")).Trim = "" Then
                 e.Row.Item("vs_qlidoc") = 0
             Else
-                If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                     e.Row.Item("vs_qlidoc") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                 End If
 
                 If NTSCStr(e.Row.Item("vs_codiceuva1")).Trim <> "" Then
-                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva1")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva1")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                         e.Row.Item("vs_qlidoc1") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                     End If
                 End If
 
                 If NTSCStr(e.Row.Item("vs_codiceuva2")).Trim <> "" Then
-                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva2")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva2")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                         e.Row.Item("vs_qlidoc2") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                     End If
                 End If
 
                 If NTSCStr(e.Row.Item("vs_codiceuva3")).Trim <> "" Then
-                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva3")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva3")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                         e.Row.Item("vs_qlidoc3") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                     End If
                 End If
 
                 If NTSCStr(e.Row.Item("vs_codiceuva4")).Trim <> "" Then
-                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva4")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva4")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                         e.Row.Item("vs_qlidoc4") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                     End If
                 End If
 
                 If NTSCStr(e.Row.Item("vs_codiceuva5")).Trim <> "" Then
-                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva5")), strDittaCorrente, "ARTICO", "S", strError, rstTemp) Then
+                    If oCldAnco.ValCodiceDb(NTSCStr(e.Row.Item("vs_codiceuva5")), strDittaCorrente, "ARTICO", "S", strDescr, rstTemp) Then
                         e.Row.Item("vs_qlidoc5") = (NTSCDec(rstTemp.Rows(0).Item("ar_hhresa")) * NTSCDec(e.ProposedValue)) / 10000
                     End If
                 End If
@@ -1101,7 +1101,7 @@ Public Class CLE15ANCO
 
     Public Overridable Sub BeforeColUpdate_an_rappresentante(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
 
-        Dim strError As String = ""
+        Dim strDescr As String = ""
         Dim rstTemp As New DataTable
 
         Try
@@ -1110,17 +1110,17 @@ Public Class CLE15ANCO
                 Exit Sub
             End If
 
-            If ocldBase.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ANAGRA", "N", strError, rstTemp) Then
+            If ocldBase.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "ANAGRA", "N", strDescr, rstTemp) Then
                 If rstTemp.Rows(0).Item("an_tipo").ToString = "S" Then
                     e.ProposedValue = e.Row.Item("an_rappresentante")
                     ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381614304678000, "Il rappresentante deve far parte dei Clienti o dei Fornitori.")))
                 Else
                     ' Il nuovo rappresentante va visualizzato come indirizzo industriale
-                    strError = NTSCStr(rstTemp.Rows(0).Item("an_descr1")) & vbNewLine
-                    strError = strError & NTSCStr(rstTemp.Rows(0).Item("an_descr2")) & vbNewLine
-                    strError = strError & NTSCStr(rstTemp.Rows(0).Item("an_indir")) & vbNewLine
-                    strError = strError & NTSCStr(rstTemp.Rows(0).Item("an_cap")) & " " & NTSCStr(rstTemp.Rows(0).Item("an_citta")) & " " & NTSCStr(rstTemp.Rows(0).Item("an_prov"))
-                    e.Row.Item("xx_rappresentante") = strError
+                    strDescr = NTSCStr(rstTemp.Rows(0).Item("an_descr1")) & vbNewLine
+                    strDescr = strDescr & NTSCStr(rstTemp.Rows(0).Item("an_descr2")) & vbNewLine
+                    strDescr = strDescr & NTSCStr(rstTemp.Rows(0).Item("an_indir")) & vbNewLine
+                    strDescr = strDescr & NTSCStr(rstTemp.Rows(0).Item("an_cap")) & " " & NTSCStr(rstTemp.Rows(0).Item("an_citta")) & " " & NTSCStr(rstTemp.Rows(0).Item("an_prov"))
+                    e.Row.Item("xx_rappresentante") = strDescr
                 End If
             Else
                 ThrowRemoteEvent(New NTSEventArgs(, oApp.Tr(Me, 128381612052050000, "Codice conto rappresentante inesistente")))
