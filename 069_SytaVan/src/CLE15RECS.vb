@@ -217,9 +217,9 @@ Public Class CLE15RECS
             ' Tokens are split on single spaces, so index 1 must hold the date and index 4 the
             ' line number. Fewer than five tokens throws, which the Catch turns into a False
             ' return. Doubled spaces create empty tokens and shift these positions.
-            Dim A() As String = PuntoRipristino.Split(" "c)
-            dataRipristino = CLN__STD.NTSCDate(A(1))
-            rigaRipristino = CLN__STD.NTSCInt(A(4))
+            Dim Parti() As String = PuntoRipristino.Split(" "c)
+            dataRipristino = CLN__STD.NTSCDate(Parti(1))
+            rigaRipristino = CLN__STD.NTSCInt(Parti(4))
 
             If Not oCldRecs.RipristinaProgressivi(strDittaCorrente, nMagazzino, nRegistro, dataRipristino, rigaRipristino) Then
                 Ret = False
