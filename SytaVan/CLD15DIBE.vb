@@ -3,7 +3,7 @@ Imports System.Data.Common
 ''' <summary>
 ''' Data class of the company's general data (BD15DIBE, used by CLE15DIBE): reads TABHHDIBE of the
 ''' company with the descriptions (TABHHTD) of its document-type codes in the xx_ columns.
-''' Written for CLE15DIBE, which calls it; no folder holds it.
+''' Written for CLE15DIBE, which calls it.
 ''' </summary>
 Public Class CLD15DIBE
     Inherits CLD__BASE

@@ -4,7 +4,7 @@ Imports System.Data.Common
 ''' Data class of the e-AD console (BD15HHLC, used by CLE15HHLC): reads the e-AD headers
 ''' (TESTHHDAA), the e-AD of one document with its first row's DAA progressive and the consignee's
 ''' destination type, the company's head-office data (TABHHDIBE) and single fields of a table.
-''' Written for CLE15HHLC, which calls it; no folder holds it.
+''' Written for CLE15HHLC, which calls it.
 ''' </summary>
 Public Class CLD15HHLC
     Inherits CLD__BASE

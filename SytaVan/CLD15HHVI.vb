@@ -3,7 +3,7 @@ Imports System.Data.Common
 ''' <summary>
 ''' Data class of the grape varieties table (BD15HHVI, used by CLE15HHVI): reads TABHHVI of the
 ''' company with the descriptions of its warehouse and MAF register, and looks up a register.
-''' Written for CLE15HHVI, which calls it; no folder holds it.
+''' Written for CLE15HHVI, which calls it.
 ''' </summary>
 Public Class CLD15HHVI
     Inherits CLD__BASE

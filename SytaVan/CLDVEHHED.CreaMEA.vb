@@ -4,8 +4,7 @@ Partial Public Class CLDVEHHED
     ''' <summary>
     ''' EDIFACT MEA segment (measurement) of an invoice line, which Fatture writes after IMD for the
     ''' chain FARMAPRIME: the line's quantity (mm_quant, three decimals) in its unit (mm_ump, coded
-    ''' as in CreaQTY1), e.g. MEA+PD+AAB+KGM:12.500'. Written for Fatture, which calls it; no folder
-    ''' holds it.
+    ''' as in CreaQTY1), e.g. MEA+PD+AAB+KGM:12.500'. Written for Fatture, which calls it.
     ''' </summary>
     Public Overridable Function CreaMEA(ByVal rw As DataRow) As String
         Try

@@ -4,7 +4,7 @@ Imports SytaVan.CLN__STD
 ''' Entity of the MCR register prints (FRM15HHRC): checks the warehouse and hands the fill of the
 ''' work tables (TTHHMMCR/TTHHRMCR through SPStampaMCR), their reset and the unlock of the
 ''' movements to CLD15HHRC, adding the print's instance id (lIITTrevf) and the current
-''' company. Written for FRM15HHRC, which creates it as BE15HHRC; no folder holds it.
+''' company. Written for FRM15HHRC, which creates it as BE15HHRC.
 ''' </summary>
 Public Class CLE15HHRC
     Inherits CLE__BASE

@@ -5,7 +5,7 @@ Imports SytaVan.CLN__STD
 ''' number and date of the last final print), used by FRM15HHRM through the host's table members
 ''' (Apri, Nuovo, Ripristina, Salva). It fills the warehouse description xx_codmaga, checks the
 ''' warehouse against TABMAGA and refuses a register code 0. Written for FRM15HHRM, which creates
-''' it as BE15HHRM; no folder holds it.
+''' it as BE15HHRM.
 ''' </summary>
 Public Class CLE15HHRM
     Inherits CLE__BASE

@@ -4,7 +4,7 @@ Imports SytaVan.CLN__STD
 ''' Entity of the empties/deposit register prints (FRM15RVUO): checks the account and article
 ''' bounds and hands the work-table fills and the unlock of the movements to CLD15RVUO, adding
 ''' the print's instance id (lIITT) and the current company. Written for FRM15RVUO, which calls
-''' it; no folder holds it.
+''' it.
 ''' </summary>
 Public Class CLE15RVUO
   Inherits CLE__BASE

@@ -4,7 +4,7 @@ Imports SytaVan.CLE__APP
 
 ''' <summary>
 ''' Data customisation of the sales documents (CLH of the host's CLDVEBOLL), the data object that
-''' CLFVEBOLL casts oCldBoll to; no folder held it. It reads the empties of a document (MOVHHVUO)
+''' CLFVEBOLL casts oCldBoll to. It reads the empties of a document (MOVHHVUO)
 ''' and a customer's balance of empties (SALHHVUO) as CLHREGSRE does, finds another document
 ''' with the same DA/DAA number (TESTMAG), writes the ARC reference of a document's DAA (TESTHHDAA)
 ''' and reads and writes a customer's points promotion rows (MOVHHPROMO).

@@ -1,5 +1,6 @@
-' The declarations and the start that FRM15HHAL's layout pieces (FRM15HHAL.designer.vb, .2.Designer.vb,
-' .3.designer.vb, .vb, .2.vb) need and no folder holds: the controls they create and Init, which
+' The declarations and the start that FRM15HHAL's layout pieces (FRM15HHAL.designer.vb,
+' .ViniTranquilliSpumanti.Designer.vb, .SpumantiAlcool.Designer.vb, .vb, .TestataEChiusura.Designer.vb)
+' need and no other file holds: the controls they create and Init, which
 ' the host calls to open the form (it shows the layout; the pieces wire no handlers).
 Partial Public Class FRM15HHAL
     Private components As System.ComponentModel.IContainer

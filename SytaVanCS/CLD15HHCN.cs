@@ -7,7 +7,7 @@ namespace SytaVan
 	/// <summary>
 	/// Data class of the containers table (BD15HHCN, used by CLE15HHCN): reads TABHHCN of the
 	/// company with the description of each container's article in xx_codart.
-	/// Written for CLE15HHCN, which calls it; no folder holds it.
+	/// Written for CLE15HHCN, which calls it.
 	/// </summary>
 	public class CLD15HHCN : CLD__BASE
 	{

@@ -7,7 +7,7 @@ using System.Windows.Forms;
 namespace SytaVan
 {
 	/// <summary>
-	/// The backing fields of FRM15DIBE's control properties (FRM15DIBE.cs), which no folder holds, and
+	/// The backing fields of FRM15DIBE's control properties (FRM15DIBE.cs), which no other file holds, and
 	/// (written here too, not in the repo) the plainest layout of those controls, the opening of the
 	/// entity CLE15DIBE (BE15DIBE) on TABHHDIBE, the binding of the settings row and its save on closing.
 	/// </summary>
