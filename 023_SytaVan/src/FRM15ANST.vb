@@ -28,38 +28,38 @@ Public Class FRM15ANST
 
     Public Overridable Sub InitControls()
         Dim o As Control = Me
-        Dim dta, dtb As DataTable
+        Dim dtTipoStampa, dtCodSelez As DataTable
         Dim tmp, ris
         InitControlsBeginEndInit(o, False)
         Try
-            dta = New DataTable
-            dtb = New DataTable
-            dta.Columns.Add("cod", GetType(String))
-            dta.Columns.Add("val", GetType(String))
+            dtTipoStampa = New DataTable
+            dtCodSelez = New DataTable
+            dtTipoStampa.Columns.Add("cod", GetType(String))
+            dtTipoStampa.Columns.Add("val", GetType(String))
             ' "cod" is the ValueMember, so the combo's selected value is one of these code
             ' strings, not the label text.
-            dta.Rows.Add(New Object() {"1", "Lista fornitori qualificati"})
-            dta.Rows.Add(New Object() {"2", "Anagrafica completa"})
-            dta.Rows.Add(New Object() {"3", "Etichette"})
-            dta.Rows.Add(New Object() {"4", "Riepilogo Uve"})
-            dta.Rows.Add(New Object() {"5", "Riepilogo Uve totale"})
-            dta.Rows.Add(New Object() {"6", "Riepilogo conferenti per uva"})
-            dta.AcceptChanges()
-            cbTipoStampa.DataSource = dta
+            dtTipoStampa.Rows.Add(New Object() {"1", "Lista fornitori qualificati"})
+            dtTipoStampa.Rows.Add(New Object() {"2", "Anagrafica completa"})
+            dtTipoStampa.Rows.Add(New Object() {"3", "Etichette"})
+            dtTipoStampa.Rows.Add(New Object() {"4", "Riepilogo Uve"})
+            dtTipoStampa.Rows.Add(New Object() {"5", "Riepilogo Uve totale"})
+            dtTipoStampa.Rows.Add(New Object() {"6", "Riepilogo conferenti per uva"})
+            dtTipoStampa.AcceptChanges()
+            cbTipoStampa.DataSource = dtTipoStampa
             cbTipoStampa.ValueMember = "cod"
             cbTipoStampa.DisplayMember = "val"
 
-            dtb.Columns.Add("cod", GetType(String))
-            dtb.Columns.Add("val", GetType(String))
-            dtb.Rows.Add(New Object() {"CONF", "CONFERENTE"})
-            dtb.Rows.Add(New Object() {"SOSP", "SOSPESO"})
-            dtb.Rows.Add(New Object() {"DIM", "DIMESSO"})
-            dtb.Rows.Add(New Object() {"TRASF", "TRASFERITO"})
-            dtb.Rows.Add(New Object() {"COSO", "CONF./SOSPESO"})
+            dtCodSelez.Columns.Add("cod", GetType(String))
+            dtCodSelez.Columns.Add("val", GetType(String))
+            dtCodSelez.Rows.Add(New Object() {"CONF", "CONFERENTE"})
+            dtCodSelez.Rows.Add(New Object() {"SOSP", "SOSPESO"})
+            dtCodSelez.Rows.Add(New Object() {"DIM", "DIMESSO"})
+            dtCodSelez.Rows.Add(New Object() {"TRASF", "TRASFERITO"})
+            dtCodSelez.Rows.Add(New Object() {"COSO", "CONF./SOSPESO"})
             ' "XXXX" is the value reported when "Tutti" is chosen.
-            dtb.Rows.Add(New Object() {"XXXX", "Tutti"})
-            dtb.AcceptChanges()
-            cbCodSelez.DataSource = dtb
+            dtCodSelez.Rows.Add(New Object() {"XXXX", "Tutti"})
+            dtCodSelez.AcceptChanges()
+            cbCodSelez.DataSource = dtCodSelez
             cbCodSelez.ValueMember = "cod"
             cbCodSelez.DisplayMember = "val"
 

@@ -53,12 +53,12 @@ Partial Public Class FRM15ARTI
 		If MyUmArt2 = "GR" Then
 			MyUmArt2 = "G"
 		End If
-		Dim MyUmArt3 As String = NTSCStr(dsArti.Tables("artico").Rows(dcArti.Position).item("ar_confez2")).ToUpper
-		If MyUmArt3 = "LT" Then
-			MyUmArt3 = "L"
+		Dim MyUmConf As String = NTSCStr(dsArti.Tables("artico").Rows(dcArti.Position).item("ar_confez2")).ToUpper
+		If MyUmConf = "LT" Then
+			MyUmConf = "L"
 		End If
-		If MyUmArt3 = "GR" Then
-			MyUmArt3 = "G"
+		If MyUmConf = "GR" Then
+			MyUmConf = "G"
 		End If
 
 
@@ -69,7 +69,7 @@ Partial Public Class FRM15ARTI
 				lbVerificaUM.Text = ""
 			Case MyUmArt
 				lbVerificaUM.Text = String.Format("La categoria scelta prevede l'unità di misura {0} presente sull'articolo come UM principale.", MyUmCat)
-			Case MyUmArt3
+			Case MyUmConf
 				lbVerificaUM.Text = String.Format("La categoria scelta prevede l'unità di misura {0} presente sull'articolo come UM confezione con moltiplicatore {1}", MyUmCat, NTSCDec(dsArti.Tables("artico").Rows(dcArti.Position).item("ar_qtacon2")).ToString("N3"))
 			Case MyUmArt2
 				lbVerificaUM.Text = String.Format("La categoria scelta prevede l'unità di misura {0} presente sull'articolo come UM secondaria con divisore {1}", MyUmCat, NTSCDec(dsArti.Tables("artico").Rows(dcArti.Position).item("ar_conver")).ToString("N3"))

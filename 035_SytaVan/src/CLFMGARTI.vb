@@ -59,7 +59,7 @@ Public Class CLFMGARTI
     End Function
 
     Public Function CalcolaChiaveArticolo() As String
-        Dim strWRO As String = ""
+        Dim strChiave As String = ""
         Try
             'Valorizzo la variabile di controllo, e sbianco gli impegni
             Dim drArt As DataRow = dsShared.Tables("artico").Rows(0)
@@ -67,59 +67,59 @@ Public Class CLFMGARTI
             ' per grid. Reordering or adding fields changes every key and breaks comparison with
             ' keys built the old way. Example: category "C1" with all other fields empty starts
             ' "C1|||||...".
-            strWRO = NTSCStr(drArt("ar_hhcodcategoria")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhattocert")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodclassificazione")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodDOPIGP")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodebacchus")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhprovenienza")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhorigineuve")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodzonaviticola")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhaltrevarieta")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodsottozona")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodvigna")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodcolore")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodbiologico")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhannata")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhpercannata")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhmassavolumica")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhcodstatofisico")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhdatacertDOP")) & "|"
-            strWRO &= NTSCStr(drArt("ar_hhnumcertDOP")) & "|"
+            strChiave = NTSCStr(drArt("ar_hhcodcategoria")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhattocert")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodclassificazione")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodDOPIGP")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodebacchus")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhprovenienza")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhorigineuve")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodzonaviticola")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhaltrevarieta")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodsottozona")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodvigna")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodcolore")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodbiologico")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhannata")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhpercannata")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhmassavolumica")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhcodstatofisico")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhdatacertDOP")) & "|"
+            strChiave &= NTSCStr(drArt("ar_hhnumcertDOP")) & "|"
             'ciclo impegni
             Dim dr As DataRow
             ' Each grid section lists its rows in table order, each followed by ";", and the
             ' section is then closed with "|". The same codes in a different row order give a
             ' different key. An empty grid contributes only "|".
             For Each dr In dsShared.Tables("TABHHPAPR").Rows()
-                strWRO &= NTSCStr(dr("pp_codhhpp")) & ";"
+                strChiave &= NTSCStr(dr("pp_codhhpp")) & ";"
             Next
-            strWRO &= "|"
+            strChiave &= "|"
             ' Varieties carry code and percentage as "code@percent;". Example: rows (V1, 60) and
             ' (V2, 40) give "V1@60;V2@40;|".
             For Each dr In dsShared.Tables("TABHHVARI").Rows()
-                strWRO &= NTSCStr(dr("vr_codhhvr")) & "@"
-                strWRO &= NTSCStr(dr("vr_percentuale")) & ";"
+                strChiave &= NTSCStr(dr("vr_codhhvr")) & "@"
+                strChiave &= NTSCStr(dr("vr_percentuale")) & ";"
             Next
-            strWRO &= "|"
+            strChiave &= "|"
             For Each dr In dsShared.Tables("TABHHPREN").Rows()
-                strWRO &= NTSCStr(dr("pe_codhhpe")) & ";"
+                strChiave &= NTSCStr(dr("pe_codhhpe")) & ";"
             Next
-            strWRO &= "|"
+            strChiave &= "|"
             For Each dr In dsShared.Tables("TABHHMETR").Rows()
-                strWRO &= NTSCStr(dr("mt_codhhmt")) & ";"
+                strChiave &= NTSCStr(dr("mt_codhhmt")) & ";"
             Next
-            strWRO &= "|"
+            strChiave &= "|"
         Catch Err As Exception
             If GestErrorCallThrow() Then
                 Throw New NTSException(GestError(Err, Me, , oApp.InfoError))
             Else
                 ThrowRemoteEvent(New NTSEventArgs("", GestError(Err, Me, , oApp.InfoError)))
                 ' When errors are reported rather than thrown, the key comes back as "".
-                strWRO = ""
+                strChiave = ""
             End If
         End Try
-        Return strWRO
+        Return strChiave
     End Function
 
     Public Overrides Function Salva(bDelete As Boolean) As Boolean
@@ -496,7 +496,7 @@ Public Class CLFMGARTI
     End Sub
     Public Overridable Sub BeforeColUpdate_ar_hhcodcols(sender As Object, e As System.Data.DataColumnChangeEventArgs)
         Dim strCod As String = ""
-        Dim dtUnMis As DataTable
+        Dim dtTemp As DataTable
         Try
             ' For numeric codes, zero is treated as "no code": it is stored as 0 with an empty
             ' description and no lookup. These codes are not uppercased.
@@ -504,7 +504,7 @@ Public Class CLFMGARTI
                 e.ProposedValue = 0
                 e.Row("xx_hhcodcols") = ""
             Else
-                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCV", "S", strCod, dtUnMis, "", "", "") Then
+                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCV", "S", strCod, dtTemp, "", "", "") Then
                     e.ProposedValue = e.Row.Item(e.Column.ColumnName)
                     ThrowRemoteEvent(New NTSEventArgs("", "Colore"))
                 Else
@@ -521,13 +521,13 @@ Public Class CLFMGARTI
     End Sub
     Public Overridable Sub BeforeColUpdate_ar_hhcodcont(sender As Object, e As System.Data.DataColumnChangeEventArgs)
         Dim strCod As String = ""
-        Dim dtUnMis As DataTable
+        Dim dtTemp As DataTable
         Try
             If NTSCInt(e.ProposedValue) = 0 Then
                 e.ProposedValue = 0
                 e.Row("xx_hhcodcont") = ""
             Else
-                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCN", "N", strCod, dtUnMis, "", "", "") Then
+                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCN", "N", strCod, dtTemp, "", "", "") Then
                     e.ProposedValue = e.Row.Item(e.Column.ColumnName)
                     ThrowRemoteEvent(New NTSEventArgs("", "Codice contenitore inesistente"))
                 Else
@@ -568,13 +568,13 @@ Public Class CLFMGARTI
     End Sub
     Public Overridable Sub BeforeColUpdate_ar_hhcoddenom(sender As Object, e As System.Data.DataColumnChangeEventArgs)
         Dim strCod As String = ""
-        Dim dtUnMis As DataTable
+        Dim dtTemp As DataTable
         Try
             If NTSCInt(e.ProposedValue) = 0 Then
                 e.ProposedValue = 0
                 e.Row("xx_hhcoddenom") = ""
             Else
-                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCD", "N", strCod, dtUnMis, "", "", "") Then
+                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCD", "N", strCod, dtTemp, "", "", "") Then
                     e.ProposedValue = e.Row.Item(e.Column.ColumnName)
                     ThrowRemoteEvent(New NTSEventArgs("", "Codice denominazione inesistente"))
                 Else
@@ -591,13 +591,13 @@ Public Class CLFMGARTI
     End Sub
     Public Overridable Sub BeforeColUpdate_ar_hhcodregione(sender As Object, e As System.Data.DataColumnChangeEventArgs)
         Dim strCod As String = ""
-        Dim dtUnMis As DataTable
+        Dim dtTemp As DataTable
         Try
             If NTSCInt(e.ProposedValue) = 0 Then
                 e.ProposedValue = 0
                 e.Row("xx_hhcodregione") = ""
             Else
-                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCR", "N", strCod, dtUnMis, "", "", "") Then
+                If Not oCldArti.ValCodiceDb(e.ProposedValue.ToString, strDittaCorrente, "TABHHCR", "N", strCod, dtTemp, "", "", "") Then
                     e.ProposedValue = e.Row.Item(e.Column.ColumnName)
                     ThrowRemoteEvent(New NTSEventArgs("", "Codice Regione inesistente"))
                 Else
