@@ -214,7 +214,7 @@ Public Class FRM15HHRA
         Try
             ' A row with a non-zero code already exists, so its key column is locked. Rows with
             ' code zero, meaning new rows, get the standard enable rules.
-            If NTSCInt(CType(grvTabe.GetFocusedRowCellValue(tb_codhhra), Object).ToString().Trim()) <> 0 Then
+            If NTSCInt(grvTabe.GetFocusedRowCellValue(tb_codhhra).ToString().Trim()) <> 0 Then
                 tb_codhhra.Enabled = False
             Else
                 GctlSetVisEnab(tb_codhhra, False)

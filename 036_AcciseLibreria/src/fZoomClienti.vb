@@ -26,13 +26,13 @@ Public Class fZoomClienti
 
         ' Only the first non-empty box is used, in the order code, company name, town; text in the
         ' later boxes is ignored.
-        If CStr(tbRicerca1.Text) > "" Then
+        If tbRicerca1.Text > "" Then
             mView.RowFilter = "an_conto=" & tbRicerca1.Text
-        ElseIf CStr(tbRicerca2.Text) > "" Then
+        ElseIf tbRicerca2.Text > "" Then
             ' Single quotes are doubled so a quote typed in the name stays inside the LIKE
             ' literal.
             mView.RowFilter = "an_descr1 LIKE '%" & tbRicerca2.Text.Replace("'", "''") & "%'"
-        ElseIf CStr(tbRicerca3.Text) > "" Then
+        ElseIf tbRicerca3.Text > "" Then
             mView.RowFilter = "an_citta LIKE '%" & tbRicerca3.Text.Replace("'", "''") & "%'"
         Else
             mView.RowFilter = ""

@@ -36,7 +36,7 @@ Public Class fZoomDocumenti
     Protected Overrides Sub CercaRecord()
         MyBase.CercaRecord()
 
-        If CStr(tbRicerca1.Text) > "" Then
+        If tbRicerca1.Text > "" Then
             mView.RowFilter = "tm_conto=" & tbRicerca1.Text
         Else
             ' An empty code clears the filter and shows every document.
