@@ -298,8 +298,7 @@ Public Class FRM15HHRM
 
     Public Overridable Sub tlbCancella_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbCancella.ItemClick
         Try
-            ' 6 is the Yes result of the dialog.
-            If 6 = Me.oApp.MsgBoxInfoYesNo_DefYes(Me.oApp.Tr(Me, 128165218228725093, "Cancellare il registro MAF?")) Then
+            If System.Windows.Forms.DialogResult.Yes = Me.oApp.MsgBoxInfoYesNo_DefYes(Me.oApp.Tr(Me, 128165218228725093, "Cancellare il registro MAF?")) Then
                 ' When the row being removed is the only one, the bindings are dropped first and
                 ' restored by Bindcontrols once a new row exists.
                 If Me.dsHhrm.Tables("TABHHRM").Rows.Count = 1 Then
