@@ -275,7 +275,7 @@ Public Class fRecord
     Protected Overridable Sub ParseCheckBox(sender As Object, e As ConvertEventArgs)
         If e.DesiredType Is GetType(String) Then
             ' Checked is 1, so Unchecked (0) and Indeterminate (2) are both stored as "0".
-            If CInt(e.Value) = 1 Then
+            If CInt(e.Value) = CheckState.Checked Then
                 e.Value = "1"
             Else
                 e.Value = "0"
