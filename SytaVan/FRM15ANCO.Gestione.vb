@@ -2,7 +2,7 @@ Imports SytaVan.CLN__STD
 
 ''' <summary>
 ''' Code of the members' master form (FRM15ANCO), whose designer parts stand in FRM15ANCO.Designer.vb,
-''' .2.Designer.vb, .vb, .2.vb and .3.vb: the controls, the opening of the entity CLE15ANCO
+''' .Generale.Designer.vb, .vb, .SottoscrizioneNote.Designer.vb and .Toolbar.Designer.vb: the controls, the opening of the entity CLE15ANCO
 ''' (BE15ANCO), the member chosen by its code, the binding of its record (TABHHSOCI), vineyards
 ''' (TABHHVISO) and grape totals (TABUVA), and the toolbar jobs the entity offers.
 ''' </summary>

@@ -1,5 +1,5 @@
 ' The declarations and the start that FRM15PAMC's layout pieces (FRM15PAMC.vb, .Designer.vb,
-' .2.Designer.vb, .3.Designer.vb) need and no other file holds: the controls they create and Init,
+' .MostoVinacciaRaspi.Designer.vb, .Toolbar.Designer.vb) need and no other file holds: the controls they create and Init,
 ' which the host calls to open the form (it shows the layout; the pieces wire no handlers).
 Partial Public Class FRM15PAMC
     Private components As System.ComponentModel.IContainer
