@@ -68,7 +68,7 @@ namespace SytaVanCS.Tests
         }
 
         [Fact]
-        public void ResoAZeroCancellaIlMovimentoENessunResoNonSalva()
+        public void ResoAZeroCancellaIlMovimentoENessunResoSiSalva()
         {
             DataSet ds = Leggi();
             // nothing returned and no slot filled: the document has no column to write, Salva succeeds
