@@ -104,7 +104,7 @@ Public Class CLD15DICA
             sSQL = "SELECT DISTINCT 'N' AS xx_flsel, 0 AS xx_sequenza, td_anno, td_serie, td_numord, td_datord, td_conto, '' AS xx_conto, td_totlordo, td_acuradi, td_hhprogdis, codditt, td_vettor, '' AS xx_vettor"
             sSQL = sSQL & " FROM TESTORD"
             '-----------------------------------------------------
-            sSQL = sSQL & " WHERE td_hhprogdis = " & nDistinta.ToString
+            sSQL = sSQL & " WHERE codditt = " & CStrSQL(strDitta) & " AND td_hhprogdis = " & nDistinta.ToString
             '-----------------------------------------------------
             sSQL = sSQL & " ORDER BY td_acuradi, td_vettor, td_serie, td_numord"
             '-----------------------------------------------------
