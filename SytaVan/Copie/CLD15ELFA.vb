@@ -160,7 +160,7 @@ Public Class CLD15ELFA
         ' found below.
         strSQL &= "SET ft_imponibile_totale = " & CDblSQL(NTSCDec(dtrInter.Item("ft_imponibile")))
         strSQL &= " WHERE codditt = " & CStrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-        Execute(strSQL, , dbConn)
+        nRetVal = Execute(strSQL, , dbConn)
         If nRetVal = -1 Then
           If IsInTrans Then AnnullaTrans()
           dbConn.Close()
@@ -193,7 +193,7 @@ Public Class CLD15ELFA
           ' positive amount, which is subtracted in the balance below.
           strSQL &= "SET ft_acconto1 = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("ft_imponibile")) * -1)
           strSQL &= " WHERE codditt = " & CStrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -214,7 +214,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTestataFatture "
           strSQL &= "SET ft_acconto2 = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("ft_imponibile")) * -1)
           strSQL &= " WHERE codditt = " & CStrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -235,7 +235,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTestataFatture "
           strSQL &= "SET ft_acconto3 = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("ft_imponibile")) * -1)
           strSQL &= " WHERE codditt = " & CStrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -256,7 +256,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTestataFatture "
           strSQL &= "SET ft_acconto4 = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("ft_imponibile")) * -1)
           strSQL &= " WHERE codditt = " & CStrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -281,7 +281,7 @@ Public Class CLD15ELFA
           strSQL &= ", ft_iva = " & CDblSQL(decAlign)
           strSQL &= ", ft_totale = " & CDblSQL(decImpAcc)
           strSQL &= " WHERE codditt = " & CstrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -300,7 +300,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTESTATAFATTURE "
           strSQL &= "SET ft_penalita = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("Importo")))
           strSQL &= " WHERE codditt = " & CstrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -316,7 +316,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTESTATAFATTURE "
           strSQL &= "SET ft_trattenute = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("Importo")))
           strSQL &= " WHERE codditt = " & CstrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
@@ -332,7 +332,7 @@ Public Class CLD15ELFA
           strSQL = "UPDATE HHTESTATAFATTURE "
           strSQL &= "SET ft_capitalesociale = " & CDblSQL(NTSCDec(dtrResultInt.Rows(0).Item("Importo")))
           strSQL &= " WHERE codditt = " & CstrSql(strDitta) & " AND ID = " & NTSCInt(dtrInter.Item("ID")).ToString & ";"
-          Execute(strSQL, , dbConn)
+          nRetVal = Execute(strSQL, , dbConn)
           If nRetVal = -1 Then
             If IsInTrans Then AnnullaTrans()
             dbConn.Close()
