@@ -399,7 +399,7 @@ Public Class CLE15RACC
             ' Renumbering from the progressive read before the run happens in both modes, after
             ' all rows are written.
             oCld.RinumeraAccise(strDittaCorrente, lProgressivoOriginale)
-            CreazioneMovimenti = bInserito
+            bRet = bInserito
         Catch ex As Exception
             If GestErrorCallThrow() Then
                 ' re-invio errore al chiamante

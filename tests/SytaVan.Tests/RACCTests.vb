@@ -40,9 +40,9 @@ Public Class RACCTests
         Assert.Equal("S", Valore(o, "SELECT tm_hhstaracc FROM testmag"))
         Assert.Equal("S", Valore(o, "SELECT tb_staracc FROM tabhhlc"))
         Assert.Equal(0L, Valore(o, "SELECT COUNT(*) FROM tabhhaccisa WHERE tb_prova = 'S'"))
-        ' nothing left to register in the period
+        ' nothing left to register in the period: no row written
         o.LeggiProgressiviCauzione()
-        Assert.True(o.CreazioneMovimenti(#3/1/2026#, #3/31/2026#, True))
+        Assert.False(o.CreazioneMovimenti(#3/1/2026#, #3/31/2026#, True))
         Assert.Equal(0L, Valore(o, "SELECT COUNT(*) FROM tabhhaccisa"))
     End Sub
 
