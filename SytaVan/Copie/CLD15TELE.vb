@@ -141,7 +141,7 @@ Public Class CLD15TELE
 
                             If stringaCodArt.Trim() > "" Then
                                 sql = "DECLARE @IdTelematico varchar(30); "
-                                sql &= String.Format("SELECT @IdTelematico = ar_hhidtelematico FROM artico WHERE ar_codart IN ({0}); ", stringaCodArt)
+                                sql &= String.Format("SELECT @IdTelematico = ar_hhidtelematico FROM artico WHERE codditt={1} AND ar_codart IN ({0}); ", stringaCodArt, CStrSQL(ditta))
                                 sql &= String.Format("UPDATE artico SET ar_hhidtelematico = @IdTelematico " &
                                                      "FROM artico WHERE codditt={0} AND ar_codart = {1}",
                                                      CStrSQL(ditta), CStrSQL(rwA.Item("ar_codart")))
@@ -1113,7 +1113,7 @@ Public Class CLD15TELE
                 SQL = String.Format("SELECT * FROM tthhregistri WHERE instid = {0} AND tb_numoperazione={1} AND tb_codart={2} AND tb_lotto = {3}", instid, rwS.NumOperazione, CStrSQL(rwS.Articolo), rwS.Lotto)
                 dtResult = OpenRecordset(SQL)
                 If dtResult.Rows.Count > 0 Then
-                    SQL = "UPDATE TTHHREGISTRI SET tb_carico = tb_carico + " & CDblSQL(rwS.Carico) & ", tb_scarico = tb_scarico + " & CDblSQL(rwS.Scarico) & " WHERE codditt=" & CStrSQL(strDitta) & " AND  tb_numoperazione=" & rwS.NumOperazione & " AND tb_codart=" & CStrSQL(rwS.Articolo) & " AND tb_lotto=" & rwS.Lotto.ToString
+                    SQL = "UPDATE TTHHREGISTRI SET tb_carico = tb_carico + " & CDblSQL(rwS.Carico) & ", tb_scarico = tb_scarico + " & CDblSQL(rwS.Scarico) & " WHERE codditt=" & CStrSQL(strDitta) & " AND instid=" & instid.ToString & " AND  tb_numoperazione=" & rwS.NumOperazione & " AND tb_codart=" & CStrSQL(rwS.Articolo) & " AND tb_lotto=" & rwS.Lotto.ToString
                 Else
                     SQL = "INSERT INTO TTHHREGISTRI (instid, codditt, tb_numoperazione, tb_rigaoperazione, tb_conto, tb_documento, tb_codart, tb_categoriaarticolo, tb_tipodocumento, tb_carico, tb_scarico, tb_idtelematico, tb_idtelematicocert, tb_numcertificato, tb_numlotto, tb_lotto, tb_elencovasi) "
                     If rwS.CategoriaArticolo.Length > 30 Then rwS.CategoriaArticolo = rwS.CategoriaArticolo.Substring(0, 30)
