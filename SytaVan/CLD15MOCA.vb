@@ -115,11 +115,10 @@ Public Class CLD15MOCA
 
                 strSQLUpd = "UPDATE MOVHHCONF"
                 strSQLUpd &= " SET cu_vinificato = 'S', cu_lottovinificazione = " & nLotto.ToString()
-                ' The match uses document number, account and item, not cu_numreg, so every
-                ' delivery of that centre and year sharing those three values is marked, not
-                ' just the selected row.
-                strSQLUpd &= String.Format(" WHERE codditt = {0} AND cu_centro = {1} AND cu_anno = {2} AND cu_numdoc = {3} AND cu_conto = {4} AND cu_codart = {5}",
-                                           CStrSQL(strDittaCorrente), Centro.ToString, AnnoConf.ToString(), Rows(i)("tt_numdoc").ToString(), Rows(i)("tt_conto").ToString(), CStrSQL(Rows(i)("tt_codart")))
+                ' The match uses cu_numreg, so only the selected delivery of that centre and
+                ' year is marked.
+                strSQLUpd &= String.Format(" WHERE codditt = {0} AND cu_centro = {1} AND cu_anno = {2} AND cu_numreg = {3}",
+                                           CStrSQL(strDittaCorrente), Centro.ToString, AnnoConf.ToString(), Rows(i)("cu_numreg").ToString())
                 Me.Execute(strSQLUpd, DBTIPO.GENERICO, Nothing)
 
                 strSQLUpd = "UPDATE testmag"

@@ -120,6 +120,21 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
     End Sub
 
     <Fact>
+    Public Sub SoloIConferimentiSelezionatiDiUnDocumentoSonoVinificati()
+        Dim frm As FRM15MOCA = Apri()
+        ' a second delivery on the same document, member and grape as delivery 1, left unselected
+        oCld.Execute("INSERT INTO movhhconf (codditt, cu_anno, cu_centro, cu_numreg, cu_codart, cu_conto, cu_netto, cu_numdoc, cu_datadoc, cu_vinificato, cu_lotto, cu_rifanno, cu_rifnumdoc, cu_rifserie, cu_riftipork) " &
+                     "VALUES ('PROVA', 2026, 1, 5, 'UVA01', 1001, 200, 11, '2026-09-20 00:00:00', 'N', 0, 0, 0, ' ', ' ')")
+        frm.dsMoca.Tables("MOVHHCONF").Select("cu_numreg = 1")(0)!tt_selezionato = "S"
+        For Each o As Object In {DialogResult.Yes, "VASCA-1", "VASCA-2"}
+            oApp.Risposte.Enqueue(o)
+        Next
+        frm.tlbElabora.PerformClick()
+        Assert.Equal({"1|S", "5|N"}, Valori("SELECT cu_numreg, cu_vinificato FROM movhhconf WHERE cu_numdoc = 11 ORDER BY cu_numreg"))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub StampaRegistraIReportDellaPartita()
         Dim frm As FRM15MOCA = Apri()
         Dim strFile As String = IO.Path.Combine(oApp.RptDir, "reports.txt")
