@@ -643,7 +643,7 @@ Public Class CLE15MOCA
             ' Each created document raises nDocGenerati. Any failure raises "Elaborazione
             ' interrotta" and leaves the whole method, so documents saved earlier remain and later
             ' articles are not processed.
-            NumDoc = NumDoc + 1
+            NumDocProduzione = NumDocProduzione + 1
             nDocGenerati += 1
           Else
             ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -682,10 +682,9 @@ Public Class CLE15MOCA
             drrRiga = dttRighe.NewRow
             drrRiga("tt_codart") = CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostokgcod"))
             drrRiga("tt_quant") = nQuantResidua
-            ' nCodcausaleScarico still holds pmc_pigiatura from the pigiatura step. It becomes
-            ' pmc_mostokgcausale only at the assignment below, which is the value passed for the
-            ' header.
-            drrRiga("tt_causale") = nCodcausaleScarico
+            ' The discharge row takes pmc_mostokgcausale, the same value assigned to
+            ' nCodcausaleScarico below, which is the value passed for the header.
+            drrRiga("tt_causale") = CLN__STD.NTSCShort(dstParamFVA.Tables(0).Rows(0)("pmc_mostokgcausale"))
             drrRiga("tt_Lotto") = nLottoMostoKgPrec
             drrRiga("tt_massavol") = 0
             drrRiga("tt_ubicaz") = strUbicazMostoKgPrec
@@ -731,7 +730,7 @@ Public Class CLE15MOCA
                              DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_vinacciagiorni"))), _
                              nCodmaga, nCodconto, nCodtpbfSvinatura, nCodcausale, nPartita, nCodcausaleScarico)
             If bDocCreatoProd Then
-              NumDoc = NumDoc + 1
+              NumDocProduzione = NumDocProduzione + 1
               nDocGenerati += 1
             Else
               ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -745,8 +744,7 @@ Public Class CLE15MOCA
           End If
 
           '--- Svinatura: trasformazione del mosto a Kg in mosto
-          If CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostocod")) <> CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostokgcod")) AndAlso _
-             CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_aggmassavolmpf")) = "S" Then
+          If CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostocod")) <> CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostokgcod")) Then
 
             bDocCreatoProd = False
             nCodcausale = CLN__STD.NTSCShort(dstParamFVA.Tables(0).Rows(0)("pmc_mostocausalecar"))
@@ -766,8 +764,8 @@ Public Class CLE15MOCA
 
             drrRiga = dttRighe.NewRow
             drrRiga("tt_codart") = CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_mostocod"))
-            ' Inside this block pmc_aggmassavolmpf is always "S". So the parameter density, or 1
-            ' when that is zero, is used only when the grouped xx_massavol is zero or negative.
+            ' The grouped xx_massavol is used when pmc_aggmassavolmpf is "S" and it is positive;
+            ' otherwise the parameter density, or 1 when that is zero.
             If CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_aggmassavolmpf")) = "S" AndAlso CLN__STD.NTSCDec(dtrTot("xx_massavol")) > 0 Then
               drrRiga("tt_massavol") = CLN__STD.NTSCDec(dtrTot("xx_massavol"))
             ElseIf CLN__STD.NTSCDec(dstParamFVA.Tables(0).Rows(0)("pmc_massavolMPF")) = 0 Then
@@ -800,7 +798,7 @@ Public Class CLE15MOCA
                              DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_mostogiorni"))), _
                              nCodmaga, nCodconto, nCodtpbfSvinatura, nCodcausale, nPartita, nCodcausaleScarico)
             If bDocCreatoProd Then
-              NumDoc = NumDoc + 1
+              NumDocProduzione = NumDocProduzione + 1
               nDocGenerati += 1
             Else
               ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -881,7 +879,7 @@ Public Class CLE15MOCA
                              DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_feccia1giorni"))), _
                              nCodmaga, nCodconto, nCodtpbfSfecciatura, nCodcausale, nPartita, nCodcausaleScarico)
             If bDocCreatoProd Then
-              NumDoc = NumDoc + 1
+              NumDocProduzione = NumDocProduzione + 1
               nDocGenerati += 1
             Else
               ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -944,10 +942,10 @@ Public Class CLE15MOCA
             dttRighe.Rows.Add(drrRiga)
 
             GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, dttRighe, bDocCreatoProd, _
-                             DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_feccia1giorni"))), _
+                             DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_vinofergiorni"))), _
                              nCodmaga, nCodconto, nCodtpbfSvinatura, nCodcausale, nPartita, nCodcausaleScarico)
             If bDocCreatoProd Then
-              NumDoc = NumDoc + 1
+              NumDocProduzione = NumDocProduzione + 1
               nDocGenerati += 1
             Else
               ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -978,9 +976,9 @@ Public Class CLE15MOCA
             drrRiga = dttRighe.NewRow
             drrRiga("tt_codart") = CLN__STD.NTSCStr(dstParamFVA.Tables(0).Rows(0)("pmc_vinofercod"))
             drrRiga("tt_quant") = nQuantResidua
-            ' The discharge row takes whatever nCodcausaleScarico the last executed step left. The
-            ' value for this document's header is set only after the rows.
-            drrRiga("tt_causale") = nCodcausaleScarico
+            ' The discharge row takes pmc_vinofercausale, the same value set for this document's
+            ' header after the rows.
+            drrRiga("tt_causale") = CLN__STD.NTSCShort(dstParamFVA.Tables(0).Rows(0)("pmc_vinofercausale"))
             drrRiga("tt_massavol") = 0
             drrRiga("tt_Lotto") = nLottoVinoFer
             drrRiga("tt_ubicaz") = strUbicazVinoFer
@@ -1024,7 +1022,7 @@ Public Class CLE15MOCA
                              DataDoc.AddDays(CLN__STD.NTSCInt(dstParamFVA.Tables(0).Rows(0)("pmc_feccia2giorni"))), _
                              nCodmaga, nCodconto, nCodtpbfSfecciatura, nCodcausale, nPartita, nCodcausaleScarico)
             If bDocCreatoProd Then
-              NumDoc = NumDoc + 1
+              NumDocProduzione = NumDocProduzione + 1
               nDocGenerati += 1
             Else
               ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, _
@@ -1495,7 +1493,7 @@ Public Class CLE15MOCA
       If oCleBoll.NuovoDocumento(strDittaCorrente, "Z", nAnno, strSerie, lNumdoc, "") Then
         '
         CType(oCleBoll, CLEMGDOCU).bInNuovoDocSilent = True
-        If GeneraDocMag_SettaTestata(strData.ToShortDateString, nCodmaga, lCodconto, nCodtpbf, nCodcausale, nPartita, 0) Then
+        If GeneraDocMag_SettaTestata(strData.ToShortDateString, nCodmaga, lCodconto, nCodtpbf, nCodcausale, nPartita, nCodcausaleScarico) Then
           '--- 14/05/2009 Setta bInCreaDocDaGnor = True
           ' In modo che non vengano chiamati gli eventi BeforeColUpdate (per render_cliefo e checkprezz).
           CType(oCleBoll, CLEMGDOCU).bInCreaDocDaGnor = True

@@ -88,6 +88,8 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
         Assert.Equal({"1|S|Z|100", "2|S|Z|101", "3|N||0"}, Valori("SELECT cu_numreg, cu_vinificato, cu_riftipork, cu_rifnumdoc FROM movhhconf WHERE cu_centro = 1 ORDER BY cu_numreg"))
         Assert.Equal({"100|UVA01|1000", "101|UVA01|800"}, Valori("SELECT mm_numdoc, mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = ' ' ORDER BY mm_numdoc"))
         Assert.Equal({"500|UVA01|1800", "500|VINACCIA|72", "500|MOSTO01|1728"}, Valori("SELECT mm_numdoc, mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = 'P' AND mm_numdoc = 500 ORDER BY mm_riga"))
+        ' the svinacciatura unloads the must in kg with the must-in-kg causale
+        Assert.Equal({"MOSTO01|2", "VINACCIA|1", "MOSTO01|1"}, Valori("SELECT mm_codart, mm_causale FROM movmag WHERE mm_serie = 'P' AND mm_numdoc = 501 ORDER BY mm_riga"))
         Assert.Equal(5L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM testmag WHERE tm_serie = 'P' AND tm_numpar = 1").Rows(0)(0)))
         ' lots of the articles kept by lot (MOSTO01, VINO01)
         Assert.Equal({"MOSTO01|3", "VINO01|2"}, Valori("SELECT alo_codart, MAX(alo_lotto) FROM analotti GROUP BY alo_codart ORDER BY alo_codart"))
@@ -115,6 +117,19 @@ UPDATE artico SET ar_gesubic = 'S' WHERE ar_codart = 'VINO01';"
         oApp.Risposte.Enqueue("VASCA-2")
         frm.tlbElabora.PerformClick()
         ' the svinatura unloads the must in kg (1000 less 40 of stalks and 150 of pomace) and loads it in litres (/ 1.05)
+        Assert.Equal({"MOSTOKG|810", "MOSTO01|771"}, Valori("SELECT mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = 'P' AND mm_numdoc = 502 ORDER BY mm_riga"))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SvinaturaAncheSenzaAggiornareLaMassaVolumica()
+        Dim frm As FRM15MOCA = Apri()
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr, ar_unmis) VALUES ('PROVA', 'MOSTOKG', 'Mosto a kg', 'KG'); UPDATE tabhhpamc SET pmc_mostokgcod = 'MOSTOKG', pmc_aggmassavolmpf = 'N'")
+        frm.dsMoca.Tables("MOVHHCONF").Select("tt_codart = 'UVA01'")(0)!tt_selezionato = "S"
+        For Each o As Object In {DialogResult.Yes, "VASCA-1", "VASCA-2"}
+            oApp.Risposte.Enqueue(o)
+        Next
+        frm.tlbElabora.PerformClick()
         Assert.Equal({"MOSTOKG|810", "MOSTO01|771"}, Valori("SELECT mm_codart, CAST(mm_quant AS INTEGER) FROM movmag WHERE mm_serie = 'P' AND mm_numdoc = 502 ORDER BY mm_riga"))
         frm.Dispose()
     End Sub
