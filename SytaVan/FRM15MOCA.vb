@@ -387,6 +387,7 @@ Public Class FRM15MOCA
             End If
 
         Catch ex As System.Exception
+            Me.Cursor = Cursors.Default
             CLN__STD.GestErr(ex, Me, "")
         End Try
     End Sub
