@@ -395,8 +395,8 @@ Public Class CLE15DUAR
 
                 If Not oCldTabe.LeggiVitigno(strDittaCorrente, NTSCShort(e.ProposedValue), 1, strDescr, strDescrInt) Then
 
-                    ' An unknown variety code restores the current cell value.
-                    e.ProposedValue = e.Row(e.Column.ColumnName)
+                    ' An unknown variety code is reported and the current cell value is restored.
+                    Ok = False
 
                     If Not Ok Then
                         ThrowRemoteEvent(New NTSEventArgs("", _
