@@ -128,6 +128,7 @@ Inherits CLEREGSRE
             End If
 
         Catch ex As Exception
+            PDB_Calcolo = False 'anti-loop calcola vuoti
             GestErr(ex, Me)
             PDB_CalcolaVuoti = False
         End Try
