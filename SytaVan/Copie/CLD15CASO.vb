@@ -26,6 +26,7 @@ Public Class CLD15CASO
                     & "cu_conto" & ", cu_codart, cu_gradouva, cu_qualitauva, ' ' AS an_descr1, ' ' AS an_descr2" & ", ar_descr, SUM(cu_netto) " & " AS Netto " _
                     & "FROM movhhconf, artico " _
                     & "WHERE artico.codditt = " & CStrSQL(strDitta) _
+                    & " AND movhhconf.codditt = " & CStrSQL(strDitta) _
                     & " AND " & "cu_codart" & " = ar_codart" _
                     & " AND cu_anno = " & Anno & " AND " & "cu_conto" & " BETWEEN " & ContoDa & " AND " & ContoA
                 ' "T" means every quality, so the filter is left out.
@@ -39,9 +40,11 @@ Public Class CLD15CASO
                 strSQL = "SELECT " & Instid & ", cu_conto, cu_codart, cu_gradouva, cu_qualitauva, an_descr1, an_descr2, ar_descr, SUM(cu_netto)" & " AS Netto " _
                     & "FROM movhhconf, artico, anagra " _
                     & "WHERE artico.codditt = " & CStrSQL(strDitta) _
+                    & " AND movhhconf.codditt = " & CStrSQL(strDitta) _
+                    & " AND anagra.codditt = " & CStrSQL(strDitta) _
                     & " AND " & "cu_codart" & " = ar_codart" _
                     & " AND " & "cu_conto" & " = an_conto" _
-                    & " AND cu_anno = " & Anno
+                    & " AND cu_anno = " & Anno & " AND " & "cu_conto" & " BETWEEN " & ContoDa & " AND " & ContoA
                 If Qualita <> "T" Then
                     strSQL = strSQL & " AND cu_qualitauva = " & CStrSQL(Qualita)
                 End If
@@ -51,9 +54,11 @@ Public Class CLD15CASO
                 strSQL = "SELECT " & Instid & ", cu_conto, cu_codart" & ", an_descr1, an_descr2, ar_descr" & ", SUM(cu_netto) " & "AS Netto " _
                     & "FROM movhhconf, artico, anagra " _
                     & "WHERE artico.codditt = " & CStrSQL(strDitta) _
+                    & " AND movhhconf.codditt = " & CStrSQL(strDitta) _
+                    & " AND anagra.codditt = " & CStrSQL(strDitta) _
                     & " AND " & "cu_codart" & " = ar_codart" _
                     & " AND " & "cu_conto" & " = an_conto" _
-                    & " AND cu_anno = " & Anno
+                    & " AND cu_anno = " & Anno & " AND " & "cu_conto" & " BETWEEN " & ContoDa & " AND " & ContoA
                 strSQL = strSQL & " GROUP BY cu_conto, cu_codart, an_descr1, an_descr2, ar_descr;"
             End If
             Dim dtblMovimenti As DataTable = OpenRecordset(strSQL)
@@ -112,6 +117,7 @@ Public Class CLD15CASO
 
                 strSQL = "SELECT DISTINCT TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr, Sum(TABHHVISO.vs_supvitata) AS Area "
                 strSQL = strSQL & "FROM (TABHHVISO INNER JOIN anagra ON TABHHVISO.vs_conto = anagra.an_conto) INNER JOIN artico ON TABHHVISO.vs_codiceuva = artico.ar_codart "
+                strSQL = strSQL & "WHERE TABHHVISO.codditt = " & CStrSQL(strDitta) & " AND anagra.codditt = " & CStrSQL(strDitta) & " AND artico.codditt = " & CStrSQL(strDitta) & " AND TABHHVISO.vs_produttivo = 'S' "
                 strSQL = strSQL & "GROUP BY TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr;"
                 Dim dtblAree As DataTable = OpenRecordset(strSQL)
 
@@ -249,6 +255,12 @@ Public Class CLD15CASO
             cn.Close()
             bRet = True
         Catch ex As Exception
+            If IsInTrans Then
+                AnnullaTrans()
+            End If
+            If cn IsNot Nothing Then
+                cn.Close()
+            End If
             Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError, "", False))
         End Try
 
@@ -290,7 +302,7 @@ Public Class CLD15CASO
                 ' ISNULL makes a member with no capital yet start from 0 instead of ending up with
                 ' NULL.
                 strSQL = strSQL & ", an_capsoc = ISNULL(an_capsoc, 0) + " & CDblSQL(NTSCDec(rowc.Item("cs_quota")))
-                strSQL = strSQL & "WHERE codditt = " & CStrSQL(strDitta)
+                strSQL = strSQL & " WHERE codditt = " & CStrSQL(strDitta)
                 strSQL = strSQL & " AND an_conto = " & NTSCDec(rowc.Item("cs_conto")).ToString
 
                 nRet = Execute(strSQL, , cn)
@@ -310,6 +322,12 @@ Public Class CLD15CASO
             cn.Close()
             bRet = True
         Catch ex As Exception
+            If IsInTrans Then
+                AnnullaTrans()
+            End If
+            If cn IsNot Nothing Then
+                cn.Close()
+            End If
             Throw New NTSException(GestError(ex, Me, strSQL, oApp.InfoError, "", False))
         End Try
 
