@@ -224,6 +224,8 @@ Public Class CLD15CASO
 			Cn.Close()
 			blnRit = True
 		Catch objErr As Exception
+			If IsInTrans Then AnnullaTrans()
+			If Cn IsNot Nothing Then Cn.Close()
 			CLN__STD.GestErr(objErr, Me, strSQL)
 			blnRit = False
 		End Try
@@ -276,6 +278,8 @@ Public Class CLD15CASO
 			Cn.Close()
 			blnRit = True
 		Catch objErr As Exception
+			If IsInTrans Then AnnullaTrans()
+			If Cn IsNot Nothing Then Cn.Close()
 			CLN__STD.GestErr(objErr, Me, strSQL)
 			blnRit = False
 		End Try
