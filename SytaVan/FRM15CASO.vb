@@ -388,7 +388,7 @@ Public Class FRM15CASO
         Try
             sReport = "BSVICASA.RPT"
             sTitolo = "Capitale sociale"
-            sSottoGruppo = "Reports1"
+            sSottoGruppo = "Reports2"
             sFiltro = "{tabhhsoci.codditt} = " & ConvStrRpt(oApp.Ditta)
             ' This report has no year filter. A member is included if either the share capital or
             ' the yearly quota is positive.
