@@ -19,7 +19,7 @@ Public Class CLHMGARTI
 		Try
 			' GetCampoTabella returns "0" both when no movement matches and when the value is
 			' null, so any other result means at least one flagged movement exists for the item.
-			strSQL = NTSCStr(GetCampoTabella("MOVMAG", "mm_codart", "mm_hhfltelematico='S' and mm_codart=" & CStrSQL(strCodart)))
+			strSQL = NTSCStr(GetCampoTabella("MOVMAG", "mm_codart", "codditt=" & CStrSQL(strDitta) & " and mm_hhfltelematico='S' and mm_codart=" & CStrSQL(strCodart)))
 			' The block therefore depends on that "0" default: if GetCampoTabella ever returned
 			' something else for "no row", every item would read as blocked.
 			If strSQL <> "0" Then
@@ -680,7 +680,7 @@ Public Class CLHMGARTI
 
 		Catch ex As Exception
 			If IsInTrans Then AnnullaTrans()
-			If cn.State = ConnectionState.Open Then cn.Close()
+			If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
 			boolSave = False
 
 			Throw New SOLNONEXException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -800,7 +800,7 @@ Public Class CLHMGARTI
 
 		Catch ex As Exception
 			If IsInTrans Then AnnullaTrans()
-			If cn.State = ConnectionState.Open Then cn.Close()
+			If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
 			boolSave = False
 
 			Throw New SOLNONEXException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -864,7 +864,7 @@ Public Class CLHMGARTI
 
 		Catch ex As Exception
 			If IsInTrans Then AnnullaTrans()
-			If cn.State = ConnectionState.Open Then cn.Close()
+			If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
 			boolSave = False
 
 			Throw New SOLNONEXException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -927,7 +927,7 @@ Public Class CLHMGARTI
 
 		Catch ex As Exception
 			If IsInTrans Then AnnullaTrans()
-			If cn.State = ConnectionState.Open Then cn.Close()
+			If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
 			boolSave = False
 
 			Throw New SOLNONEXException(GestError(ex, Me, strSQL, oApp.InfoError))
@@ -981,6 +981,7 @@ Public Class CLHMGARTI
 
 		Catch ex As Exception
 			If IsInTrans Then AnnullaTrans()
+			If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then cn.Close()
 			Throw New SOLNONEXException(GestError(ex, Me, strSQL, oApp.InfoError))
 		End Try
 
