@@ -283,7 +283,7 @@ Public Class CLD15ANCO
             ' The earlier failure paths may already have rolled back and closed the connection, so
             ' both steps are guarded here.
             If IsInTrans Then AnnullaTrans()
-            If CnTrans.State = ConnectionState.Open Then CnTrans.Close()
+            If CnTrans IsNot Nothing AndAlso CnTrans.State = ConnectionState.Open Then CnTrans.Close()
             bRet = False
             Throw New NTSException(CLN__STD.GestError(ex, Me, sSQL, oApp.InfoError))
         End Try
