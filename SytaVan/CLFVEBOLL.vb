@@ -312,7 +312,7 @@ Public Class CLFVEBOLL
 
     Public Overrides Function CorpoImpBeforeInsert(ByRef dttCorpo As System.Data.DataTable, ByVal nRow As Integer) As Boolean
 
-        CorpoImpBeforeInsert = MyBase.CorpoImpBeforeUpdate(dttCorpo, nRow)
+        CorpoImpBeforeInsert = MyBase.CorpoImpBeforeInsert(dttCorpo, nRow)
 
         If CorpoImpBeforeInsert Then
 
@@ -1524,6 +1524,7 @@ Public Class CLFVEBOLL
                 End If
 
             Catch Err As Exception
+                VerificaDatiEAD = False
                 If GestErrorCallThrow() Then
                     Throw New NTSException(GestError(Err, Me, "", oApp.InfoError, "", False))
                 Else
@@ -1644,6 +1645,7 @@ Public Class CLFVEBOLL
 
             If Not dsImpostazioneTPBF.Tables("TABHHTPBF").Rows.Count < nRiga Then
                 PDB_CategorieAmmesse = PDB_EspandiCategorie(NTSCStr(dsImpostazioneTPBF.Tables("TABHHTPBF").Rows(nRiga - 1).Item("tbf_elehhct")))
+                If PDB_CategorieAmmesse > "" AndAlso NTSCStr(dsImpostazioneTPBF.Tables("TABHHTPBF").Rows(nRiga - 1).Item("tbf_codhhct")) > "" Then PDB_CategorieAmmesse &= ","
                 PDB_CategorieAmmesse &= NTSCStr(dsImpostazioneTPBF.Tables("TABHHTPBF").Rows(nRiga - 1).Item("tbf_codhhct"))
                 PDB_CategorieAmmesse &= "|" & NTSCStr(dsImpostazioneTPBF.Tables("TABHHTPBF").Rows(nRiga - 1).Item("tbf_codhhsf"))
             End If
