@@ -65,9 +65,9 @@ Public Class CLD15RVUO
                 SQL = "IF EXISTS (SELECT tt_codart FROM TTHHSTVUOR WHERE codditt = " & CStrSQL(strDitta) & " AND instid= " & lIITTstdb & " AND tt_codart = " & CStrSQL(row.Item("mvv_codart")) & ") "
                 SQL &= " UPDATE TTHHSTVUOR "
                 If NTSCStr(row.Item("mvv_tipo")) = "C" Then
-                    SQL &= " SET tt_quantcons = tt_quantcons + " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", tt_valcons = tt_valcons +" & CDblSQL(NTSCDec(row.Item("mvv_prezzo")))
+                    SQL &= " SET tt_quantcons = tt_quantcons + " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", tt_valcons = tt_valcons +" & CDblSQL(NTSCDec(row.Item("mvv_prezzo")) * NTSCDec(row.Item("mvv_quant")))
                 Else
-                    SQL &= " SET tt_quantresi = tt_quantresi + " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", tt_valresi = tt_valresi +" & CDblSQL(NTSCDec(row.Item("mvv_prezzo")))
+                    SQL &= " SET tt_quantresi = tt_quantresi + " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", tt_valresi = tt_valresi +" & CDblSQL(NTSCDec(row.Item("mvv_prezzo")) * NTSCDec(row.Item("mvv_quant")))
                 End If
                 SQL &= " WHERE codditt = " & CStrSQL(strDitta) & " AND instid= " & lIITTstdb & " AND tt_codart = " & CStrSQL(row.Item("mvv_codart"))
                 SQL &= " ELSE "
@@ -75,9 +75,9 @@ Public Class CLD15RVUO
                 SQL &= "VALUES (" & CStrSQL(strDitta) & ", " & lIITTstdb & ", " & CStrSQL(row.Item("mvv_codart")) & ", "
                 'INSERISCE DATI INTABELLA TEMPORANEA TTHHSTVUOR
                 If NTSCStr(row.Item("mvv_tipo")) = "C" Then
-                    SQL &= CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", " & CDblSQL(NTSCDec(row.Item("mvv_prezzo"))) & ", 0, 0)"
+                    SQL &= CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", " & CDblSQL(NTSCDec(row.Item("mvv_prezzo")) * NTSCDec(row.Item("mvv_quant"))) & ", 0, 0)"
                 Else
-                    SQL &= "0, 0, " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", " & CDblSQL(NTSCDec(row.Item("mvv_prezzo"))) & ")"
+                    SQL &= "0, 0, " & CDblSQL(NTSCDec(row.Item("mvv_quant"))) & ", " & CDblSQL(NTSCDec(row.Item("mvv_prezzo")) * NTSCDec(row.Item("mvv_quant"))) & ")"
                 End If
                 Execute(SQL, DBTIPO.PRINCIPALE)
                 ' Ok becomes True only inside the loop, so a period with no movements returns
@@ -135,6 +135,7 @@ Public Class CLD15RVUO
 
         Catch ex As Exception
             If IsInTrans Then AnnullaTrans()
+            If dbMyPrincipale IsNot Nothing Then dbMyPrincipale.Close()
             GestErr(ex, Me, sSQL)
             Return ""
         End Try

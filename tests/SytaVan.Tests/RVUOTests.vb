@@ -48,6 +48,14 @@ Public Class RVUOTests
     End Sub
 
     <Fact>
+    Public Sub RegistroValorizzaQuantitaPerPrezzo()
+        Assert.True(oRvuo.InserDatiTTHH0("PROVA", "01/12/2026", "31/12/2026"))
+        Dim dt As DataTable = oCld.OpenRecordset("SELECT tt_valcons, tt_valresi FROM tthhstvuor WHERE instid = 7")
+        ' 10 delivered and 4 returned at 2.50 each
+        Assert.Equal("25|10", CDec(dt.Rows(0)!tt_valcons).ToString("0") & "|" & CDec(dt.Rows(0)!tt_valresi).ToString("0"))
+    End Sub
+
+    <Fact>
     Public Sub RiepilogoSaldoPrecedenteEMovimentiDelPeriodo()
         Assert.True(oRvuo.InserDatiTTHH1("R", #12/1/2026#, #12/31/2026#, 0, 999999999, "", "zzzzzzzzzzzzzzzzzz"))
         Dim dt As DataTable = oCld.OpenRecordset("SELECT tt_riga, tt_serie, tt_tipo, tt_conto, tt_quant FROM tthhstvuo WHERE instid = 7 ORDER BY tt_riga")
