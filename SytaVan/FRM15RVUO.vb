@@ -479,7 +479,7 @@ Partial Public Class FRM15RVUO
                     sFields = "Reports5"
                     sSource = "bs15vuot.rpt"
                     sProvaDef = "PROVA"
-                    sTitle = "Stampa/Visualizzazione Registro Cauzioni"
+                    sTitle = "Stampa/Visualizzazione totale vuoti"
 
                     sFiltro = "{MOVHHVUO.codditt} = " & CStrSQL(oApp.Ditta) & " AND {MOVHHVUO.mvv_datdoc} >= " & ConvDataRpt(Me.edDatini.Text) & " AND {MOVHHVUO.mvv_datdoc} <= " & ConvDataRpt(Me.edDatfin.Text) & " AND {MOVHHVUO.mvv_conto} >=" & Me.edDaConto.Text & " AND {MOVHHVUO.mvv_conto} <=" & Me.edAConto.Text & " AND {MOVHHVUO.mvv_codart} >=" & ConvStrRpt(Me.edDaCodart.Text) & " AND {MOVHHVUO.mvv_codart} <= " & ConvStrRpt(Me.edACodart.Text)
 
