@@ -233,7 +233,7 @@ Public Class CLE15HHAS
 					ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 127791222087187581, "Inserire un codice articolo valido.")))
 					TestPreSalva = False
 					Exit For
-				ElseIf righeModificate(i)("tb_codhhcage").ToString = "0" Then
+				ElseIf NTSCShort(righeModificate(i)("tb_codhhcage")) <= 0 Then
 					ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 127791222087187582, "Inserire un codice agente valido.")))
 					TestPreSalva = False
 					Exit For
