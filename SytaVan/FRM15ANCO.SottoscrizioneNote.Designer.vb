@@ -90,7 +90,7 @@ Partial Public Class FRM15ANCO
         Me.pnPag5SX.Margin = New System.Windows.Forms.Padding(37, 21, 37, 21)
         Me.pnPag5SX.Name = "pnPag5SX"
         Me.pnPag5SX.NTSAutoScroll = False
-        Me.pnPag5SX.Size = New System.Drawing.Size(3108, 305)
+        Me.pnPag5SX.Size = New System.Drawing.Size(494, 305)
         Me.pnPag5SX.TabIndex = 0
         '
         'cbAn_tipcon
