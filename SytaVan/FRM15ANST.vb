@@ -66,7 +66,7 @@ Public Class FRM15ANST
             edDaConferente.NTSSetParamTabe(oMenu, "Codice conferente", 5)
             edAConferente.NTSSetParamTabe(oMenu, "Codice conferente", 5)
             edCodUva.NTSSetParamTabe(oMenu, "Codice uva", 1, True)
-            cbCodSelez.NTSSetParam(oApp.Tr(Me, 128230023057624077, "Tipo di stampa"))
+            cbTipoStampa.NTSSetParam(oApp.Tr(Me, 128230023057624077, "Tipo di stampa"))
             cbCodSelez.NTSSetParam(oApp.Tr(Me, 128230023057624073, "Codice di selezione"))
             NTSScriptExec("InitControls", Me, tmp)
         Catch ex As Exception
