@@ -259,6 +259,7 @@ Public Class CLD15HHRV
         Catch ex As Exception
             ' The transaction is rolled back only if it was opened before the failure.
             If Me.IsInTrans Then AnnullaTrans()
+            If Not myCon Is Nothing Then myCon.Close()
             Throw New NTSException(GestError(ex, (Me), sSql, (Me).oApp.InfoError))
         End Try
     End Function
