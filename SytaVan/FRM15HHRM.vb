@@ -345,6 +345,7 @@ Public Class FRM15HHRM
                 End If
                 Me.oCleHhrm.Ripristina(Me.dcHhrm.Position, Me.dcHhrm.Filter)
                 If Me.dsHhrm.Tables("TABHHRM").Rows.Count > 0 Then
+                    Bindcontrols()
                     Me.SetStato(1)
                 Else
                     Me.tlbNuovo_ItemClick(Nothing, Nothing)

@@ -111,6 +111,24 @@ Public Class HHRMTests
     End Sub
 
     <Fact>
+    Public Sub UnicoRegistroRipristinatoSiModificaESiSalva()
+        Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
+        frm.Show()
+        Application.DoEvents()
+        ' the only register, restored: the boxes show it again and a later edit is saved
+        frm.edTb_deshhrm.Text = "Da non salvare"
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbRipristina.PerformClick()
+        Assert.Equal("Registro deposito", frm.edTb_deshhrm.Text)
+        frm.edTb_deshhrm.Text = "Registro cantina"
+        frm.edTb_deshhrm.DataBindings(0).WriteValue()
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        Assert.True(frm.Salva())
+        frm.Dispose()
+        Assert.Equal("Registro cantina", CStr(oCld.OpenRecordset("SELECT tb_deshhrm FROM tabhhrm WHERE tb_codhhrm = 1").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub CaselleFuoriDalleRegoleFermanoIlSalvataggio()
         Dim frm As FRM15HHRM = Assert.IsType(Of FRM15HHRM)(HostStart.ApriForm(New CLE__MENU(oApp), "FRM15HHRM"))
         frm.Show()
