@@ -137,10 +137,10 @@ Public Class CLD15RDAA
         Dim strSQL As String = ""
 
         Try
-            ' There is no tb_coddibe filter here, so every tabhhdibe row of the company is set.
+            ' Only the tb_coddibe=1 row of the company, the one the reads use, is set.
             strSQL = "UPDATE tabhhdibe SET " &
                 "tb_progdaa=" & lProgressivo & ", tb_numdaa=" & lRimasti & ", tb_datadaa=" & CDataSQL(DataFine) &
-                " WHERE codditt = " & CStrSQL(strDitta)
+                " WHERE codditt = " & CStrSQL(strDitta) & " AND tb_coddibe=1"
 
             lngNumRows = Me.Execute(strSQL)
 

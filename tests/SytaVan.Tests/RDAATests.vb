@@ -17,6 +17,7 @@ Public Class RDAATests
     <Fact>
     Public Sub ProvaThenDefinitiva()
         Dim o As CLE15RDAA = Entita(Of CLE15RDAA)("BE15RDAA", "TABSCON", strDati)
+        o.ocldBase.Execute("INSERT INTO tabhhdibe (codditt, tb_coddibe, tb_numdaa, tb_progdaa) VALUES ('PROVA', 2, '50', 0)")
         o.lIITT = 4
         o.LeggiProgressiviCauzione()
         Assert.Equal(100, o.lNumdaa)
@@ -31,6 +32,8 @@ Public Class RDAATests
         Assert.Equal({"96", "3", "2026-04-10 00:00:00"},
                      o.ocldBase.OpenRecordset("SELECT tb_numdaa, tb_progdaa, tb_datadaa FROM tabhhdibe").Rows(0).ItemArray.Select(Function(v) CLN__STD.NTSCStr(If(TypeOf v Is Date, CDate(v).ToString("yyyy-MM-dd HH:mm:ss"), v))).ToArray())
         Assert.Equal(#4/10/2026#, o.LeggiDataDef())
+        ' the company's other settings row is left as it was
+        Assert.Equal("50", Valore(o, "SELECT tb_numdaa FROM tabhhdibe WHERE tb_coddibe = 2"))
     End Sub
 
     <Fact>
