@@ -122,7 +122,7 @@ Public Class CLE15ELPR
                 End If
             End If
             ' Runs even for a blank code, which clears the description.
-            e.Row.Item("gp_descr") = strDescr
+            If bRes Then e.Row.Item("gp_descr") = strDescr
         Catch ex As Exception
             GestErr(ex, Me)
             bRes = False

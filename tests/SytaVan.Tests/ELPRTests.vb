@@ -71,6 +71,9 @@ Public Class ELPRTests
         Fascia(o, "MERLOT", "O", 17, 19, 0.6D)
         Assert.False(o.Salva(False))
         Assert.Equal("Record già presente con queste caratteristiche", lMsg(2))
+        ' an unknown article on a band that has one keeps its description
+        r("gp_codart") = "NESSUNO"
+        Assert.Equal("Uva Merlot", r("gp_descr"))
         ' a year with no deliveries
         Dim lErr As New List(Of String)
         Assert.True(o.Elabora(2020, "S", False, lErr))
