@@ -104,6 +104,7 @@ Partial Public Class FRM15ARTI
             aEvento = e.TipoEvento.Split("|"c)
 
             For i = 0 To aEvento.Length - 1
+                If aEvento(i).Length < 10 Then Continue For
                 ' Only the first 10 characters are compared, so any text after the code is
                 ' ignored; "VERIFICAUM" followed by more text still runs the unit-of-measure
                 ' check.
