@@ -178,6 +178,11 @@ Partial Class FRM15ARTI
                     Me.lbAr_hhvalorizz.Enabled = CType(oCleArti, CLFMGARTI).PDB_FormHproAbilS.Substring(13, 1) = "S"
                     Me.cbAr_hhvalorizz.Enabled = CType(oCleArti, CLFMGARTI).PDB_FormHproAbilS.Substring(13, 1) = "S"
                     Me.ckAr_hhstampadaa.Enabled = CType(oCleArti, CLFMGARTI).PDB_FormHproAbilS.Substring(11, 1) = "S"
+                Case Else
+                    Me.edAr_hhannata.Enabled = False
+                    Me.lbAr_hhannata.Enabled = False
+                    Me.edAr_hhcodviti.Enabled = False
+                    Me.lbAr_hhcodviti.Enabled = False
             End Select
 
             ' The sparkling nature and method fields depend on the current cbAr_hhtipovino value,
