@@ -48,7 +48,8 @@ Public Class CLD15STKG
                 strSQL &= "FROM movhhconf "
                 strSQL &= "INNER JOIN artico ON movhhconf.codditt = artico.codditt AND cu_codart = ar_codart "
                 strSQL &= "INNER JOIN anagra ON movhhconf.codditt = anagra.codditt AND cu_conto = an_conto "
-                strSQL &= "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & "AND cu_anno = " & Anno
+                strSQL &= "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & "AND cu_anno = " & Anno _
+                & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
                 strSQL &= String.Format(" AND cu_datareg BETWEEN {0} AND {1}", CLN__STD.CDataSQL(DataInizio), CLN__STD.CDataSQL(DataFine))
                 strSQL &= String.Format(" AND cu_codart BETWEEN {0} AND {1}", CLN__STD.CStrSQL(DaUva), CLN__STD.CStrSQL(AUva))
                 If GradoMedio = "N" Then
@@ -65,7 +66,8 @@ Public Class CLD15STKG
                 strSQL &= "FROM movhhconf "
                 strSQL &= "INNER JOIN artico ON movhhconf.codditt = artico.codditt AND cu_codart = ar_codart "
                 strSQL &= "INNER JOIN anagra ON movhhconf.codditt = anagra.codditt AND cu_conto = an_conto "
-                strSQL &= "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & "AND cu_anno = " & Anno
+                strSQL &= "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & "AND cu_anno = " & Anno _
+                & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
                 strSQL &= String.Format(" AND cu_datareg BETWEEN {0} AND {1}", CLN__STD.CDataSQL(DataInizio), CLN__STD.CDataSQL(DataFine))
                 strSQL &= String.Format(" AND cu_codart BETWEEN {0} AND {1}", CLN__STD.CStrSQL(DaUva), CLN__STD.CStrSQL(AUva))
                 If GradoMedio = "N" Then
@@ -137,6 +139,8 @@ Public Class CLD15STKG
                 strSQL &= "FROM (TABHHVISO INNER JOIN anagra ON TABHHVISO.codditt = anagra.codditt AND TABHHVISO.vs_conto = anagra.an_conto) INNER JOIN artico ON TABHHVISO.codditt = artico.codditt AND " _
                     & "TABHHVISO.vs_codiceuva = artico.ar_codart "
                 strSQL &= String.Format("WHERE TABHHVISO.codditt = {0} ", CLN__STD.CStrSQL(strDitta))
+                strSQL &= String.Format("AND TABHHVISO.vs_conto BETWEEN {0} AND {1} ", ContoDa, ContoA)
+                strSQL &= String.Format("AND TABHHVISO.vs_codiceuva BETWEEN {0} AND {1} ", CLN__STD.CStrSQL(DaUva), CLN__STD.CStrSQL(AUva))
                 strSQL &= "GROUP BY TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr;"
 
                 DTArtico = OpenRecordset(strSQL)

@@ -37,12 +37,18 @@ Public Class STKGTests
 
     <Fact>
     Public Sub FiltriDiGradoEGradoMedio()
-        oStkg.CreazioneTabellaRiepilogo("2", 2026, 0, 0, "T", 18, 30, "N", "", "ZZZ", #1/1/2026#, #12/31/2026#)
+        oStkg.CreazioneTabellaRiepilogo("2", 2026, 0, 999999, "T", 18, 30, "N", "", "ZZZ", #1/1/2026#, #12/31/2026#)
         Assert.Equal("1001 UVA1 20 1000|1002 UVA1 20 500", Righe())
         oCld.Execute("DELETE FROM tthhkggr")
         ' with the average grade the range is checked on each member's weighted mean (1002: 18.5)
-        oStkg.CreazioneTabellaRiepilogo("2", 2026, 0, 0, "T", 19, 30, "S", "", "ZZZ", #1/1/2026#, #12/31/2026#)
+        oStkg.CreazioneTabellaRiepilogo("2", 2026, 0, 999999, "T", 19, 30, "S", "", "ZZZ", #1/1/2026#, #12/31/2026#)
         Assert.DoesNotContain("1002", Righe())
+    End Sub
+
+    <Fact>
+    Public Sub FiltroDeiConti()
+        oStkg.CreazioneTabellaRiepilogo("2", 2026, 1002, 1002, "T", 0, 30, "N", "", "ZZZ", #1/1/2026#, #12/31/2026#)
+        Assert.Equal("1002 UVA1 16 300|1002 UVA1 20 500", Righe())
     End Sub
 
     <Fact>
