@@ -149,7 +149,10 @@ Public Class FRM15HHRA
         Try
             InitControls()
 
-            If oCleHhra.Apri(DittaCorrente, dsHhra) = False Then Close()
+            If oCleHhra.Apri(DittaCorrente, dsHhra) = False Then
+                Close()
+                Return
+            End If
             dcTabe.DataSource = dsHhra.Tables("TABHHRA")
             ' All loaded rows are marked unchanged before binding, so only user edits count as
             ' pending changes.
@@ -346,11 +349,11 @@ Public Class FRM15HHRA
         Dim strSel As String = ""
 
         Try
-            ' The report is limited to the application's company, oApp.Ditta. The value is wrapped
+            ' The report is limited to the form's company, DittaCorrente. The value is wrapped
             ' in single quotes inside the formula.
-            strSel = "{tabhhra.codditt} = '" + oApp.Ditta + "'"
+            strSel = "{tabhhra.codditt} = '" + DittaCorrente + "'"
 
-            Dim objStp As Object = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15HHRA", "Reports1", " ", 0, nDestin, "BSVICERA.RPT", False, "Centri di raccolta", False)
+            Dim objStp As Object = oMenu.ReportPEInit(DittaCorrente, Me, "BS15HHRA", "Reports1", " ", 0, nDestin, "BSVICERA.RPT", False, "Centri di raccolta", False)
             ' Nothing here ends printing without a message.
             If objStp Is Nothing Then Exit Sub
 
