@@ -162,7 +162,7 @@ Public Class CLFMGARTI
                 Case 1
                     ' nRow indexes the rows returned by Select(strFilter), not the whole table, so
                     ' it must be counted in the same filter the grid shows. An out-of-range index
-                    ' or a bad filter ends in the empty Catch and returns False.
+                    ' or a bad filter goes through the common error handling below.
                     dr = (dsShared.Tables("TABHHPREN").Select(strFilter))(nRow)
                     dr.RejectChanges()
                 Case 2
@@ -174,6 +174,11 @@ Public Class CLFMGARTI
             End Select
             bSuccess = True
         Catch Err As Exception
+            If GestErrorCallThrow() Then
+                Throw New NTSException(GestError(Err, Me, , oApp.InfoError))
+            Else
+                ThrowRemoteEvent(New NTSEventArgs("", GestError(Err, Me, , oApp.InfoError)))
+            End If
         End Try
         Return bSuccess
     End Function
