@@ -180,6 +180,7 @@ Public Class cAzienda
         Params(3).Direction = ParameterDirection.Input
 
         Dim Esito As Boolean = oDB.SalvaRecord("spComuniUpd", Params)
+        Return Esito
 
     End Function
 
