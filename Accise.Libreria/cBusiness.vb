@@ -221,11 +221,14 @@ Public Class cBusiness
                         mTipoInstallazione = eTipoInstallazione.Macchina
                         ' For a machine-wide install, the values come from the nested BUSINESS
                         ' subkey.
-                        Chiave = Chiave.OpenSubKey("BUSINESS")
+                        Dim ChiavePadre As Microsoft.Win32.RegistryKey = Chiave
+                        Chiave = ChiavePadre.OpenSubKey("BUSINESS")
+                        ChiavePadre.Close()
                     End If
                 End If
             End If
             If mTipoInstallazione = eTipoInstallazione.Utente Then
+                If Chiave IsNot Nothing Then Chiave.Close()
                 Chiave = HKEY_CURRENT_USER.OpenSubKey("SOFTWARE\VB AND VBA PROGRAM SETTINGS\BUSINESS\BUSINESS")
                 If Chiave Is Nothing Then
                     mTipoInstallazione = eTipoInstallazione.NonIstallato
@@ -239,6 +242,7 @@ Public Class cBusiness
                 mCartellaReport = Chiave.GetValue("RptDir")
                 mConnessioneArcproc = Chiave.GetValue("PrcAdoConnect")
             End If
+            If Chiave IsNot Nothing Then Chiave.Close()
         End If
 
         'Se il Business non è installato, e vConnessioneARCPROC > "", imposto la connessione Arcproc con il parametro vConnessioneARCPROC
