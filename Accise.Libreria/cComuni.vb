@@ -10,7 +10,7 @@ Public Class cComuni
     ''' </summary>
     Public Sub New(vCN As SqlConnection)
         Me.ChiavePrimaria.Add(New CampoTabella("IdComune", SqlDbType.Int))
-        NomeTabella = "Aziende"
+        NomeTabella = "Comuni"
         ImpostaParametriSelect()
         ImpostaParametriInsert()
         ImpostaParametriUpdate()
