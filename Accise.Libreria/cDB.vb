@@ -97,9 +97,8 @@ Public Class cDB
 
         If (mNomeDbSQL > "" AndAlso mNomeServerSQL > "") Then
             mConnessione = New SqlConnection("Data Source=" & mNomeServerSQL & ";Initial Catalog=" & mNomeDbSQL & ";Integrated Security=True")
+            LeggeVersione()
         End If
-
-        LeggeVersione()
     End Sub
 #End Region
 
@@ -145,7 +144,7 @@ Public Class cDB
             Return mDbPrincipale
         End Get
         Set(ByVal Value As Boolean)
-            mDbPrincipale = False
+            mDbPrincipale = Value
         End Set
     End Property
 

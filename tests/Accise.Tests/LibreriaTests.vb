@@ -49,6 +49,15 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
+    Public Sub DB_SenzaNomeDatabase_PoiNomeDellaNuovaAzienda()
+        ' As fAziendeRecord creates a new company's database: server and instance first.
+        Dim db As New cDB("127.0.0.1", "PROVA")
+        Assert.Null(db.Connessione)
+        db.NomeDbSQL = "NUOVA"
+        Assert.Equal("127.0.0.1\PROVA", db.Connessione.DataSource)
+    End Sub
+
+    <Fact>
     Public Sub Controllo_Validatori()
         Dim ep As New ErrorProvider()
         Dim txt As New TextBox With {.Name = "txtAzienda", .Text = "   "}
