@@ -46,6 +46,7 @@ Public Class cFirmaDigitale
                 For Each n As Object In p12.Aliases
 
                     Dim alias_1St As String = Convert.ToString(If(n, ""))
+                    If Not p12.IsKeyEntry(alias_1St) Then Continue For
                     'se l'item corrente è veramente un key entry, ottieni certificato e chiave
                     If p12.GetCertificate(alias_1St) IsNot Nothing Then
 

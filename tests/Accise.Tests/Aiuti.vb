@@ -20,25 +20,34 @@ Friend Module Aiuti
         Return c
     End Function
 
-    ''' <summary>A .p12 holding a fresh RSA key and its self-signed certificate.</summary>
-    Function CreaP12(ByVal file As String, ByVal password As String) As String
-        Dim gen As New RsaKeyPairGenerator()
-        gen.Init(New KeyGenerationParameters(New SecureRandom(), 2048))
-        Dim chiavi = gen.GenerateKeyPair()
-        Dim cg As New X509V3CertificateGenerator()
-        cg.SetSerialNumber(BigInteger.One)
-        cg.SetIssuerDN(New X509Name("CN=Prova Accise"))
-        cg.SetSubjectDN(New X509Name("CN=Prova Accise"))
-        cg.SetNotBefore(Date.UtcNow.AddDays(-1))
-        cg.SetNotAfter(Date.UtcNow.AddYears(1))
-        cg.SetPublicKey(chiavi.Public)
-        Dim cert = cg.Generate(New Asn1SignatureFactory("SHA256WithRSA", chiavi.Private))
+    ''' <summary>
+    ''' A .p12 holding a fresh RSA key and its self-signed certificate; with autorita also, under
+    ''' that alias and without a key, the certificate of a chain's authority.
+    ''' </summary>
+    Function CreaP12(ByVal file As String, ByVal password As String, Optional ByVal autorita As String = Nothing) As String
+        Dim chiavi As AsymmetricCipherKeyPair = Nothing
+        Dim cert = Certificato("CN=Prova Accise", chiavi)
         Dim store As New Pkcs12Store()
         store.SetKeyEntry("firma", New AsymmetricKeyEntry(chiavi.Private), {New X509CertificateEntry(cert)})
+        If autorita IsNot Nothing Then store.SetCertificateEntry(autorita, New X509CertificateEntry(Certificato("CN=" & autorita, Nothing)))
         Using fs = System.IO.File.Create(file)
             store.Save(fs, password.ToCharArray(), New SecureRandom())
         End Using
         Return file
+    End Function
+
+    Private Function Certificato(ByVal nome As String, ByRef chiavi As AsymmetricCipherKeyPair) As X509Certificate
+        Dim gen As New RsaKeyPairGenerator()
+        gen.Init(New KeyGenerationParameters(New SecureRandom(), 2048))
+        chiavi = gen.GenerateKeyPair()
+        Dim cg As New X509V3CertificateGenerator()
+        cg.SetSerialNumber(BigInteger.One)
+        cg.SetIssuerDN(New X509Name(nome))
+        cg.SetSubjectDN(New X509Name(nome))
+        cg.SetNotBefore(Date.UtcNow.AddDays(-1))
+        cg.SetNotAfter(Date.UtcNow.AddYears(1))
+        cg.SetPublicKey(chiavi.Public)
+        Return cg.Generate(New Asn1SignatureFactory("SHA256WithRSA", chiavi.Private))
     End Function
 
     ''' <summary>

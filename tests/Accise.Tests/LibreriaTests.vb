@@ -49,6 +49,21 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
+    Public Sub FirmaDigitale_ConLIntermediaDellaCatena_FirmaConLaChiave()
+        Dim c = Aiuti.Cartella()
+        Dim p12 = Aiuti.CreaP12(Path.Combine(c, "catena.p12"), "segreta", "Intermedia")
+        Dim flusso = Path.Combine(c, "AB120305.C02")
+        File.WriteAllText(flusso, "riga 1")
+        Dim esito = "x"
+
+        Assert.True(New cFirmaDigitale().ApplicaFirmaDigitale(p12, "segreta", flusso, flusso & ".p7m", esito), esito)
+        Dim cms As New SignedCms()
+        cms.Decode(File.ReadAllBytes(flusso & ".p7m"))
+        cms.CheckSignature(True)
+        Assert.Equal("CN=Prova Accise", cms.SignerInfos(0).Certificate.Subject)
+    End Sub
+
+    <Fact>
     Public Sub DB_SenzaNomeDatabase_PoiNomeDellaNuovaAzienda()
         ' As fAziendeRecord creates a new company's database: server and instance first.
         Dim db As New cDB("127.0.0.1", "PROVA")
