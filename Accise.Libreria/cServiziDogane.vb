@@ -6,12 +6,14 @@ Imports System.Net
 Imports System.Text
 Imports System.IO
 Imports System.Threading
+Imports System.ServiceModel
 
 ''' <summary>
 ''' Only the client for the chosen environment is created. Every method picks it from
 ''' _wUsaAmbienteReale, so the other client stays Nothing.
 ''' </summary>
 Friend Class cServiziDogane
+    Implements IDisposable
 
 #Region "Proprietà"
 
@@ -57,6 +59,26 @@ Friend Class cServiziDogane
             wsProva.ClientCredentials.UserName.Password = PasswordTelematico
         End If
 
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ChiudiClient(wsReale)
+        ChiudiClient(wsProva)
+        wsReale = Nothing
+        wsProva = Nothing
+    End Sub
+
+    Private Shared Sub ChiudiClient(ByVal client As ICommunicationObject)
+        If client Is Nothing Then Return
+        Try
+            If client.State = CommunicationState.Faulted Then
+                client.Abort()
+            Else
+                client.Close()
+            End If
+        Catch
+            client.Abort()
+        End Try
     End Sub
 
 #End Region
