@@ -69,25 +69,26 @@ Public Class cStored
 #Region "Preparazione"
     ''' <summary>
     ''' DeriveParameters asks the server for the parameter list, so the connection must be open
-    ''' here. It is closed again in Finally even if it was already open on entry.
+    ''' here. It is closed again in Finally only if it was closed on entry.
     ''' </summary>
     Private Sub PreparaStored()
         ' Questa procedura prepara la stored da eseguire
+        Dim bChiudi As Boolean = (mCN.State = ConnectionState.Closed)
         Try
-            If mCN.State = ConnectionState.Closed Then mCN.Open()
             cmd = New SqlCommand
             cmd.Connection = mCN
             cmd.CommandType = CommandType.StoredProcedure
             cmd.CommandText = mNomeStored
             ' Value is in seconds, so long-running procedures get four minutes before a timeout.
             cmd.CommandTimeout = 240
+            If bChiudi Then mCN.Open()
             SqlCommandBuilder.DeriveParameters(cmd)
         Catch ex As SqlException
             MessageBox.Show(ex.Message, My.Application.Info.ProductName)
         Catch ex As Exception
             MessageBox.Show(ex.Message, My.Application.Info.ProductName)
         Finally
-            mCN.Close()
+            If bChiudi Then mCN.Close()
         End Try
     End Sub
 #End Region 'Preparazione

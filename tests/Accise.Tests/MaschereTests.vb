@@ -183,7 +183,7 @@ Public Class MaschereTests
         Dim cfg = Aiuti.Cartella()
         Dim visti = Aiuti.ConDialoghi(AddressOf Aiuti.Chiudi, Sub()
                 app = New cApplicazione("Accise", "S", cfg, "Data Source=127.0.0.1,1;Initial Catalog=ARCPROC;User ID=sa;Password=x;Connect Timeout=2")
-                Assert.Throws(Of NullReferenceException)(Function() New Accise.Aziende.fAzienda(app))
+                Assert.Throws(Of IndexOutOfRangeException)(Function() New Accise.Aziende.fAzienda(app))
             End Sub)
         Assert.False(app.Attivata)
         Assert.NotNull(app.DBArcproc)
