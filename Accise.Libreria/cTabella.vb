@@ -299,7 +299,7 @@ Public MustInherit Class cTabella
                 If EsisteRecord Then
                     Risultato = DialogResult.Ignore
                 Else
-                    Dim dt As New DataTable("Comuni")
+                    Dim dt As New DataTable(mNomeTabella)
                     If vRW.RowState = DataRowState.Deleted Then
                         For Each c As CampoTabella In mChiavePrimaria
                             cmdSel.Parameters.Item("@" & c.Nome).Value = CStr(vRW.Item(c.Nome, DataRowVersion.Original))
@@ -543,7 +543,7 @@ Public Class CampoTabella
     ''' </summary>
     Public Property ValoreDefault() As String
         Get
-            Dim strValore As String = mValoreDefault.Replace("(", "")
+            Dim strValore As String = If(mValoreDefault, "").Replace("(", "")
             strValore = strValore.Replace(")", "")
             strValore = strValore.Replace("'", "")
             Return strValore
