@@ -15,6 +15,7 @@ Public Class cZoom
             txtDescrizione.Text = frmZoom.Descrizione
             Ok = True
         End If
+        frmZoom.Dispose()
         Return Ok
     End Function
     Public Function Zoom(Titolo As String, StoredProcedure As cStored, txtCodice As TextBox, txtDescrizione As TextBox) As Boolean
@@ -25,6 +26,7 @@ Public Class cZoom
             txtDescrizione.Text = frmZoom.Descrizione
             Ok = True
         End If
+        frmZoom.Dispose()
         Return Ok
     End Function
     Public Function Zoom(Titolo As String, StoredProcedure As cStored, ByRef Valori() As String, ElencoColonne() As DataGridViewColumn) As Boolean
@@ -60,6 +62,7 @@ Public Class cZoom
             Next
             Ok = True
         End If
+        frmZoom.Dispose()
         Return Ok
     End Function
 
@@ -90,6 +93,7 @@ Public Class cZoom
             Next
             Ok = True
         End If
+        Zoom.Dispose()
         Return Ok
     End Function
 
@@ -120,6 +124,7 @@ Public Class cZoom
             Next
             Ok = True
         End If
+        Zoom.Dispose()
         Return Ok
     End Function
 
