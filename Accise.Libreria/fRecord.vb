@@ -258,7 +258,7 @@ Public Class fRecord
     ''' Conversioni tra valore del record e valore da visualizzare per il CheckBox
     ''' </summary>
     Protected Overridable Sub FormattaCheckBox(sender As Object, e As ConvertEventArgs)
-        If e.DesiredType Is GetType(String) Then
+        If e.DesiredType Is GetType(CheckState) Then
             ' Only "0" gives Unchecked, and every other value, including an empty string, gives
             ' Checked.
             If CStr(e.Value) = "0" Then
