@@ -190,8 +190,8 @@ Public Class fZoom
             Else
                 ' Codice and Descrizione are filled only when default columns are used; Campi only
                 ' with custom columns.
-                mCodice = dgvZoom.CurrentRow.Cells("Codice").Value
-                mDescrizione = dgvZoom.CurrentRow.Cells("Descrizione").Value
+                mCodice = If(DBNull.Value.Equals(dgvZoom.CurrentRow.Cells("Codice").Value), "", dgvZoom.CurrentRow.Cells("Codice").Value)
+                mDescrizione = If(DBNull.Value.Equals(dgvZoom.CurrentRow.Cells("Descrizione").Value), "", dgvZoom.CurrentRow.Cells("Descrizione").Value)
             End If
             ' Setting DialogResult closes the modal dialog; with no current row, e.g. an empty
             ' list, it stays open.

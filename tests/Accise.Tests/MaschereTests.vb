@@ -56,6 +56,39 @@ Public Class MaschereTests
         End Using
     End Sub
 
+    ''' <summary>The lookups on data the test makes, where the stored procedure's result would be.</summary>
+    Private Class ZoomTabellaProva
+        Inherits fZoom
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Tabella")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
+    Private Shared Function Conti() As DataTable
+        Dim dt As New DataTable()
+        dt.Columns.Add("an_conto", GetType(Integer))
+        dt.Columns.Add("an_descr1")
+        dt.Columns.Add("an_citta")
+        dt.Columns.Add("tm_conto", GetType(Integer))
+        dt.Rows.Add(101, "Rossi", "Asti", 101)
+        dt.Rows.Add(102, DBNull.Value, "Alba", 102)
+        Return dt
+    End Function
+
+    <Fact>
+    Public Sub Zoom_SceltaDiUnCodiceSenzaDescrizione()
+        Using f As New ZoomTabellaProva(Conti())
+            f.Show()
+            Dim griglia = CType(f.Controls.Find("dgvZoom", True)(0), DataGridView)
+            griglia.CurrentCell = griglia.Rows(1).Cells(0)
+            f.Controls.OfType(Of BindingNavigator)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Seleziona").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal({"102", ""}, {f.Codice, f.Descrizione})
+        End Using
+    End Sub
+
     ''' <summary>A list on data the test makes; ChiamaSalva stands where cTabella.Salva would run sp&lt;T&gt;Del.</summary>
     Private Class ListaProva
         Inherits fLista
