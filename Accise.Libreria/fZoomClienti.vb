@@ -27,7 +27,12 @@ Public Class fZoomClienti
         ' Only the first non-empty box is used, in the order code, company name, town; text in the
         ' later boxes is ignored.
         If tbRicerca1.Text > "" Then
-            mView.RowFilter = "an_conto=" & tbRicerca1.Text
+            Dim vConto As Long
+            If Long.TryParse(tbRicerca1.Text, vConto) Then
+                mView.RowFilter = "an_conto=" & vConto.ToString(Globalization.CultureInfo.InvariantCulture)
+            Else
+                mView.RowFilter = "1=0"
+            End If
         ElseIf tbRicerca2.Text > "" Then
             ' Single quotes are doubled so a quote typed in the name stays inside the LIKE
             ' literal.

@@ -66,6 +66,15 @@ Public Class MaschereTests
         End Sub
     End Class
 
+    Private Class ZoomClientiProva
+        Inherits fZoomClienti
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Clienti")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
     Private Shared Function Conti() As DataTable
         Dim dt As New DataTable()
         dt.Columns.Add("an_conto", GetType(Integer))
@@ -77,6 +86,12 @@ Public Class MaschereTests
         Return dt
     End Function
 
+    ''' <summary>Types in the code box and clicks Cerca, as a user would.</summary>
+    Private Shared Sub Cerca(ByVal f As Form, ByVal codice As String)
+        f.Controls.Find("tbRicerca1", True)(0).Text = codice
+        CType(f.Controls.Find("btnCerca", True)(0), Button).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Zoom_SceltaDiUnCodiceSenzaDescrizione()
         Using f As New ZoomTabellaProva(Conti())
@@ -86,6 +101,18 @@ Public Class MaschereTests
             f.Controls.OfType(Of BindingNavigator)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Seleziona").PerformClick()
             Assert.Equal(DialogResult.OK, f.DialogResult)
             Assert.Equal({"102", ""}, {f.Codice, f.Descrizione})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZoomClienti_UnNomeNelCodiceNonTrovaNulla()
+        Dim dt = Conti()
+        Using f As New ZoomClientiProva(dt)
+            f.Show()
+            Cerca(f, "Rossi")
+            Assert.Equal(0, dt.DefaultView.Count)
+            Cerca(f, "102")
+            Assert.Equal(1, dt.DefaultView.Count)
         End Using
     End Sub
 
