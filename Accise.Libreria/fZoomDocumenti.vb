@@ -21,7 +21,7 @@ Public Class fZoomDocumenti
         InitializeComponent()
     End Sub
 
-    Private Sub fZoomDocumenti_Load(sender As Object, e As EventArgs)
+    Private Sub fZoomDocumenti_Load(sender As Object, e As EventArgs) Handles Me.Load
         spContenitore.Panel1Collapsed = False
         lbRicerca1.Text = "Codice cliente"
         lbRicerca2.Visible = False
@@ -37,7 +37,13 @@ Public Class fZoomDocumenti
         MyBase.CercaRecord()
 
         If tbRicerca1.Text > "" Then
-            mView.RowFilter = "tm_conto=" & tbRicerca1.Text
+            Dim vConto As Long
+            If Long.TryParse(tbRicerca1.Text, vConto) Then
+                mView.RowFilter = "tm_conto=" & vConto.ToString(Globalization.CultureInfo.InvariantCulture)
+            Else
+                ' A code that is not a number matches no document.
+                mView.RowFilter = "1=0"
+            End If
         Else
             ' An empty code clears the filter and shows every document.
             mView.RowFilter = ""

@@ -75,6 +75,15 @@ Public Class MaschereTests
         End Sub
     End Class
 
+    Private Class ZoomDocumentiProva
+        Inherits fZoomDocumenti
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Documenti")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
     Private Shared Function Conti() As DataTable
         Dim dt As New DataTable()
         dt.Columns.Add("an_conto", GetType(Integer))
@@ -113,6 +122,18 @@ Public Class MaschereTests
             Assert.Equal(0, dt.DefaultView.Count)
             Cerca(f, "102")
             Assert.Equal(1, dt.DefaultView.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZoomDocumenti_MostraLaRicercaPerCodice()
+        Dim dt = Conti()
+        Using f As New ZoomDocumentiProva(dt)
+            f.Show()
+            Assert.Equal("Codice cliente", f.Controls.Find("lbRicerca1", True)(0).Text)
+            Assert.False(f.Controls.Find("tbRicerca2", True)(0).Visible)
+            Cerca(f, "A1")
+            Assert.Equal(0, dt.DefaultView.Count)
         End Using
     End Sub
 
