@@ -89,9 +89,9 @@ Public Class fZoomProdotti
             If System.IO.File.Exists(myXmlFileName) Then
                 Dim xml As XElement = XElement.Load(myXmlFileName)
 
-                ' Descendants returns elements at every depth, not just direct children, so every
-                ' nested element in the file becomes a separate product row.
-                For Each xmlEle As XElement In xml.Descendants
+                ' Elements returns only the direct children, so each product element becomes one
+                ' row and its nested field elements stay inside it.
+                For Each xmlEle As XElement In xml.Elements
                     Prodotti.Add(New TA20_ProdottiAlcoli(xmlEle))
                 Next
             End If
