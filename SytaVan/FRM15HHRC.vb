@@ -137,12 +137,12 @@ Public Class FRM15HHRC
         Try
             ' Errors loading a glyph are ignored, so a missing image file does not stop the form
             ' from opening. The designer glyph stays in place.
+            Me.tlbElabora.Visible = False
             Try
                 Me.tlbStrumenti.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\options.png")
                 Me.tlbStampa.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\print.png")
                 Me.tlbStampaVideo.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\prnscreen.png")
                 Me.tlbElabora.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\elabora.png")
-                Me.tlbElabora.Visible = False
                 Me.tlbGuida.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\help.png")
                 Me.tlbEsci.Glyph = System.Drawing.Bitmap.FromFile(oApp.ChildImageDir & "\exit.png")
 
@@ -316,7 +316,7 @@ Public Class FRM15HHRC
                     lResult = oMenu.PESetSelectionFormula(NTSCInt(objProgess(0, nIndex)), CrpeResolveFormula(Me, objProgess(2, nIndex), sSql))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DADATA", CStrSQL(edDatini.Text))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "ADATA", CStrSQL(edDatfin.Text))
-                    lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                     lResult = oMenu.ReportPEVai(NTSCInt(objProgess(0, nIndex)))
@@ -340,7 +340,7 @@ Public Class FRM15HHRC
                     lResult = oMenu.PESetSelectionFormula(NTSCInt(objProgess(0, nIndex)), CrpeResolveFormula(Me, objProgess(2, nIndex), sSql))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DADATA", CStrSQL(edDatini.Text))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "ADATA", CStrSQL(edDatfin.Text))
-                    lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     lResult = oMenu.PESetFormula(NTSCInt(objProgess(0, nIndex)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                     lResult = oMenu.ReportPEVai(NTSCInt(objProgess(0, nIndex)))
@@ -349,17 +349,16 @@ Public Class FRM15HHRC
 
             End If
 
-            ' Both work tables are emptied only after both reports have been sent, because the
-            ' reports read from them.
+        Catch exc As Exception
+            GestErr(exc, Me)
+        Finally
+            ' Both work tables are emptied after the reports have been sent, or when printing
+            ' stops early, because the reports read from them.
             oCleHhrc.ResetTable("TTHHMMCR", "instid", oCleHhrc.lIITTrevf)
             oCleHhrc.ResetTable("TTHHRMCR", "instid", oCleHhrc.lIITTrevf)
 
             lbStatus.Text = "Pronto"
             System.Windows.Forms.Application.DoEvents()
-
-
-        Catch exc As Exception
-            GestErr(exc, Me)
         End Try
 
     End Sub

@@ -38,6 +38,7 @@ Public Class HHRCTests
         Assert.Contains("BSVIMMCR.RPT", strRep)
         Assert.Contains("BSVIRMCR.RPT", strRep)
         Assert.Contains("PROVADEF = 'PROVA'", strRep)
+        Assert.Contains("DESAZ = 'PROVA'", strRep)
         frm.Dispose()
     End Sub
 
