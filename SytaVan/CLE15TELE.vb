@@ -121,9 +121,9 @@ Public Class CLE15TELE
 			End If
 		End Try
 		
-		' This line is reached after an error raised as a remote event, and the result is still
-		' True.
-		Return True
+		' This line is reached after an error raised as a remote event, and the result is
+		' False.
+		Return False
 	End Function
 	
 	Public Overridable Function ElaboraRegistroTelematico(ByVal Percorso As String, ByVal Visualizza As Boolean, ByVal Magazzino As Integer, ByVal tipobf As Integer, ByVal datini As String, ByVal datfin As String, ByRef ListaOperazioni As Collections.Generic.List(Of String), ByRef NomeLog As String, ByRef NomeTel As String) As Boolean
