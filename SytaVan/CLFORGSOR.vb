@@ -335,7 +335,7 @@ Public Class CLFORGSOR
                     ' whichever row LeggiAssegnato reads is affected. The release is recorded only
                     ' when Execute reports success, so a restore never adds back a quantity that
                     ' was not subtracted.
-                    strsql = String.Format("UPDATE TABHHAS SET tb_qtaord = (tb_qtaord - {4}) WHERE codditt = '{0}' AND (tb_anno = 0 OR tb_anno = {1}) AND tb_codhhar='{2}' AND tb_codhhcage={3}", Replace(strDitta, "'", "''"), nAnno, Replace(strCodart, "'", "''"), lCodcage, dQuant)
+                    strsql = String.Format("UPDATE TABHHAS SET tb_qtaord = (tb_qtaord - {4}) WHERE codditt = '{0}' AND (tb_anno = 0 OR tb_anno = {1}) AND tb_codhhar='{2}' AND tb_codhhcage={3}", Replace(strDitta, "'", "''"), nAnno, Replace(strCodart, "'", "''"), lCodcage, dQuant.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     If oCldGsor.Execute(strsql) Then
                         NewAssegnato = New Assegnato
                         NewAssegnato.strcodhhar = strCodart
@@ -348,7 +348,7 @@ Public Class CLFORGSOR
                 If strOperazione = "RIPRISTINA" Then
 
                     ' Inverse of CANCELLA. The result is not checked and nothing is recorded.
-                    strsql = String.Format("UPDATE TABHHAS SET tb_qtaord = (tb_qtaord + {4}) WHERE codditt = '{0}' AND (tb_anno = 0 OR tb_anno = {1}) AND tb_codhhar='{2}' AND tb_codhhcage={3}", Replace(strDitta, "'", "''"), nAnno, Replace(strCodart, "'", "''"), lCodcage, dQuant)
+                    strsql = String.Format("UPDATE TABHHAS SET tb_qtaord = (tb_qtaord + {4}) WHERE codditt = '{0}' AND (tb_anno = 0 OR tb_anno = {1}) AND tb_codhhar='{2}' AND tb_codhhcage={3}", Replace(strDitta, "'", "''"), nAnno, Replace(strCodart, "'", "''"), lCodcage, dQuant.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     oCldGsor.Execute(strsql)
 
                 End If
@@ -521,10 +521,10 @@ Public Class CLFORGSOR
                     Next
 
 
-                    If PDB_AttivaCtrlProvv Then
+                    If PDB_AttivaCtrlProvv AndAlso TestPreSalvaTestord Then
                         ' The commission check runs only when at least one sold container exists.
                         If lVenduti > 0 Then
-                            lProvv = PDB_ControllaProvvigioni(lSconti, lVenduti, CLN__STD.NTSCShort(dttET.Rows(0)("et_codagen")))
+                            lProvv = PDB_ControllaProvvigioni(lVenduti, lSconti, CLN__STD.NTSCShort(dttET.Rows(0)("et_codagen")))
                             If lProvv <> 0 Then
                                 objTracer = New NTSEventArgs("MSG_YESNO", oApp.Tr(Me, 127794731647831475, "Attenzione: la percentuale provvigione da applicare dovrebbe essere pari a |" & lProvv.ToString & "|: si desidera modificare il documento prima di salvare?"))
                                 Me.ThrowRemoteEvent(objTracer)

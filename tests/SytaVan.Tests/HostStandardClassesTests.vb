@@ -143,6 +143,18 @@ Public Class HostStandardClassesTests
         Assert.True(oCle.SalvaOrdine("N"))
         Assert.Equal(50D, CDec(oCld.OpenRecordset("SELECT mo_quant FROM movord WHERE mo_tipork = 'R' AND mo_numord = 1 AND mo_codart = 'ROSSO1'").Rows(0)(0)))
         Assert.Equal(1, oCld.OpenRecordset("SELECT * FROM testord WHERE td_tipork = 'R' AND td_numord = 1 AND td_conto = 100").Rows.Count)
+
+        ' reopened on the Italian machine, the order's 12,5 are released from the agent's reservation
+        oCld.Execute("UPDATE movord SET mo_quant = 12.5")
+        Dim dPrima As Decimal = CDec(oCld.OpenRecordset("SELECT tb_qtaord FROM tabhhas").Rows(0)(0))
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Assert.True(oCle.ApriOrdine("PROVA", False, "R", 2026, " ", 1, ds))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
+        Assert.Equal(dPrima - 12.5D, CDec(oCld.OpenRecordset("SELECT tb_qtaord FROM tabhhas").Rows(0)(0)))
     End Sub
     <Fact>
     Public Sub ReasonsFormAddsAReason()
