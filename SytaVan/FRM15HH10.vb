@@ -270,6 +270,7 @@ Partial Public Class FRM15HH10
                     End If
                 End If
             Catch Err As Exception
+                VerificaDatiFlusso = False
                 GestErr(Err, Me, "")
             End Try
         End If
