@@ -307,8 +307,8 @@ Partial Public Class FRM15HH13
         End If
 
       Catch ex As Exception
-        ' An exception here is reported, and the function returns whatever value the checks had
-        ' set so far.
+        ' An exception here is reported, and the function returns False.
+        VerificaDatiFlusso = False
         GestErr(ex, Me, "")
       End Try
     End If
