@@ -48,7 +48,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.edDestinatarioNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063006, "Numero civico"), 11, True)
             Me.edDestinatarioCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063007, "CAP"), 10, True)
             Me.edDestinatarioCitta.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063008, "Città"), 50, True)
-            Me.cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063008, "Lingua descrizioni"))
+            Me.cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063009, "Lingua descrizioni"))
 
             Me.edLuogoDestinazioneCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063010, "Codice identificativo"), 18, True)
             Me.edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Codice identificativo"), 182, True)
@@ -114,10 +114,10 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.cbDestinatarioLinguaDescrizioni.DataSource = Tabella
             Me.cbDestinatarioLinguaDescrizioni.ValueMember = "cod"
             Me.cbDestinatarioLinguaDescrizioni.DisplayMember = "val"
-            Me.cbLuogoDestinazioneLinguaDescrizioni.DataSource = Tabella
+            Me.cbLuogoDestinazioneLinguaDescrizioni.DataSource = New DataView(Tabella)
             Me.cbLuogoDestinazioneLinguaDescrizioni.ValueMember = "cod"
             Me.cbLuogoDestinazioneLinguaDescrizioni.DisplayMember = "val"
-            Me.cbLinguaInformazioni.DataSource = Tabella
+            Me.cbLinguaInformazioni.DataSource = New DataView(Tabella)
             Me.cbLinguaInformazioni.ValueMember = "cod"
             Me.cbLinguaInformazioni.DisplayMember = "val"
 
@@ -184,9 +184,13 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
 
     Private Sub cmdCaricaArc_Click(sender As System.Object, e As System.EventArgs) Handles cmdCaricaArc.Click
         ' Nothing is read unless the operator answers Yes; the dialog defaults to No.
-        If oApp.MsgBoxInfoYesNo_DefNo("Caricare i dati da un rapporto di ricezione.") = Windows.Forms.DialogResult.Yes Then
-            LetturaFileRapporto()
-        End If
+        Try
+            If oApp.MsgBoxInfoYesNo_DefNo("Caricare i dati da un rapporto di ricezione.") = Windows.Forms.DialogResult.Yes Then
+                LetturaFileRapporto()
+            End If
+        Catch ex As Exception
+            GestErr(ex, Me, "")
+        End Try
     End Sub
 
     Private Sub LetturaFileRapporto()
@@ -403,6 +407,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
                 End If
 
             Catch ex As Exception
+                Ritorno = False
                 GestErr(ex, Me, "")
             End Try
         End If

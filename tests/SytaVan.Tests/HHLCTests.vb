@@ -89,4 +89,19 @@ Public Class HHLCTests
             Assert.Contains("Errore LeggiImpostazioni", File.ReadAllText(oCle.LogFileName))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RicevimentoConLingueDistinte()
+        Dim oCle As CLE15HHLC = Consolle()
+        Dim oApp As New CLE__APP(oCle.oApp.Dir) With {.Ditta = "PROVA"}
+        oCle.oApp = oApp
+        Using frm As FRM15HH18 = Assert.IsType(Of FRM15HH18)(HostLoader.CreaOggetto("FRM15HH18"))
+            Assert.True(frm.Init(New CLE__MENU(oApp), New CLE__CLDP, "PROVA"))
+            frm.oCleHhlc = oCle
+            frm.Show()
+            ' the consignee's language leaves the place of delivery's and the information's unchosen, as the send reads them
+            frm.cbDestinatarioLinguaDescrizioni.SelectedValue = "fr"
+            Assert.Equal({"fr", "", ""}, {frm.cbDestinatarioLinguaDescrizioni.SelectedValue, CLN__STD.NTSCStr(frm.cbLuogoDestinazioneLinguaDescrizioni.SelectedValue), CLN__STD.NTSCStr(frm.cbLinguaInformazioni.SelectedValue)})
+        End Using
+    End Sub
 End Class
