@@ -238,6 +238,7 @@ Partial Public Class FRM15HHFI
 
             Catch ex As Exception
                 CLN__STD.GestErr(ex, Me, "")
+                VerificaDatiFlusso = False
             End Try
 
         End If
