@@ -504,7 +504,7 @@ Public Class CLE15MOCA
                 GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc, TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                 If bDocCreatoProd Then
-                    NumDoc += 1
+                    NumDocProduzione += 1
                     nDocGenerati += 1
                 Else
                     ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -572,7 +572,7 @@ Public Class CLE15MOCA
                 GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_graspigiorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                 If bDocCreatoProd Then
-                    NumDoc += 1
+                    NumDocProduzione += 1
                     nDocGenerati += 1
                 Else
                     ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -645,7 +645,7 @@ Public Class CLE15MOCA
                     GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_vinacciagiorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                     If bDocCreatoProd Then
-                        NumDoc += 1
+                        NumDocProduzione += 1
                         nDocGenerati += 1
                     Else
                         ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -719,7 +719,7 @@ Public Class CLE15MOCA
                 GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_mostogiorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                 If bDocCreatoProd Then
-                    NumDoc += 1
+                    NumDocProduzione += 1
                     nDocGenerati += 1
                 Else
                     ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -788,7 +788,7 @@ Public Class CLE15MOCA
                     GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_feccia1giorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                     If bDocCreatoProd Then
-                        NumDoc += 1
+                        NumDocProduzione += 1
                         nDocGenerati += 1
                     Else
                         ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -853,7 +853,7 @@ Public Class CLE15MOCA
 
                     GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_vinofergiorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
                     If bDocCreatoProd Then
-                        NumDoc += 1
+                        NumDocProduzione += 1
                         nDocGenerati += 1
                     Else
                         ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -917,7 +917,7 @@ Public Class CLE15MOCA
                     GeneraDocMagProd(AnnoDoc, SerieDocProduzione, NumDocProduzione, DTRig_Art, bDocCreatoProd, DataDoc.AddDays(NTSCInt(DatiPigiatura.Rows(0)("pmc_feccia2giorni"))), TipoMagazzino, Magazzino, TipoBollaProduzione, TipoMagProd, NumeroPartita, CausaleScarico)
 
                     If bDocCreatoProd Then
-                        NumDoc += 1
+                        NumDocProduzione += 1
                         nDocGenerati += 1
                     Else
                         ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128244740143308094, "Elaborazione interrotta")))
@@ -1368,6 +1368,7 @@ Public Class CLE15MOCA
         Dim dFineVal As String = ""
         Dim nCodmisUsato As Integer = 0
         Dim aAutorizzazioni() As DataRow = Nothing
+        Dim bRigaAggiunta As Boolean = False
 
         Try
             ' "C" rows become document lines numbered by their position in DTRig_Art. Any other
@@ -1383,6 +1384,7 @@ Public Class CLE15MOCA
                 oCleBoll.bInImportRigheOrd = True
 
                 oCleBoll.dttEC.Rows.Add(oCleBoll.dttEC.NewRow)
+                bRigaAggiunta = True
                 With oCleBoll.dttEC.Rows(oCleBoll.dttEC.Rows.Count - 1)
                     .Item("codditt") = "."
                     .Item("codditt") = strDittaCorrente
@@ -1469,7 +1471,7 @@ Public Class CLE15MOCA
             End If
 
         Catch Exc As Exception
-            oCleBoll.dttEC.Rows(oCleBoll.dttEC.Rows.Count - 1).Delete()
+            If bRigaAggiunta Then oCleBoll.dttEC.Rows(oCleBoll.dttEC.Rows.Count - 1).Delete()
             If GestErrorCallThrow() Then Throw New NTSException(GestError(Exc, Me, "", oApp.InfoError, "", False))
             ThrowRemoteEvent(New NTSEventArgs("", GestError(Exc, Me, "", oApp.InfoError, "", False)))
             bRet = False
