@@ -72,7 +72,7 @@ Public Class CLD15CONF
             ' When several main grapes list Codart, only the first group returned is used.
             If dttGen.Rows.Count > 0 Then
                 CodiceUva = NTSCStr(dttGen.Rows(0)("CodiceUva"))
-                QtaDisp = NTSCInt(dttGen.Rows(0)("Qta"))
+                QtaDisp = NTSCDec(dttGen.Rows(0)("Qta"))
             End If
 
             dttGen.Clear()
@@ -84,7 +84,7 @@ Public Class CLD15CONF
                 dttGen = OpenRecordset(StrSQL)
 
                 If dttGen.Rows.Count > 0 Then
-                    QtaConf = NTSCInt(dttGen.Rows(0)("Qta"))
+                    QtaConf = NTSCDec(dttGen.Rows(0)("Qta"))
                 End If
 
                 dttGen.Clear()
@@ -130,7 +130,7 @@ Public Class CLD15CONF
                 dttGen = OpenRecordset(StrSQL)
 
                 If dttGen.Rows.Count > 0 Then
-                    QtaDisp = NTSCInt(dttGen.Rows(0)("Qta"))
+                    QtaDisp = NTSCDec(dttGen.Rows(0)("Qta"))
                 End If
 
                 dttGen.Clear()
@@ -168,7 +168,7 @@ Public Class CLD15CONF
             dttGen = OpenRecordset(StrSQL)
 
             If dttGen.Rows.Count > 0 Then
-                QtaConf = NTSCInt(dttGen.Rows(0)("Qta"))
+                QtaConf = NTSCDec(dttGen.Rows(0)("Qta"))
             End If
 
             dttGen.Clear()
@@ -435,6 +435,7 @@ Public Class CLD15CONF
                 If Me.IsInTrans Then
                     AnnullaTrans()
                 End If
+                dbConn.Close()
                 Return False
             End If
 
@@ -607,7 +608,7 @@ Public Class CLD15CONF
             If Me.IsInTrans Then
                 AnnullaTrans()
             End If
-            If dbConn.State = ConnectionState.Open Then
+            If dbConn IsNot Nothing AndAlso dbConn.State = ConnectionState.Open Then
                 dbConn.Close()
             End If
             Throw New NTSException(GestError(ex, Me, "", oApp.InfoError))

@@ -76,7 +76,7 @@ Public Class ANCOTests
             Assert.True(NTSIstanziaDll("", "", "BN15CONF", "BD15CONF", o, strErr), strErr)
             Dim oConf As CLD15CONF = CType(o, CLD15CONF)
             oConf.Init(New CLE__APP With {.Ditta = "PROVA"})
-            Assert.Equal(73D, oConf.QtaDisponibile("PROVA", 101, "UVA1", True, 0))   ' 73,2 taken whole
+            Assert.Equal(73.2D, oConf.QtaDisponibile("PROVA", 101, "UVA1", True, 0))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = ci
         End Try
