@@ -480,6 +480,7 @@ Public Class CLD15HHRV
             If IsInTrans Then
                 AnnullaTrans()
             End If
+            If db IsNot Nothing Then db.Close()
             GestErr(ex, Me, sSQL)
             Return ""
         End Try
