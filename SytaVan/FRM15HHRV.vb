@@ -362,7 +362,7 @@ Partial Public Class FRM15HHRV
                 End If
                 vsSelection = ""
                 vaStampe = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15HHRV", sPathRep, " ", 0, nDestin, sNomRep, False, "Stampa Registro Vinificazione", False)
-                If vaStampe Is Nothing Then Exit Sub
+                If vaStampe Is Nothing Then GoTo Pulizia
                 vsSelection = "{TTHHSTVI.codditt} = " & CStrSQL(oApp.Ditta) & " AND " & _
                                             "{TTHHSTVI.instid}=" & CStr(oCleHhrv.lIITTrevi)
                 ' The loop starts at 1, so column 0 of vaStampe is never printed. Row 0 holds the
@@ -394,7 +394,7 @@ Partial Public Class FRM15HHRV
                 End If
                 vsSelection = ""
                 vaStampe = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15HHRV", sPathRep, " ", 0, nDestin, sNomRep, False, "Stampa Registro Vinificazione", False)
-                If vaStampe Is Nothing Then Exit Sub
+                If vaStampe Is Nothing Then GoTo Pulizia
                 vsSelection = "{TTHHSTVR.codditt} = " & CStrSQL(oCleHhrv.strDittaCorrente) & " AND " & _
                               "{TTHHSTVR.instid}=" & CStr(oCleHhrv.lIITTrevi)
                 For vnStampe = 1 To UBound(vaStampe, 2)
@@ -413,6 +413,7 @@ Partial Public Class FRM15HHRV
                 Next
             End If
 
+Pulizia:
             oCleHhrv.ResetTable("TTHHSTVR", "instid", oCleHhrv.lIITTrevi)
             oCleHhrv.ResetTable("TTHHSTVI", "instid", oCleHhrv.lIITTrevi)
 
