@@ -228,6 +228,7 @@ Partial Public Class CLDVEHHED
                         NumeroRigheEdi += 1
                         ReDim Preserve RigheEdi(NumeroRigheEdi)
                         RigheEdi(NumeroRigheEdi) = CreaPAT(MyRw, CodPaga, DesPaga)
+                        CodIva = 0
                         sSQL = "select * from MOVMAG where mm_flkit<>'T' and (mm_codart<>'D' and mm_codart<>'M') and  mm_tipork=" & CStrSQL(MyRw.Item("tm_tipork")) & " and mm_numdoc=" & NTSCInt(MyRw.Item("tm_numdoc")) & " and mm_serie=" & CStrSQL(MyRw.Item("tm_serie")) & " and mm_anno=" & NTSCInt(MyRw.Item("tm_anno"))
                         MyDtMov = OpenRecordset(sSQL)
                         If MyDtMov.Rows.Count > 0 Then
@@ -288,9 +289,8 @@ Partial Public Class CLDVEHHED
 
                         NumeroRigheEdi += 1
                         ReDim Preserve RigheEdi(NumeroRigheEdi)
-                        ' CodIva holds the code of the last detail line read. It is not reset per
-                        ' document, so a document with no lines reuses the previous document's
-                        ' code.
+                        ' CodIva holds the code of the last detail line read. It is reset per
+                        ' document, so a document with no lines gets code 0.
                         RigheEdi(NumeroRigheEdi) = CreaIVA(MyRw, CodIva)
 
                         NumeroRigheEdi += 1
