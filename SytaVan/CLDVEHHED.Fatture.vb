@@ -239,6 +239,7 @@ Partial Public Class CLDVEHHED
 
                                 End If
 
+                                If NTSCStr(rowRighe("tm_tipork")) = "D" OrElse NTSCStr(rowRighe("tm_tipork")) = "£" Then
                                 j = j + 1
                                 NumVoce += 1
                                 ReDim Preserve RigheEdi(j)
@@ -247,6 +248,7 @@ Partial Public Class CLDVEHHED
                                 End If
                                 If NTSCStr(rowRighe("tm_tipork")) = "£" Then
                                     RigheEdi(j) = CreaRFFfatture("TF", rowRighe)
+                                End If
                                 End If
 
                             Next rowRighe

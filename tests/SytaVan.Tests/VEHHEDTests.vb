@@ -76,6 +76,16 @@ Public Class VEHHEDTests
     End Sub
 
     <Fact>
+    Public Sub FattureEdifactWithADeliveryNoteInvoiced()
+        Dim oCld As CLD__BASE = Dati("1")
+        oCld.Execute("INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_conto, tm_datdoc, tm_numfat, tm_alffat, tm_annfat, tm_tiporkfat) VALUES ('PROVA', 'B', 2026, ' ', 40, 1001, '2026-12-09 00:00:00', 16, ' ', 2026, 'D')")
+        oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_prezzo, mm_valore, mm_codiva, mm_flkit) VALUES ('PROVA', 'B', 2026, ' ', 40, 1, 'DOLC75', 'Dolcetto 0,75', 'NR', 6, 4, 24, 22, ' ')")
+        Assert.Equal("2", Esporta(0))
+        Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
+        Assert.DoesNotContain("", righe)
+    End Sub
+
+    <Fact>
     Public Sub SegmentsOfAnInvoiceLine()
         Dim oCld As CLD__BASE = Dati("1")
         Dim o As Object = Nothing, strErr As String = ""
