@@ -190,12 +190,12 @@ Partial Public Class CLDVEHHED
                 ' PadRight then Substring cuts each field to 35 characters without failing on
                 ' short or empty values, and Trim removes the padding again. For example, a
                 ' 40-character name keeps its first 35 characters.
-                Riga += NTSCStr(row("tb_azrags1")).PadRight(35).Substring(0, 35).Trim
+                Riga += NTSCStr(row("tb_azrags1")).Replace("'", " ").PadRight(35).Substring(0, 35).Trim
                 Riga += "+"
                 ' Street fields are cut to 30 characters, not 35.
-                Riga += NTSCStr(row("tb_azindir")).PadRight(30).Substring(0, 30).Trim
+                Riga += NTSCStr(row("tb_azindir")).Replace("'", " ").PadRight(30).Substring(0, 30).Trim
                 Riga += "+"
-                Riga += NTSCStr(row("tb_azcitta")).PadRight(35).Substring(0, 35).Trim
+                Riga += NTSCStr(row("tb_azcitta")).Replace("'", " ").PadRight(35).Substring(0, 35).Trim
                 Riga += "+"
                 Riga += NTSCStr(row("tb_azprov")).Trim
                 Riga += "+"
