@@ -36,9 +36,9 @@ Partial Public Class CLDVEHHED
                 Risp &= Barcode
                 Risp &= ":EN+"
             Else
-                ' With no barcode, "+:+" keeps the same number of separators as "code:EN+", so the
+                ' With no barcode, ":+" keeps the same number of separators as "code:EN+", so the
                 ' following fields stay in position.
-                Risp &= "+:+"
+                Risp &= ":+"
             End If
 
             ' When mm_stasino is "S" and tm_tipork is neither "B" nor "M", no qualifier is added
@@ -393,7 +393,7 @@ Partial Public Class CLDVEHHED
             If rsD.Rows.Count > 0 Then
                 With rsD.Rows(0)
                     Risp &= NTSCStr(.Item("dd_codeori")).Trim
-                    Risp &= ":92"
+                    Risp &= "::92"
                     '{ean-codeori-dd}={CAST(ist.dd_codeori AS FOX(12))}+"::92"
                     Risp &= "++"
                     '{ean-nomdest-dd}={LEFT(ist.dd_nomdest,35)}
