@@ -50,11 +50,11 @@ Partial Public Class CLDVEHHED
                             ' There are two "+" here against one in the BY and fallback branches,
                             ' so the SU name lands one element later.
                             strout &= "++"
-                            strout &= NTSCStr(.Item("tb_azrags1")).PadRight(35).Substring(0, 35).Trim
+                            strout &= NTSCStr(.Item("tb_azrags1")).Replace("'", " ").PadRight(35).Substring(0, 35).Trim
                             strout &= "+"
-                            strout &= NTSCStr(.Item("tb_azindir")).PadRight(30).Substring(0, 30).Trim
+                            strout &= NTSCStr(.Item("tb_azindir")).Replace("'", " ").PadRight(30).Substring(0, 30).Trim
                             strout &= "+"
-                            strout &= NTSCStr(.Item("tb_azcitta")).PadRight(35).Substring(0, 35).Trim
+                            strout &= NTSCStr(.Item("tb_azcitta")).Replace("'", " ").PadRight(35).Substring(0, 35).Trim
                             strout &= "+"
                             strout &= NTSCStr(.Item("tb_azprov")).Trim
                             strout &= "+"
