@@ -134,10 +134,13 @@ Partial Public Class CLDVEHHED
       TmpStr &= "+" & TogliVirgola(Left(Format(NTSCDec(rw("mm_prezzo")), "000000000000.000"), 16), 12, 3)
       TmpStr &= "AABCT "
 
-      ' A zero mm_quant makes this Decimal division throw, so the catch returns an empty string
-      ' for the whole record. Otherwise it is the net unit price rounded to 2 places away from
-      ' zero, e.g. value 100 over quantity 3 gives 33.33.
-      TmpStr &= "+" & TogliVirgola(Left(Format(Math.Round(NTSCDec(rw("mm_valore")) / NTSCDec(rw("mm_quant")), 2, MidpointRounding.AwayFromZero), "000000000000.000"), 16), 12, 3)
+      ' A zero mm_quant writes a zero net unit price. Otherwise it is the net unit price rounded
+      ' to 2 places away from zero, e.g. value 100 over quantity 3 gives 33.33.
+      If NTSCDec(rw("mm_quant")) <> 0 Then
+        TmpStr &= "+" & TogliVirgola(Left(Format(Math.Round(NTSCDec(rw("mm_valore")) / NTSCDec(rw("mm_quant")), 2, MidpointRounding.AwayFromZero), "000000000000.000"), 16), 12, 3)
+      Else
+        TmpStr &= "+" & TogliVirgola(Left(Format(0, "000000000000.000"), 16), 12, 3)
+      End If
       TmpStr &= "AAACT "
 
       TmpStr &= "+" & TogliVirgola(Left(Format(NTSCDec(rw("mm_valore")), "000000000000.000"), 16), 12, 3)
@@ -321,8 +324,8 @@ Partial Public Class CLDVEHHED
       ' And binds tighter than Or, so the first clause groups as written. At most one of the four
       ' branches applies, and when none does the record holds only its fixed parts with no amount
       ' or percentage.
-      If scont1 = 0 And scont2 <> 0 And scont3 <> 0 Or (scont1 <> 0 And scont2 <> 0 And scont3 <> 0) Or (scont1 = 0 And scont2 = 0 And scont3 <> 0) Then
-        TmpStr &= "+" & TogliVirgola(Left(Format(ArrDbl(((NTSCDec(rw("mm_prezzo")) - (NTSCDec(rw("mm_prezzo")) - (NTSCDec(rw("mm_prezzo")) * scont1 / 100)) * scont2 / 100) * scont3 / 100 * NTSCDec(rw("mm_quant"))), 2), "000000000000.000"), 16), 12, 3)
+      If scont1 = 0 And scont2 <> 0 And scont3 <> 0 Or (scont1 <> 0 And scont2 <> 0 And scont3 <> 0) Or (scont1 = 0 And scont2 = 0 And scont3 <> 0) Or (scont1 <> 0 And scont2 = 0 And scont3 <> 0) Then
+        TmpStr &= "+" & TogliVirgola(Left(Format(ArrDbl(((NTSCDec(rw("mm_prezzo")) - (NTSCDec(rw("mm_prezzo")) * scont1 / 100)) * (100 - scont2) / 100 * scont3 / 100 * NTSCDec(rw("mm_quant"))), 2), "000000000000.000"), 16), 12, 3)
         TmpStr &= TogliVirgola(Left(Format(scont3, "000.0000"), 8), 3, 4)
       End If
 
@@ -363,8 +366,8 @@ Partial Public Class CLDVEHHED
         TmpStr &= TogliVirgola(Left(Format(scont2, "000.0000"), 8), 3, 4)
       End If
 
-      If scont1 = 0 And scont2 <> 0 And scont3 <> 0 Or (scont1 <> 0 And scont2 <> 0 And scont3 <> 0) Or (scont1 = 0 And scont2 = 0 And scont3 <> 0) Then
-        TmpStr &= "+" & TogliVirgola(Left(Format(ArrDbl(((NTSCDec(rw("mo_prezzo")) - (NTSCDec(rw("mo_prezzo")) - (NTSCDec(rw("mo_prezzo")) * scont1 / 100)) * scont2 / 100) * scont3 / 100 * NTSCDec(rw("mo_quant"))), 2), "000000000000.000"), 16), 12, 3)
+      If scont1 = 0 And scont2 <> 0 And scont3 <> 0 Or (scont1 <> 0 And scont2 <> 0 And scont3 <> 0) Or (scont1 = 0 And scont2 = 0 And scont3 <> 0) Or (scont1 <> 0 And scont2 = 0 And scont3 <> 0) Then
+        TmpStr &= "+" & TogliVirgola(Left(Format(ArrDbl(((NTSCDec(rw("mo_prezzo")) - (NTSCDec(rw("mo_prezzo")) * scont1 / 100)) * (100 - scont2) / 100 * scont3 / 100 * NTSCDec(rw("mo_quant"))), 2), "000000000000.000"), 16), 12, 3)
         TmpStr &= TogliVirgola(Left(Format(scont3, "000.0000"), 8), 3, 4)
       End If
 

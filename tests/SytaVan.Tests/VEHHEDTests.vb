@@ -99,6 +99,11 @@ Public Class VEHHEDTests
             Assert.Equal("TRI+VAT:IVA+S+22'", oHhed.CreaTRI(rw))
             Assert.Equal("QTY+12:12.000:PCE'", oHhed.CreaQTY1(rw, "12"))
             Assert.Equal("MEA+PD+AAB+PCE:12.000'", oHhed.CreaMEA(rw))
+            ' flat records: discounts 10%, 5%, 2% on price 5 x 12, and 10%, 2%; a line without quantity
+            Assert.Contains("+0000000000010300020000", oHhed.CreaALDfatture(rw, 10, 5, 2))
+            Assert.Contains("+0000000000010800020000", oHhed.CreaALDfatture(rw, 10, 0, 2))
+            rw("mm_quant") = 0
+            Assert.StartsWith("DET000002", oHhed.CreaDET(2, rw))
         Finally
             Thread.CurrentThread.CurrentCulture = oCult
         End Try
