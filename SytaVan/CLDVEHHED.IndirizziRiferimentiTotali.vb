@@ -46,7 +46,7 @@ Partial Public Class CLDVEHHED
                         strRiga &= NTSCStr(.Item("an_pariva")).PadRight(17)
                         strRiga &= "VA "
                         strRiga &= NTSCStr(.Item("an_descr1")).PadRight(70)
-                        strRiga &= NTSCStr(.Item("an_dindir")).PadRight(70)
+                        strRiga &= NTSCStr(.Item("an_indir")).PadRight(70)
                         strRiga &= NTSCStr(.Item("an_citta")).PadRight(35)
                         strRiga &= NTSCStr(.Item("an_prov")).PadRight(9)
                         strRiga &= NTSCStr(.Item("an_cap")).PadRight(9)
@@ -130,7 +130,7 @@ Partial Public Class CLDVEHHED
                     strAppo = NTSCStr(GetCampoTabella("TESTORD", "td_hhnumord", "td_tipork=" & CStrSQL(rwM("mm_ortipo")) & " and td_numord=" & NTSCInt(rwM("mm_ornum")) & " and td_serie=" & CStrSQL(rwM("mm_orserie")) & " and td_anno=" & NTSCInt(rwM("mm_oranno")))).Trim()
                     strRiga &= strAppo.PadRight(35)
                     strData = NTSCDate(GetCampoTabella("TESTORD", "td_hhdatord", "td_tipork=" & CStrSQL(rwM("mm_ortipo")) & " and td_numord=" & NTSCInt(rwM("mm_ornum")) & " and td_serie=" & CStrSQL(rwM("mm_orserie")) & " and td_anno=" & NTSCInt(rwM("mm_oranno")))).ToShortDateString()
-                    If strData = "0" Then
+                    If strData = NTSCDate("").ToShortDateString() Then
                         strRiga &= Space(8)
                     Else
                         ' Relies on the short date being dd/MM/yyyy: "05/03/2012" becomes "2012" &
@@ -300,7 +300,7 @@ Partial Public Class CLDVEHHED
             End If
 
             If tipo = 2 Then
-                strRiga &= "FTT"
+                strRiga = "FTT"
                 strRiga &= "AAI"
                 strRiga &= "CONTRIBUTO AMBIENTALE CO.NA.I ASSOLTO OVE DOVUTO".PadRight(350)
             End If
@@ -475,6 +475,7 @@ Partial Public Class CLDVEHHED
             ' Rolls back only when a transaction is still open, since the failure may occur before
             ' ApriTrans or after ChiudiTrans.
             If IsInTrans Then AnnullaTrans()
+            If Not cn Is Nothing Then cn.Close()
             GestErr(ex, Me, "")
             Return True
         End Try
