@@ -65,8 +65,9 @@ Partial Public Class CLDVEHHED
             If IsInTrans = True Then
                 AnnullaTrans()
             End If
+            If Not DBDinamico Is Nothing Then DBDinamico.Close()
             GestErr(ex, Me, "")
-            CercaSconti = True
+            CercaSconti = False
         End Try
 
     End Function
