@@ -90,13 +90,22 @@ Partial Public Class CLDVEHHED
             Select Case tracciato
 
                 Case "CONFERME"
-                    Conferme(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, PartitaIvaCliente)
+                    If Not Conferme(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, PartitaIvaCliente) Then
+                        ReDim RigheEdi(0)
+                        RigheEdi(0) = ""
+                    End If
 
                 Case "BOLLE"
-                    Bolle(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, TipoFile, ProgrFile, tipidoc, PartitaIvaCliente, NomeCliente)
+                    If Not Bolle(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, TipoFile, ProgrFile, tipidoc, PartitaIvaCliente, NomeCliente) Then
+                        ReDim RigheEdi(0)
+                        RigheEdi(0) = ""
+                    End If
 
                 Case "FATTURE"
-                    Fatture(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, TipoFile, ProgrFile, tipidoc, PartitaIvaCliente, NomeCliente)
+                    If Not Fatture(Rea, RiferimentoEdiCliente, Codpaga, DesPaga, dataInizio, dataFine, daNumdoc, aNumdoc, anno, serie, PartitaIVASede, VociTrasmesse, TipoFile, ProgrFile, tipidoc, PartitaIvaCliente, NomeCliente) Then
+                        ReDim RigheEdi(0)
+                        RigheEdi(0) = ""
+                    End If
 
             End Select
 
