@@ -52,7 +52,6 @@ Partial Public Class CLEVEHHED
             Return True
         Catch ex As Exception
             Call GestErr(ex, Me)
-            Call GestErr(ex, Me)
         End Try
 
     End Function
@@ -73,7 +72,6 @@ Partial Public Class CLEVEHHED
             e.Row.EndEdit()
             e.Row.EndEdit()
         Catch ex As Exception
-            Call GestErr(ex, Me)
             Call GestErr(ex, Me)
         End Try
 
