@@ -240,7 +240,7 @@ Partial Public Class CLEVEHHED
     ''' <summary>
     ''' Parses the whole file into the per-type lists. Each record is tied to the last BGM (order
     ''' number) and the last LIN (line counter) read before it, so the order of records in the file
-    ''' defines the grouping. The result stays True even when reading fails; errors are only
+    ''' defines the grouping. The result is False when reading fails; errors are also
     ''' reported through GestErr.
     ''' </summary>
     Public Overridable Function LetturaFileEDI(NomeFile As String) As Boolean
@@ -478,10 +478,13 @@ Partial Public Class CLEVEHHED
                             newRec.C04_NUMLINT = mySplitted(3)
                             mCNT.Add(newRec)
 
+                        Case Else
+                            parser.ReadLine()
                     End Select
                 End While
             End Using
         Catch ex As Exception
+            LetturaFileEDI = False
             Call GestErr(ex, Me)
         End Try
 
@@ -509,9 +512,8 @@ Partial Public Class CLEVEHHED
         oCleGsor.ApriOrdine(strDittaCorrente, True, mTipoRKImpegno, anno, Serie, 0, dsShared)
         Call oCleGsor.NuovoDocumento(strDittaCorrente, mTipoRKImpegno, anno, Serie, lNumDoc, "")
         oCleGsor.bInNuovoDocSilent = True
-        ' Its result is not checked. If it fails, rows are still added and the save is still
-        ' attempted.
-        SettaTestata(lNumDoc, dataord, Serie, anno)
+        ' If it fails, no rows are added and no save is attempted.
+        If Not SettaTestata(lNumDoc, dataord, Serie, anno) Then Return False
 
 
         ' Every LIN record in the file goes into this one document, whatever its A01_NUMDOC. The
@@ -527,6 +529,7 @@ Partial Public Class CLEVEHHED
             Return False
         End If
         OrdineInserito = "INSERITO IMPEGNO CLIENTE N. " & lNumDoc.ToString
+        Return True
 
     End Function
     ''' <summary>

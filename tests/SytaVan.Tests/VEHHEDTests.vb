@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Threading
+Imports System.Threading.Tasks
 Imports SytaVan
 Imports Xunit
 
@@ -83,6 +84,14 @@ Public Class VEHHEDTests
         Assert.Equal("2", Esporta(0))
         Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
         Assert.DoesNotContain("", righe)
+    End Sub
+
+    <Fact>
+    Public Sub OrdersFileWithAnUnknownRecordIsReadToTheEnd()
+        Dim strFile As String = Path.GetTempFileName()
+        File.WriteAllLines(strFile, {"UNH1", "XYZ2"})
+        Dim oHhed As New CLEVEHHED()
+        Assert.True(Task.Run(Function() oHhed.LetturaFileEDI(strFile)).Wait(10000))
     End Sub
 
     <Fact>
