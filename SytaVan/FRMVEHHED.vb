@@ -523,7 +523,7 @@ Public Class FRMVEHHED
    End Sub
 
    Private Sub cmdFile_Click(sender As Object, e As EventArgs) Handles cmdFile.Click
-      Dim OFD As New OpenFileDialog()
+      Using OFD As New OpenFileDialog()
 
       With OFD
          .CheckFileExists = True
@@ -539,13 +539,20 @@ Public Class FRMVEHHED
             edNomeFile.Text = .FileName
          End If
       End With
+      End Using
    End Sub
 
    Private Sub cbCliente_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbCliente.SelectedIndexChanged
       NomeCliente = cbCliente.SelectedItem.ToString
       edPariva.Text = cbCliente.SelectedValue
-      ' A change of chain reloads the FATTURE registry values and refreshes the shown path.
-      oCleHhed.LeggiRegistro("FATTURE", NomeCliente, Percorso, NomeFile, NomeFileSec, Rea,
+      ' A change of chain reloads the registry values of the selected document kind and refreshes
+      ' the shown path.
+      Dim tiposaa As String = "FATTURE"
+      If opImportaOrdini.Checked Then tiposaa = "ORDINI"
+      If opEsportaConferme.Checked Then tiposaa = "CONFERME"
+      If opEsportaFatture.Checked Then tiposaa = "FATTURE"
+      If opEsportaBolle.Checked Then tiposaa = "BOLLE"
+      oCleHhed.LeggiRegistro(tiposaa, NomeCliente, Percorso, NomeFile, NomeFileSec, Rea,
                                 ParIvaCliente, Codpaga, DesPaga, EanDitta, TipoFile, ProgrFile, TipiDoc)
       edPercorso.Text = Percorso
    End Sub
