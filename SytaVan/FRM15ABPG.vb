@@ -282,7 +282,7 @@ Partial Public Class FRM15ABPG
                     End If
                 ElseIf Mid(oCallParams.strParam, 6) <> "" Then
                     For j As Integer = 0 To dcTabe.List.Count - 1
-                        If CType(dcTabe(j), DataRowView)("tb_codhhas").ToString() = Mid(oCallParams.strParam, 6) Then
+                        If CType(dcTabe(j), DataRowView)("gp_codart").ToString() = Mid(oCallParams.strParam, 6) Then
                             dcTabe.Position = j
                             Exit For
                         End If

@@ -57,6 +57,17 @@ Public Class ABPGTests
     End Sub
 
     <Fact>
+    Public Sub OpenedOnTheArticleOfTheCaller()
+        Dim oCld As CLD__BASE = Dati()
+        oCld.Execute("INSERT INTO hhprzgrado (codditt, gp_anno, gp_codart, gp_descr, gp_acconto, gp_qualita, gp_da, gp_a, gp_prezzo) VALUES ('PROVA', 2026, 'UVADOLC', 'Uva Dolcetto', '1', 'O', 22.01, 24, 0.5)")
+        Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"})
+        Using frm As FRM15ABPG = CType(HostStart.ApriForm(oMenu, "FRM15ABPG", "APRI;UVADOLC"), FRM15ABPG)
+            frm.Show()
+            Assert.Equal("UVADOLC", CType(frm.dcTabe.Current, DataRowView)!gp_codart)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LeavingAChangedRowWithNoRestoresThatRow()
         Dati()
         Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"})
