@@ -525,9 +525,8 @@ Public Class FRM15DUAR
                     grTabe.DataSource = Me.dcTabe
                 End If
             End If
-            ' This sets True after the call above, so a caller sees True unless an exception
-            ' reaches the Catch.
-            Elabora = True
+            ' The caller sees the result of the run above, or False if an exception reaches the
+            ' Catch.
         Catch excErr As System.Exception
             Call GestErr(excErr, Me)
             Elabora = False
