@@ -302,7 +302,10 @@ Partial Class FRM15FASO
             Me.InitControls()
 
             ' legge i dati con chiave vuota
-            If Not oCleTabe.Apri(Me.DittaCorrente, Me.dsTabe) Then Me.Close()
+            If Not oCleTabe.Apri(Me.DittaCorrente, Me.dsTabe) Then
+                Me.Close()
+                Exit Sub
+            End If
 
             ' inizializza datasource
             dcTabe.DataSource = dsTabe.Tables("HHTESTATAFATTURE")
