@@ -21,9 +21,10 @@ Public Class fAzienda
 	End Sub
 
 	Private Sub bniAttiva_Click(sender As Object, e As EventArgs)
-		' The code comes from the row at the binding position; the event hands it on, then the
+		' The code comes from the current row of the binding source; the event hands it on, then the
 		' form closes.
-		Dim vAzienda As String = mDT.Rows(MyBase.BS.Position)!AzCodaz
+		If MyBase.BS.Current Is Nothing Then Exit Sub
+		Dim vAzienda As String = CType(MyBase.BS.Current, DataRowView)!AzCodaz
 		RaiseEvent AttivaAzienda(Me, New AttivaAziendaEventArgs(vAzienda))
 		Me.Close()
 	End Sub
