@@ -60,6 +60,7 @@ Public Class fAziendeRecord
                 If Nome = "Inizio" Then
                     prbDbAzienda.Minimum = 0
                     prbDbAzienda.Maximum = Numero
+                    prbDbAzienda.Value = 0
                 ElseIf Nome = "Fine" Then
                     lbDbAziendaStato.Text = "Stored procedure create"
                 Else
@@ -70,6 +71,7 @@ Public Class fAziendeRecord
                 If Nome = "Inizio" Then
                     prbDbAzienda.Minimum = 0
                     prbDbAzienda.Maximum = Numero
+                    prbDbAzienda.Value = 0
                     lbDbAziendaStato.Text = "Inserimento dati in corso..."
                 ElseIf Nome = "Fine" Then
                     lbDbAziendaStato.Text = "Dati inseriti."
