@@ -154,7 +154,7 @@ Public Class CLE15HHVI
             ' nRow is an index into the rows matching strFilter, not into the whole table. Any
             ' failure, such as a bad index or a bad filter, returns False without a message.
             dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
-            bHasChanges = False
+            bHasChanges = Not dsShared.Tables(strNomeTabella).GetChanges() Is Nothing
             res = True
         Catch ex As Exception
         End Try

@@ -36,6 +36,18 @@ Public Class HHVITests
     End Sub
 
     <Fact>
+    Public Sub RipristinaOneOfTwoChangedRows()
+        Dim o As CLE15HHVI = Vitigni()
+        Dim ds As DataSet = Nothing
+        Assert.True(o.Apri("PROVA", ds))
+        o.Nuovo()
+        ds.Tables("TABHHVI").Rows(1)("tb_deshhvi") = "Trebbiano"
+        ds.Tables("TABHHVI").Rows(0)("tb_deshhvi") = "Sangiovese grosso"
+        Assert.True(o.Ripristina(0, ""))
+        Assert.True(o.RecordIsChanged())
+    End Sub
+
+    <Fact>
     Public Sub CodiciControllati()
         Dim o As CLE15HHVI = Vitigni()
         Dim ds As DataSet = Nothing
