@@ -360,6 +360,7 @@ Public Class CLD15ELFA
             ' written, on the same connection and transaction.
             If Acconto = "S" Then
                 blnElabora = AggiornaCampiSaldo(strDitta, Anno, DaSocio, ASocio, bAccontiAnnoPrecedente, dbConn)
+                If Not blnElabora Then Return False
             End If
 
             'Avvaloro il numero delle fatture create
@@ -382,7 +383,7 @@ Public Class CLD15ELFA
             If IsInTrans Then
                 AnnullaTrans()
             End If
-            If dbConn.State = ConnectionState.Open Then
+            If dbConn IsNot Nothing AndAlso dbConn.State = ConnectionState.Open Then
                 dbConn.Close()
             End If
             CLN__STD.GestErr(e, Me, sStr:=strSql)
@@ -427,7 +428,7 @@ Public Class CLD15ELFA
                 strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                 strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                Execute(strSQLAppo, oConn:=dbConn)
+                nResult = Execute(strSQLAppo, oConn:=dbConn)
                 If nResult = -1 Then
                     If IsInTrans Then AnnullaTrans()
                     dbConn.Close()
@@ -464,7 +465,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -489,7 +490,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -514,7 +515,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -539,7 +540,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -575,7 +576,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -596,7 +597,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -616,7 +617,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
@@ -637,7 +638,7 @@ Public Class CLD15ELFA
                     strSQLAppo = strSQLAppo & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
                     strSQLAppo = strSQLAppo & " AND ID = " & CLN__STD.NTSCInt(dtRow.Item("ID")).ToString & ";"
 
-                    Execute(strSQLAppo, oConn:=dbConn)
+                    nResult = Execute(strSQLAppo, oConn:=dbConn)
                     If nResult = -1 Then
                         If IsInTrans Then AnnullaTrans()
                         dbConn.Close()
