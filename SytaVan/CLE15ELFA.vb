@@ -99,9 +99,10 @@ Public Class CLE15ELFA
 					' what it had before.
 					e.ProposedValue = e.Row(e.Column.ColumnName)
 					bRet = False
+					Return bRet
 				End If
 			End If
-			' The description is written on every change. An empty code clears it.
+			' The description is written on every accepted change. An empty code clears it.
 			e.Row("gp_descr") = strDescr
 		Catch ex As Exception
 			GestErr(ex, Me, "")

@@ -77,6 +77,18 @@ Public Class ELFATests
     End Sub
 
     <Fact>
+    Public Sub WrongArticleKeepsTheDescription()
+        Dim o As CLE15ELFA = Entita(Of CLE15ELFA)("BE15ELFA", "HHPRZGRADO", strDati)
+        o.ocldBase.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'UVA1', 'Barbera')")
+        Dim ds As DataSet = Nothing
+        Assert.True(o.Apri("PROVA", ds))
+        Dim r As DataRow = ds.Tables("HHPRZGRADO").Rows.Add()
+        r!gp_codart = "UVA1"
+        r!gp_codart = "UVA9"
+        Assert.Equal("UVA1|Barbera", r!gp_codart & "|" & r!gp_descr)
+    End Sub
+
+    <Fact>
     Public Sub FormGeneraEStampa()
         Dim oCld As CLD__BASE = NuovoDb()
         For Each str As String In strDati
