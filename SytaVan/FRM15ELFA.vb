@@ -170,6 +170,7 @@ Partial Public Class FRM15ELFA
             'apro la tabella
             If Not oCleTabe.Apri(DittaCorrente, dsTabe) Then
                 Me.Close()
+                Exit Sub
             End If
 
             dcTabe.DataSource = dsTabe.Tables("HHPRZGRADO")
