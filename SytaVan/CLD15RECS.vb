@@ -152,7 +152,7 @@ Public Class CLD15RECS
                     End If
                     If EseguiElaborazione Then
                         If StampaTuttiSaldi Then
-                            CreazioneTabellaSaldi(lIITTrecs, sDitta, 0, nMagazzino, nRegistro, sOrdinamento, DaCodNum, ACodNum, DaCodAlf, ACodAlf, StampaVitigniObsoleti, dbconn)
+                            EseguiElaborazione = CreazioneTabellaSaldi(lIITTrecs, sDitta, 0, nMagazzino, nRegistro, sOrdinamento, DaCodNum, ACodNum, DaCodAlf, ACodAlf, StampaVitigniObsoleti, dbconn)
                         End If
                     End If
                 Else
@@ -161,11 +161,11 @@ Public Class CLD15RECS
                         ' RipristinaProgressivi can bring back the values from before this
                         ' definitive print. It is keyed by the register's previous print date and
                         ' line. These are 1900-01-01 and 0 when the register row was not found.
-                        SalvaProgressivi(sDitta, DataInizio, nMagazzino, nRegistro, datadefin, ultrigain, dbconn)
+                        EseguiElaborazione = SalvaProgressivi(sDitta, DataInizio, nMagazzino, nRegistro, datadefin, ultrigain, dbconn)
 
-                        If StampaRiepilogoFinale Then
+                        If EseguiElaborazione AndAlso StampaRiepilogoFinale Then
                             EseguiElaborazione = CreazioneTabellaRiepilogo(lIITTrecs, sDitta, 1, dbconn)
-                        Else
+                        ElseIf EseguiElaborazione Then
                             ' With no final summary, the movements are only added to the period
                             ' counters. With one, the period and the movements are added into the
                             ' progressive counters and the period is reset.
@@ -206,6 +206,13 @@ Public Class CLD15RECS
         Catch ex As Exception
             GestErr(ex, Me, sSQL)
             EseguiElaborazione = False
+        Finally
+            If Me.IsInTrans Then
+                AnnullaTrans()
+            End If
+            If dbconn IsNot Nothing Then
+                dbconn.Close()
+            End If
         End Try
 
     End Function
@@ -249,7 +256,7 @@ Public Class CLD15RECS
                     ' progressive ones in this same statement, so no quantity is counted twice.
                     sSQL = sSQL & " TABHHVI.tb_carper = 0, TABHHVI.tb_scarper = 0"
                     sSQL = sSQL & " FROM TABHHVI"
-                    sSQL = sSQL & " INNER JOIN TTHHSTMR ON TABHHVI.tb_codhhvi = TTHHSTMR.tt_codviti and TABHHVI.tb_codmaga = TTHHSTMR.tt_codmaga"
+                    sSQL = sSQL & " INNER JOIN TTHHSTMR ON TABHHVI.tb_codhhvi = TTHHSTMR.tt_codviti and TABHHVI.tb_codmaga = TTHHSTMR.tt_codmaga and TABHHVI.codditt = TTHHSTMR.codditt"
                     sSQL = sSQL & " WHERE instid = " & lIITTrecs.ToString & " AND TTHHSTMR.codditt = " & CStrSQL(sDitta)
 
                     lRecs = Me.Execute(sSQL,, dbconn)
@@ -504,6 +511,13 @@ Public Class CLD15RECS
         Catch ex As Exception
             GestErr(ex, Me, sSQL)
             RipristinaProgressivi = False
+        Finally
+            If Me.IsInTrans Then
+                AnnullaTrans()
+            End If
+            If dbConn IsNot Nothing Then
+                dbConn.Close()
+            End If
         End Try
     End Function
 

@@ -70,8 +70,8 @@ Public Class RECSTests
                   ' the movements of the period come from the stored procedure spStampaMaf (SQL Server only)
                   Assert.StartsWith("ERR: ", oApp.Messaggi.Last())
                   Assert.Contains("(stored procedure): spStampaMaf 'PROVA'", oApp.Messaggi.Last())
-                  ' CLD15RECS leaves its transaction open when a step fails: ended here for the next tests
-                  frm.oCleRecs.ocldBase.AnnullaTrans()
+                  ' the failed step leaves no transaction open
+                  Assert.False(frm.oCleRecs.ocldBase.IsInTrans)
               End Sub)
     End Sub
 End Class
