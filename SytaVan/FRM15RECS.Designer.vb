@@ -184,7 +184,7 @@ Partial Class FRM15RECS
         'tlbImpostaStampante
         '
         Me.tlbImpostaStampante.Caption = "Imposta Stampante"
-        Me.tlbImpostaStampante.Id = 16
+        Me.tlbImpostaStampante.Id = 17
         Me.tlbImpostaStampante.Name = "tlbImpostaStampante"
         Me.tlbImpostaStampante.Visible = True
         '
