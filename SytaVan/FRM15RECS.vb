@@ -246,8 +246,9 @@ Partial Public Class FRM15RECS : Inherits FRM__CHIL
     End Sub
     Private Sub optTipoStampaD_CheckedChanged(sender As Object, e As EventArgs) Handles optTipoStampaD.CheckedChanged
         ' The start date is tied to the last definitive print only when both a warehouse and a
-        ' register are chosen. Otherwise the current start date stays as it is. This handler does
-        ' not test Checked, so it also runs when the option is cleared.
+        ' register are chosen. Otherwise the current start date stays as it is. Only the newly
+        ' checked state acts here.
+        If Not optTipoStampaD.Checked Then Exit Sub
         If edCodrmaf.Text <> "0" AndAlso edCodmaga.Text <> "0" Then
             edDatregini.Text = edDtultreg.Text
             edDatregini.Enabled = False
@@ -269,6 +270,7 @@ Partial Public Class FRM15RECS : Inherits FRM__CHIL
     Private Sub optTipoStampaG_CheckedChanged(sender As Object, e As EventArgs) Handles optTipoStampaG.CheckedChanged
         ' Stock runs start on 1 August of the previous year. If the current year is Y, the start
         ' date is 01/08/(Y-1).
+        If Not optTipoStampaG.Checked Then Exit Sub
         edDatregini.Text = NTSCDate("01/08/" & (Today.Year - 1).ToString).ToShortDateString
         edDatregini.Enabled = True
         ckStampaRiepilogoFinale.Enabled = True
@@ -435,7 +437,7 @@ Partial Public Class FRM15RECS : Inherits FRM__CHIL
             If Not oCleRecs.EseguiElaborazione(DaDatregC, ADatregC, CodMaga, CodRmaf, Ordinamento, DaCodNum, ACodNum, _
                                                DaCodAlf, ACodAlf, TipoStampa, NoteRegistro, inMovimentoPeriodo, _
                                                inRiepilogoFinale, inTuttiSaldi, inVitigniObsoleti, ConsideraSaldiGiacenza) _
-           Then Exit Sub
+           Then oCleRecs.LogStop() : Exit Sub
             Dim NumRec As Int32 = 0
             Dim selFormula As String = ""
             Dim selFormulaR As String = ""
@@ -451,7 +453,7 @@ Partial Public Class FRM15RECS : Inherits FRM__CHIL
             NomeReportR = "Reports2"
             If inMovimentoPeriodo = True Then
                 RstRptCfg = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15RECS", NomeReportR, " ", 0, nDestin, NomeReportP, False, "Stampa/Visualizzazione Registro Carico/Scarico", False)
-                If RstRptCfg Is Nothing Then Exit Sub
+                If RstRptCfg Is Nothing Then oCleRecs.LogStop() : Exit Sub
                 selFormula = "{TTHHSTMP.codditt} = " + CStrSQL(oApp.Ditta) + " AND " + "{TTHHSTMP.instid}=" & oCleRecs.lIITTrecs
                 ' Column 0 of each entry is the report handle passed to every PE call. Column 2 is
                 ' the formula merged with selFormula. The loop starts at index 1.
@@ -486,9 +488,9 @@ Partial Public Class FRM15RECS : Inherits FRM__CHIL
                 End If
                 NomeReportR = "Reports2"
                 ' The summary reports are opened only inside this check.
-                If inMovimentoPeriodo = True Then
+                If inRiepilogoFinale = True Or inTuttiSaldi = True Then
                     RstRptCfg = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15RECS", NomeReportR, " ", 0, nDestin, NomeReportP, False, "Stampa/Visualizzazione Registro Carico/Scarico", False)
-                    If RstRptCfg Is Nothing Then Exit Sub
+                    If RstRptCfg Is Nothing Then oCleRecs.LogStop() : Exit Sub
                     selFormulaR = "{TTHHSTMR.codditt} = " + CStrSQL(oApp.Ditta) + " AND " + "{TTHHSTMR.instid}=" & oCleRecs.lIITTrecs
                     For i = 1 To UBound(RstRptCfg, 2)
                         NumRec = oMenu.PESetSelectionFormula(NTSCInt(CType(RstRptCfg, Array).GetValue(0, i)), CrpeResolveFormula(Me, CType(RstRptCfg, Array).GetValue(2, i), selFormulaR))
