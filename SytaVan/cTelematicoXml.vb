@@ -297,7 +297,9 @@ Public Class cTelematicoXml
             If Prodotto.OrdineArticolo > -1 Then xw.WriteAttributeString("ordine", Prodotto.OrdineArticolo.ToString)
             xw.WriteElementString("articolo", Prodotto.Articolo)
             ' With a comma culture, 12,00 becomes 12.00 and then 12.
-            xw.WriteElementString("quantita", Prodotto.Quantita.ToString.Replace(",", ".").Replace(".00", ""))
+            Dim sQuantita As String = Prodotto.Quantita.ToString.Replace(",", ".")
+            If sQuantita.EndsWith(".00", StringComparison.Ordinal) Then sQuantita = sQuantita.Substring(0, sQuantita.Length - 3)
+            xw.WriteElementString("quantita", sQuantita)
             For Each partita In Prodotto.Partita
                 xw.WriteElementString("partita", partita)
             Next

@@ -68,6 +68,7 @@ Public Class TELETests
 
     <Fact>
     Public Sub RegistroSuFileScriveLXmlEPoiSiFermaAlBloccoNote()
+        oCld.Execute("UPDATE movmag SET mm_quant = 1.005 WHERE mm_codart = 'VINO2'")
         Dim oTele As Object = Tele()
         Dim l As New List(Of String), strLog As String = "", strTel As String = ""
         ' schema.xsd (the authority's) is not in oApp.Dir: the log says so and is opened with
@@ -78,6 +79,7 @@ Public Class TELETests
         Assert.Contains("<operationType>CARI</operationType>", strXml)
         Assert.Contains("<RagioneSociale>Az. Agricola Verdi</RagioneSociale>", strXml)
         Assert.Contains("<codRecipiente>3</codRecipiente>", strXml)
+        Assert.Contains("<quantita>1.005</quantita>", strXml)
         Dim strEsiti As String = File.ReadAllText(Directory.GetFiles(strDir, "EsitiTelematico__*.TXT", SearchOption.AllDirectories).Single())
         Assert.Contains("Schema.xsd non presente", strEsiti)
     End Sub
