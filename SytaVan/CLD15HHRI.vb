@@ -720,21 +720,6 @@ Public Class CLD15HHRI
                         End If
                     End If
 
-                    'aggiornamento del record nei movimenti se stampa definitiva
-                    If TipoStampa = "DEF" Then
-                        ' Each source row is flagged as soon as it is read, before any print row
-                        ' is inserted. Nothing in this method resets the flags if a later step
-                        ' throws.
-                        strSQL = "UPDATE movmag SET mm_hhstarimb='S'" & _
-                                 " WHERE codditt = " & CStrSQL(strDitta) & _
-                                 " AND mm_tipork='U'" & _
-                                 " AND mm_anno=" & CStrSQL(r("tm_anno")) & _
-                                 " AND mm_serie=" & CStrSQL(r("tm_serie")) & _
-                                 " AND mm_numdoc=" & NTSCInt(r("tm_numdoc")) & _
-                                 " AND mm_codart=" & CStrSQL(r("mm_codart")) & _
-                                 " AND mm_riga= " & NTSCInt(r("mm_riga"))
-                        Execute(strSQL)
-                    End If
                 Next
             End If
 
@@ -798,6 +783,23 @@ Public Class CLD15HHRI
                     Execute(strSQL)
                 End With
             Next
+
+            'aggiornamento del record nei movimenti se stampa definitiva
+            If TipoStampa = "DEF" Then
+                ' Source rows are flagged only after every print row has been inserted.
+                ' Nothing in this method resets the flags if a later step throws.
+                For Each r As DataRow In dt.Rows
+                    strSQL = "UPDATE movmag SET mm_hhstarimb='S'" & _
+                             " WHERE codditt = " & CStrSQL(strDitta) & _
+                             " AND mm_tipork='U'" & _
+                             " AND mm_anno=" & CStrSQL(r("tm_anno")) & _
+                             " AND mm_serie=" & CStrSQL(r("tm_serie")) & _
+                             " AND mm_numdoc=" & NTSCInt(r("tm_numdoc")) & _
+                             " AND mm_codart=" & CStrSQL(r("mm_codart")) & _
+                             " AND mm_riga= " & NTSCInt(r("mm_riga"))
+                    Execute(strSQL)
+                Next
+            End If
 
             ' After the loop i is UBound + 1, so i > 1 exactly when at least one print row was
             ' written. With three rows i ends at 4; with none it stays 1.
