@@ -127,8 +127,8 @@ Public Class CLE15DIBE
 			' the pending-changes state.
 			If bResult Then
 				bHasChanges = False
+				bResult = True
 			End If
-			bResult = True
 		Catch ex As Exception
 			If GestErrorCallThrow() Then
 				Throw New NTSException(GestError(ex, Me))
