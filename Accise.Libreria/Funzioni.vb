@@ -288,8 +288,9 @@ Public Class Funzioni
     Public Shared Function InviaFlusso(ByVal UtenteTelematico As String, ByVal PasswordTelematico As String, _
                          ByVal AmbienteReale As Boolean, NF As cNomeFlusso, ByRef MessaggioRitorno As String) As Boolean
         Dim Risultato As Boolean = False
+        Dim SD As cServiziDogane = Nothing
         Try
-            Dim SD As New cServiziDogane(UtenteTelematico, PasswordTelematico, AmbienteReale)
+            SD = New cServiziDogane(UtenteTelematico, PasswordTelematico, AmbienteReale)
 
 
             ' When the signed file is missing, the result is False and MessaggioRitorno is left
@@ -345,6 +346,8 @@ Public Class Funzioni
         Catch ex As Exception
             Risultato = False
             MessaggioRitorno = MessaggioRitorno & "Errore InviaFlusso: " & ex.Message
+        Finally
+            If SD IsNot Nothing Then SD.Dispose()
         End Try
 
         Return Risultato
