@@ -957,7 +957,7 @@ namespace AcciseAuto
             bool ritorno = false;
             try
                 {
-                cServiziDogane s = new cServiziDogane(UtenteTelematico, PasswordTelematico, AmbienteReale);
+                using cServiziDogane s = new cServiziDogane(UtenteTelematico, PasswordTelematico, AmbienteReale);
 
                 // If the signed file is missing, nothing is sent and the method returns false
                 // without adding a message.
