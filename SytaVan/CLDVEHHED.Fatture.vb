@@ -354,6 +354,7 @@ Partial Public Class CLDVEHHED
                         j = j + 1
                         ReDim Preserve RigheEdi(j)
                         RigheEdi(j) = CreaPAT(rowTesta, CodPaga, DesPaga)
+                        CodIva = 0
 
                         ssql = "select * from MOVMAG where mm_flkit<>'T' and (mm_codart<>'D' and mm_codart<>'M') and  " +
                                "mm_tipork=" + CStrSQL(rowTesta("tm_tipork")) + " and " +
