@@ -477,7 +477,7 @@ Partial Public Class CLDVEHHED
             If IsInTrans Then AnnullaTrans()
             If Not cn Is Nothing Then cn.Close()
             GestErr(ex, Me, "")
-            Return True
+            Return False
         End Try
     End Function
 
