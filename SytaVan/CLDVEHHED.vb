@@ -62,6 +62,7 @@ Partial Public Class CLDVEHHED
                 ' Roll back only if the error came after ApriTrans.
                 AnnullaTrans()
             End If
+            If Not Conn Is Nothing Then Conn.Close()
 
             '---- Gestione errori 
             GestErr(err, Me, "cldvehhed.GetCampoTabella")
