@@ -136,11 +136,10 @@ Partial Public Class CLEVEHHED
                                 NomeCliente As String, TipiDoc As String, PartitaIvaCliente As String)
 
         Try
-            ' Orders are imported with today's date as the order date, and the results of both
-            ' calls are not checked. Any other tracciato value is exported through the data layer.
+            ' Orders are imported with today's date as the order date, only from a file read
+            ' whole. Any other tracciato value is exported through the data layer.
             If tracciato = "ORDINI" Then
-                Call LetturaFileEDI(NomeFile)
-                Call GeneraOrdine(Today, serie, anno, OrdineInserito)
+                If LetturaFileEDI(NomeFile) Then Call GeneraOrdine(Today, serie, anno, OrdineInserito)
 
             Else
                 oCldHhed.Elabora(tipoStampa, tracciato, Percorso, NomeFile,
