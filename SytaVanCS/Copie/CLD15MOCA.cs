@@ -103,8 +103,8 @@ namespace SytaVan {
 
 		/// <summary>
 		/// Only rows ticked 'S' for the given article are processed. Each one runs two separate
-		/// updates: the delivery, keyed by document, account and article, and then the stock header
-		/// linked to it, found through cu_numreg.
+		/// updates, both found through cu_numreg: the delivery, and then the stock header linked to
+		/// it.
 		/// </summary>
 		public virtual void AggiornaConferimenti(string strDittaCorrente, int AnnoConf, Int16 Centro, DataSet ds, string Codart, int nLotto, int nPartita) {
 			string sSQL = "";
@@ -115,7 +115,7 @@ namespace SytaVan {
 				for (int i = 0, loopTo = vetDR.Length - 1; i <= loopTo; i++) {
 					sSQL = "UPDATE MOVHHCONF";
 					sSQL = sSQL + " SET cu_vinificato = 'S', cu_lottovinificazione = " + nLotto.ToString();
-					sSQL = sSQL + string.Format(" WHERE codditt = {0} AND cu_centro = {1} AND cu_anno = {2} AND cu_numdoc = {3} AND cu_conto = {4} AND cu_codart = {5}", CLN__STD.CStrSQL(strDittaCorrente), Centro.ToString(), AnnoConf.ToString(), vetDR[i]["tt_numdoc"].ToString(), vetDR[i]["tt_conto"].ToString(), CLN__STD.CStrSQL(vetDR[i]["tt_codart"]));
+					sSQL = sSQL + string.Format(" WHERE codditt = {0} AND cu_centro = {1} AND cu_anno = {2} AND cu_numreg = {3}", CLN__STD.CStrSQL(strDittaCorrente), Centro.ToString(), AnnoConf.ToString(), vetDR[i]["cu_numreg"].ToString());
 					Execute(sSQL, CLE__APP.DBTIPO.DBAZIENDA, null);
 
 					sSQL = "UPDATE testmag";
