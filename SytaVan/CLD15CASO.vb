@@ -4,7 +4,7 @@ Public Class CLD15CASO
 	''' <summary>
 	''' Fills TTHHKGGR for this Instid. TipoStampa "1" sums deliveries by variety, grade and quality
 	''' across members ContoDa to ContoA, with cu_conto fixed at 0. "2" sums the same way per member
-	''' across all members. "3" sums per member and variety only, then adds the vineyard area.
+	''' across the same members. "3" sums per member and variety only, then adds the vineyard area.
 	''' </summary>
 	Public Overridable Sub EseguiElaborazione(ByVal Instid As Integer, ByVal strDitta As String, ByVal TipoStampa As String, ByVal Anno As Integer, ByVal ContoDa As Integer, ByVal ContoA As Integer, ByVal Qualita As String)
 		'Attenzione: TABHHSOCI, TABHHCAPASOC e TABHHCAPASOC_ST devono avere anni e sottoconti coerenti (ovvero gestire i cambi di sottoconto)
@@ -22,21 +22,21 @@ Public Class CLD15CASO
 			If TipoStampa = "1" Then
 				sSQL = "SELECT " & Instid & ", 0 AS cu_conto, cu_codart, cu_gradouva, cu_qualitauva, ' ' AS an_descr1, ' ' AS an_descr2, ar_descr, SUM(cu_netto) " & " AS Netto "
 				sSQL = sSQL & "FROM movhhconf, artico "
-				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart" & " AND cu_anno = " & Anno & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
+				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart" & " AND cu_anno = " & Anno & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
 				If Qualita <> "T" Then sSQL = sSQL & " AND cu_qualitauva = " & CLN__STD.CStrSQL(Qualita)
 				sSQL = sSQL & " GROUP BY cu_codart, cu_gradouva, cu_qualitauva, ar_descr;"
 			End If
 			If TipoStampa = "2" Then
 				sSQL = "SELECT " & Instid & ", cu_conto, cu_codart, cu_gradouva, cu_qualitauva, an_descr1, an_descr2, ar_descr, SUM(cu_netto) AS Netto "
 				sSQL = sSQL & "FROM movhhconf, artico, anagra "
-				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto" & " AND cu_anno = " & Anno
+				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND anagra.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto" & " AND cu_anno = " & Anno & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
 				If Qualita <> "T" Then sSQL = sSQL & " AND cu_qualitauva = " & CLN__STD.CStrSQL(Qualita)
 				sSQL = sSQL & " GROUP BY cu_conto, cu_codart, cu_gradouva, cu_qualitauva, an_descr1, an_descr2, ar_descr;"
 			End If
 			If TipoStampa = "3" Then
 				sSQL = "SELECT " & Instid & ", cu_conto, cu_codart, an_descr1, an_descr2, ar_descr, SUM(cu_netto) AS Netto "
 				sSQL = sSQL & "FROM movhhconf, artico, anagra "
-				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto" & " AND cu_anno = " & Anno
+				sSQL = sSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND anagra.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto" & " AND cu_anno = " & Anno & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
 				sSQL = sSQL & " GROUP BY cu_conto, cu_codart, an_descr1, an_descr2, ar_descr;"
 			End If
 
@@ -97,10 +97,10 @@ Public Class CLD15CASO
 				' codditt and instid, to see which member/variety pairs already exist.
 				dtbAggregazioni = OpenRecordset(sSQL)
 
-				' This area query has no codditt or vs_produttivo filter, so it sums every plot of
-				' the pair, unlike the first pass.
+				' Like the first pass, this area query sums only the company's productive plots.
 				sSQL = "SELECT DISTINCT TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr, Sum(TABHHVISO.vs_supvitata) AS Area "
 				sSQL = sSQL & "FROM (TABHHVISO INNER JOIN anagra ON TABHHVISO.vs_conto = anagra.an_conto) INNER JOIN artico ON TABHHVISO.vs_codiceuva = artico.ar_codart "
+				sSQL = sSQL & "WHERE TABHHVISO.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND anagra.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND TABHHVISO.vs_produttivo = 'S' "
 				sSQL = sSQL & "GROUP BY TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr;"
 
 				Dim dtbTerreni = OpenRecordset(sSQL)
@@ -262,7 +262,7 @@ Public Class CLD15CASO
 				' ISNULL makes a member with no capital yet start from 0, so the first quota is
 				' stored instead of the sum becoming NULL.
 				strSQL = strSQL & ", an_capsoc = ISNULL(an_capsoc, 0) + " & CLN__STD.CDblSQL(CLN__STD.NTSCDec(rwCapSociale.Item("cs_quota")))
-				strSQL = strSQL & "WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
+				strSQL = strSQL & " WHERE codditt = " & CLN__STD.CStrSQL(strDitta)
 				strSQL = strSQL & " AND an_conto = " & CLN__STD.NTSCDec(rwCapSociale.Item("cs_conto")).ToString
 
 				intRet = Execute(strSQL, , Cn)

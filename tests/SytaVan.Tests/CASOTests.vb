@@ -52,6 +52,18 @@ Public Class CASOTests
     End Sub
 
     <Fact>
+    Public Sub RiepilogoOnlyOfTheCompanyAndTheMembersAsked()
+        Dim oCld As CLD__BASE = NuovoDb()
+        Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'UVA1', 'Barbera'); INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'UVA2', 'Nebbiolo')")
+        oCld.Execute("INSERT INTO movhhconf (codditt, cu_anno, cu_conto, cu_codart, cu_netto) VALUES ('ALTRA', 2026, 101, 'UVA1', 5000); INSERT INTO movhhconf (codditt, cu_anno, cu_conto, cu_codart, cu_netto) VALUES ('PROVA', 2026, 102, 'UVA1', 300)")
+        oCle.lIITT = 7
+        oCle.CreazioneTabellaRiepilogo("3", 2026, 101, 101, "T")
+        Dim dtt As DataTable = oCld.OpenRecordset("SELECT tt_conto, tt_codart, tt_netto FROM tthhkggr WHERE instid = 7 ORDER BY tt_riga")
+        Assert.Equal("101 UVA1 1000|101 UVA2 850", String.Join("|", dtt.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1} {2:0}", r(0), r(1), r(2)))))
+    End Sub
+
+    <Fact>
     Public Sub ValidatorsOfTheCasoForm()
         Dim oCld As CLD__BASE = NuovoDb()
         Dim oCle As CLE15CASO = Caso(oCld, New CLE__APP With {.Ditta = "PROVA"})
