@@ -511,7 +511,7 @@ Public Class CLD15ELFA
       bRet = True
     Catch EX As Exception
       If IsInTrans Then AnnullaTrans()
-      If cnn.State = ConnectionState.Open Then cnn.Close()
+      If cnn IsNot Nothing AndAlso cnn.State = ConnectionState.Open Then cnn.Close()
       Throw New NTSException(GestError(EX, Me, strSQL, oApp.InfoError))
     Finally
       dtrResult.Clear()
