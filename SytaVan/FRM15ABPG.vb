@@ -250,6 +250,7 @@ Partial Public Class FRM15ABPG
 
             If oCleTabe.Apri(DittaCorrente, dsTabe) = False Then
                 Close()
+                Exit Sub
             End If
 
             dcTabe.DataSource = dsTabe.Tables("HHPRZGRADO")
