@@ -151,7 +151,10 @@ Partial Public Class FRM15ARTI
             oCleArti.strCodart = strICSCodart
             ' Apri fills dsArti for the current company and the article code set just above. A
             ' False result closes the form.
-            If Not oCleArti.Apri(DittaCorrente, dsArti) Then Me.Close()
+            If Not oCleArti.Apri(DittaCorrente, dsArti) Then
+                Me.Close()
+                Exit Sub
+            End If
             '
             dcArti.DataSource = dsArti.Tables("ARTICO")
             ' AcceptChanges marks the freshly loaded rows as Unchanged. From here on, only the
