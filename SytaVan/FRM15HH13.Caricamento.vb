@@ -114,13 +114,13 @@ Partial Public Class FRM15HH13
             cbDestinatarioLinguaDescrizioni.DataSource = dt
             cbDestinatarioLinguaDescrizioni.ValueMember = "cod"
             cbDestinatarioLinguaDescrizioni.DisplayMember = "val"
-            cbLuogoDestinazioneLinguaDescrizioni.DataSource = dt
+            cbLuogoDestinazioneLinguaDescrizioni.DataSource = New DataView(dt)
             cbLuogoDestinazioneLinguaDescrizioni.ValueMember = "cod"
             cbLuogoDestinazioneLinguaDescrizioni.DisplayMember = "val"
-            cbLinguaInformazioniTrasporto.DataSource = dt
+            cbLinguaInformazioniTrasporto.DataSource = New DataView(dt)
             cbLinguaInformazioniTrasporto.ValueMember = "cod"
             cbLinguaInformazioniTrasporto.DisplayMember = "val"
-            cbTrasportatoreLingua.DataSource = dt
+            cbTrasportatoreLingua.DataSource = New DataView(dt)
             cbTrasportatoreLingua.ValueMember = "cod"
             cbTrasportatoreLingua.DisplayMember = "val"
 
