@@ -43,7 +43,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.edProgressivoDaa.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063002, "Progressivo DAA"), "0")
 
             Me.edDestinatarioCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063003, "Codice identificativo"), 18, True)
-            Me.edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Codice identificativo"), 182, True)
+            Me.edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Denominazione"), 182, True)
             Me.edDestinatarioIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063005, "Indirizzo"), 65, True)
             Me.edDestinatarioNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063006, "Numero civico"), 11, True)
             Me.edDestinatarioCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063007, "CAP"), 10, True)
@@ -51,7 +51,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063009, "Lingua descrizioni"))
 
             Me.edLuogoDestinazioneCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063010, "Codice identificativo"), 18, True)
-            Me.edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Codice identificativo"), 182, True)
+            Me.edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Denominazione"), 182, True)
             Me.edLuogoDestinazioneIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063012, "Indirizzo"), 65, True)
             Me.edLuogoDestinazioneNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063013, "Numero civico"), 11, True)
             Me.edLuogoDestinazioneCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063014, "CAP"), 10, True)
