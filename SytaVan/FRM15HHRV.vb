@@ -373,7 +373,7 @@ Partial Public Class FRM15HHRV
                     ' passaggio Parametro
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DADATA", CStrSQL(CType(edDatini, NTSTextBox).Text))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "ADATA", CStrSQL(CType(edDatfin, NTSTextBox).Text))
-                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "PROVADEF", ConvStrRpt(sProvadef))
                     ' Always true here, because this whole block runs only when ckMovimenti is
                     ' checked.
@@ -403,7 +403,7 @@ Partial Public Class FRM15HHRV
                     ' passaggio Parametro
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DADATA", CStrSQL(CType(edDatini, NTSTextBox).Text))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "ADATA", CStrSQL(CType(edDatfin, NTSTextBox).Text))
-                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "PROVADEF", ConvStrRpt(sProvadef))
                     ' The summary gets PARTENZA only when movements are printed in the same run.
                     If ckMovimenti.Checked Then

@@ -58,6 +58,7 @@ Public Class HHRVTests
         Assert.Contains("BSVIRVIN.RPT", strRep)
         Assert.Contains("BSVIRVIR.RPT", strRep)
         Assert.Contains("PARTENZA = '7'", strRep)
+        Assert.Contains("DESAZ = 'PROVA'", strRep)
         ' the work tables are emptied after the print
         Assert.Equal(0L, CLng(oCld.OpenRecordset("SELECT COUNT(*) FROM tthhstvr").Rows(0)(0)))
         frm.Dispose()
