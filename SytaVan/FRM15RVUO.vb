@@ -526,7 +526,7 @@ Partial Public Class FRM15RVUO
                 lRet = oMenu.PESetSelectionFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), CrpeResolveFormula(Me, CType(aFormXFld, Array).GetValue(2, index), sFiltro))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DADATA", CStrSQL(edDatini.Text))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "ADATA", CStrSQL(edDatfin.Text))
-                lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                 lRet = oMenu.ReportPEVai(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)))
@@ -547,7 +547,7 @@ Partial Public Class FRM15RVUO
                     lRet = oMenu.PESetSelectionFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), CrpeResolveFormula(Me, CType(aFormXFld, Array).GetValue(2, index), sFiltro))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DADATA", CStrSQL(edDatini.Text))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "ADATA", CStrSQL(edDatfin.Text))
-                    lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                     lRet = oMenu.ReportPEVai(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)))
