@@ -277,8 +277,7 @@ namespace SytaVan
 						// per save.
 						break;
 					}
-					// Compared as text, so only an agent code of exactly 0 is rejected here.
-					if(dRow[i]["tb_codhhcage"].ToString() == "0")
+					if(NTSCShort(dRow[i]["tb_codhhcage"]) <= 0)
 					{
 						oEvt = new NTSEventArgs("", oApp.Tr(ref oThis, 127791222087187582L, "Inserire un codice agente valido."));
 						ThrowRemoteEvent(ref oEvt);
