@@ -157,9 +157,8 @@ Public Class CLE15HHAS
 			End If
 
 		End If
-		' This runs whether the code is valid or not. A blank code leaves strDes empty, which
-		' clears the description.
-		e.Row("tb_deshhar") = strDes
+		' A blank code leaves strDes empty, which clears the description.
+		If BeforeColUpdate_tb_codhhar Then e.Row("tb_deshhar") = strDes
 	Catch Err As Exception
 		If GestErrorCallThrow() Then
 			Throw New NTSException(GestError(Err, Me, , oApp.InfoError))
@@ -186,7 +185,7 @@ Public Class CLE15HHAS
 				BeforeColUpdate_tb_codhhcage = False
 			End If
 		End If
-		e.Row("tb_deshhcage") = strDes
+		If BeforeColUpdate_tb_codhhcage Then e.Row("tb_deshhcage") = strDes
 	Catch Err As Exception
 		If GestErrorCallThrow() Then
 			Throw New NTSException(GestError(Err, Me, , oApp.InfoError))

@@ -180,7 +180,7 @@ namespace SytaVan
 						esito = false;
 					}
 				}
-				e.Row["tb_deshhar"] = strDes;
+				if (esito) e.Row["tb_deshhar"] = strDes;
 			}
 			catch (Exception Err)
 			{
@@ -220,7 +220,7 @@ namespace SytaVan
 						esito = false;
 					}
 				}
-				e.Row["tb_deshhcage"] = strDes;
+				if (esito) e.Row["tb_deshhcage"] = strDes;
 			}
 			catch (Exception Err)
 			{
