@@ -145,7 +145,7 @@ Public Class CLE15DIBE
 			' nRow indexes into the rows matched by strFilter, not the whole table. An
 			' out-of-range index or a bad filter returns False with no message.
 			dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
-			bHasChanges = False
+			bHasChanges = Not dsShared.Tables(strNomeTabella).GetChanges() Is Nothing
 			bResult = True
 		Catch ex As Exception
 		End Try
