@@ -136,8 +136,7 @@ Public Class CLE15HHLC
             If Not dsShared Is Nothing Then
                 dsShared.Tables(strNomeTabella).Select(strFilter)(nRow).RejectChanges()
             End If
-            ' The change flag is cleared for the whole table, even if other rows still hold edits.
-            bHasChanges = False
+            bHasChanges = Not dsShared Is Nothing AndAlso Not dsShared.Tables(strNomeTabella).GetChanges() Is Nothing
             bRet = True
         Catch
         End Try
