@@ -1044,6 +1044,7 @@ Public Class CLD15TELE
 
         Catch ex As Exception
             If IsInTrans Then AnnullaTrans()
+            If DbTmp IsNot Nothing Then DbTmp.Close()
             Throw New NTSException(CLN__STD.GestError(ex, Me, sSQL, oApp.InfoError))
         End Try
 
