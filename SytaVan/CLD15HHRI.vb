@@ -859,6 +859,7 @@ Public Class CLD15HHRI
             ' The transaction is rolled back only if one is still open, and the error is then
             ' rethrown with the query text.
             If Me.IsInTrans Then AnnullaTrans()
+            If DbSqlConnGetCampoTabella IsNot Nothing Then DbSqlConnGetCampoTabella.Close()
             Throw New NTSException(GestError(ex, Me, sSQLGetCampoTabella, oApp.InfoError))
         End Try
     End Function
