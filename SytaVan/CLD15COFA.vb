@@ -15,7 +15,7 @@ Public Class CLD15COFA
     ''' <summary>
     ''' Fills TTHHKGGR for one instid. Type "1" sums net weight by article, grade and quality over
     ''' accounts ContoDa to ContoA, with account 0 and blank names. Type "2" does the same per
-    ''' member without the account range. Type "3" works per member and article and stores a
+    ''' member over the same accounts. Type "3" works per member and article and stores a
     ''' vineyard area in tt_grado with quality 'O'. Qualita "T" means all qualities and applies only
     ''' to types 1 and 2.
     ''' </summary>
@@ -37,7 +37,7 @@ Public Class CLD15COFA
             If TipoStampa = "1" Then
                 strSQL = "SELECT " & CStr(Instid) & ", 0 AS cu_conto, cu_codart, cu_gradouva, cu_qualitauva, ' ' AS an_descr1, ' ' AS an_descr2, ar_descr, SUM(cu_netto)  AS Netto "
                 strSQL = strSQL & "FROM movhhconf, artico "
-                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_anno = " & CStr(Anno) & " AND cu_conto BETWEEN " & CStr(ContoDa) & " AND " & CStr(ContoA)
+                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_anno = " & CStr(Anno) & " AND cu_conto BETWEEN " & CStr(ContoDa) & " AND " & CStr(ContoA)
                 If Qualita <> "T" Then
                     strSQL = strSQL & " AND cu_qualitauva = " & CStrSQL(Qualita)
                 End If
@@ -47,7 +47,7 @@ Public Class CLD15COFA
             If TipoStampa = "2" Then
                 strSQL = "SELECT " & CStr(Instid) & ", cu_conto, cu_codart, cu_gradouva, cu_qualitauva, an_descr1, an_descr2, ar_descr, SUM(cu_netto) AS Netto "
                 strSQL = strSQL & "FROM movhhconf, artico, anagra "
-                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto AND cu_anno = " & CStr(Anno)
+                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND anagra.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto AND cu_anno = " & CStr(Anno) & " AND cu_conto BETWEEN " & CStr(ContoDa) & " AND " & CStr(ContoA)
                 If Qualita <> "T" Then
                     strSQL = strSQL & " AND cu_qualitauva = " & CStrSQL(Qualita)
                 End If
@@ -57,7 +57,7 @@ Public Class CLD15COFA
             If TipoStampa = "3" Then
                 strSQL = "SELECT " & CStr(Instid) & ", cu_conto, cu_codart, an_descr1, an_descr2, ar_descr, SUM(cu_netto) AS Netto "
                 strSQL = strSQL & "FROM movhhconf, artico, anagra "
-                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto AND cu_anno = " & CStr(Anno)
+                strSQL = strSQL & "WHERE artico.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND movhhconf.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND anagra.codditt = " & CLN__STD.CStrSQL(strDitta) & " AND cu_codart = ar_codart AND cu_conto = an_conto AND cu_anno = " & CStr(Anno) & " AND cu_conto BETWEEN " & CStr(ContoDa) & " AND " & CStr(ContoA)
                 strSQL = strSQL & " GROUP BY cu_conto, cu_codart, an_descr1, an_descr2, ar_descr;"
             End If
 
@@ -115,11 +115,11 @@ Public Class CLD15COFA
                 RS = OpenRecordset(strSQL, )
 
                 ' The second pass adds a zero-weight row for every vineyard member and variety
-                ' pair that has no delivery. This area is always the full planted surface summed
-                ' over all TABHHVISO rows, with neither the vs_produttivo nor the company filter
-                ' of the first pass.
+                ' pair that has no delivery. Like the first pass, this area sums only the company's
+                ' productive plots.
                 strSQL = "SELECT DISTINCT TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr, Sum(TABHHVISO.vs_supvitata) AS Area "
                 strSQL = strSQL & "FROM (TABHHVISO INNER JOIN anagra ON TABHHVISO.vs_conto = anagra.an_conto) INNER JOIN artico ON TABHHVISO.vs_codiceuva = artico.ar_codart "
+                strSQL = strSQL & "WHERE TABHHVISO.codditt = " & CStrSQL(strDitta) & " AND anagra.codditt = " & CStrSQL(strDitta) & " AND artico.codditt = " & CStrSQL(strDitta) & " AND TABHHVISO.vs_produttivo = 'S' "
                 strSQL = strSQL & "GROUP BY TABHHVISO.vs_conto, TABHHVISO.vs_codiceuva, anagra.an_descr1, anagra.an_descr2, artico.ar_descr;"
 
                 Dim RSTabhhviso As DataTable = OpenRecordset(strSQL, )

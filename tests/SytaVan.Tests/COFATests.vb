@@ -75,7 +75,7 @@ Public Class COFATests
         oCofa.EseguiElaborazione(7, "PROVA", "1", 2026, 0, 999999, "T")
         Dim dtt As DataTable = oCld.OpenRecordset("SELECT * FROM tthhkggr WHERE instid = 7 ORDER BY tt_grado")
         Assert.Equal(2, dtt.Rows.Count)            ' grades 19 and 21, all members together
-        oCofa.EseguiElaborazione(8, "PROVA", "2", 2026, 0, 0, "O")
+        oCofa.EseguiElaborazione(8, "PROVA", "2", 2026, 0, 999999, "O")
         Assert.Equal(3, oCld.OpenRecordset("SELECT * FROM tthhkggr WHERE instid = 8").Rows.Count)
     End Sub
 End Class
