@@ -22,21 +22,21 @@ Public Class CLD15RACC
         Dim strSQL As String = ""
 
         Try
-            ' Sums cu_netto per account for the given year and joins the account's master data, so
-            ' each account yields one row.
+            ' Sums cu_netto per account ContoDa to ContoA for the given year and joins the account's
+            ' master data, so each account yields one row.
             strSQL = "INSERT INTO TTHHST33 (codditt, instid, tt_conto, tt_descr1, tt_descr2, tt_citta, tt_codfis, tt_pariva, tt_netto) "
             strSQL = strSQL & "SELECT " & CStrSQL(strDitta) & ", " & Instid & ", cu_conto, an_descr1, an_descr2, an_citta, an_codfis, an_pariva, SUM(cu_netto) "
             strSQL = strSQL & "FROM movhhconf, anagra "
-            strSQL = strSQL & "WHERE movhhconf.codditt = " & CStrSQL(strDitta) & " AND anagra.codditt = " & CStrSQL(strDitta) & " AND cu_conto = an_conto AND cu_anno = " & Anno
+            strSQL = strSQL & "WHERE movhhconf.codditt = " & CStrSQL(strDitta) & " AND anagra.codditt = " & CStrSQL(strDitta) & " AND cu_conto = an_conto AND cu_anno = " & Anno & " AND cu_conto BETWEEN " & ContoDa & " AND " & ContoA
             strSQL = strSQL & " GROUP BY cu_conto, an_descr1, an_descr2, an_citta, an_codfis, an_pariva;"
             nReturn = Execute(strSQL, CLE__APP.DBTIPO.DBAZI, Nothing)
 
-            ' Vineyard surface is summed per account over all TABHHVISO rows. The inner join
-            ' leaves tt_supvitata untouched for accounts with no TABHHVISO row.
+            ' Vineyard surface is summed per account over the company's productive plots. The
+            ' inner join leaves tt_supvitata untouched for accounts with no TABHHVISO row.
             strSQL = "UPDATE TTHHST33 "
             strSQL = strSQL & "SET tt_supvitata = A.supvitata "
             strSQL = strSQL & "FROM TTHHST33 "
-            strSQL = strSQL & "INNER JOIN (SELECT vs_conto, SUM(vs_supvitata) AS supvitata FROM TABHHVISO GROUP BY vs_conto) A ON vs_conto = tt_conto "
+            strSQL = strSQL & "INNER JOIN (SELECT vs_conto, SUM(vs_supvitata) AS supvitata FROM TABHHVISO WHERE codditt = " & CStrSQL(strDitta) & " AND vs_produttivo = 'S' GROUP BY vs_conto) A ON vs_conto = tt_conto "
             strSQL = strSQL & "WHERE TTHHST33.codditt = " & CStrSQL(strDitta) & " AND instid = " & Instid
             nReturn = Execute(strSQL, CLE__APP.DBTIPO.DBAZI, Nothing)
         Catch ex As System.Exception

@@ -50,9 +50,9 @@ Public Class RACCTests
     Public Sub RiepilogoAndCodes()
         Dim o As CLE15RACC = Racc()
         o.ocldBase.Execute("INSERT INTO movhhconf (codditt, cu_anno, cu_centro, cu_numreg, cu_conto, cu_netto) VALUES ('PROVA', 2026, 1, 1, 201, 700), ('PROVA', 2026, 1, 2, 201, 300)")
-        o.ocldBase.Execute("INSERT INTO tabhhviso (codditt, vs_conto, vs_progr, vs_supvitata) VALUES ('PROVA', 201, 1, 2.5), ('PROVA', 201, 2, 1.5)")
+        o.ocldBase.Execute("INSERT INTO tabhhviso (codditt, vs_conto, vs_progr, vs_supvitata, vs_produttivo) VALUES ('PROVA', 201, 1, 2.5, 'S'), ('PROVA', 201, 2, 1.5, 'S'), ('PROVA', 201, 3, 9, 'N'), ('ALTRA', 201, 1, 7, 'S')")   ' a non-productive plot and another company's plot left out
         o.lIITT = 3
-        o.CreazioneTabellaRiepilogo("", 2026, 0, 0, "")
+        o.CreazioneTabellaRiepilogo("", 2026, 0, 999999, "")
         Assert.Equal(1000D, CDec(Valore(o, "SELECT tt_netto FROM tthhst33 WHERE instid = 3 AND tt_conto = 201")))
         Assert.Equal(4D, CDec(Valore(o, "SELECT tt_supvitata FROM tthhst33 WHERE instid = 3 AND tt_conto = 201")))
         Dim strDes As String = "", strErr As String = ""
