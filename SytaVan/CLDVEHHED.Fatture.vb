@@ -239,6 +239,7 @@ Partial Public Class CLDVEHHED
 
                                 End If
 
+                                If NTSCStr(rowRighe("tm_tipork")) = "D" OrElse NTSCStr(rowRighe("tm_tipork")) = "£" Then
                                 j = j + 1
                                 NumVoce += 1
                                 ReDim Preserve RigheEdi(j)
@@ -247,6 +248,7 @@ Partial Public Class CLDVEHHED
                                 End If
                                 If NTSCStr(rowRighe("tm_tipork")) = "£" Then
                                     RigheEdi(j) = CreaRFFfatture("TF", rowRighe)
+                                End If
                                 End If
 
                             Next rowRighe
@@ -352,6 +354,7 @@ Partial Public Class CLDVEHHED
                         j = j + 1
                         ReDim Preserve RigheEdi(j)
                         RigheEdi(j) = CreaPAT(rowTesta, CodPaga, DesPaga)
+                        CodIva = 0
 
                         ssql = "select * from MOVMAG where mm_flkit<>'T' and (mm_codart<>'D' and mm_codart<>'M') and  " +
                                "mm_tipork=" + CStrSQL(rowTesta("tm_tipork")) + " and " +

@@ -157,9 +157,8 @@ Public Class CLE15HHAS
 			End If
 
 		End If
-		' This runs whether the code is valid or not. A blank code leaves strDes empty, which
-		' clears the description.
-		e.Row("tb_deshhar") = strDes
+		' A blank code leaves strDes empty, which clears the description.
+		If BeforeColUpdate_tb_codhhar Then e.Row("tb_deshhar") = strDes
 	Catch Err As Exception
 		If GestErrorCallThrow() Then
 			Throw New NTSException(GestError(Err, Me, , oApp.InfoError))
@@ -186,7 +185,7 @@ Public Class CLE15HHAS
 				BeforeColUpdate_tb_codhhcage = False
 			End If
 		End If
-		e.Row("tb_deshhcage") = strDes
+		If BeforeColUpdate_tb_codhhcage Then e.Row("tb_deshhcage") = strDes
 	Catch Err As Exception
 		If GestErrorCallThrow() Then
 			Throw New NTSException(GestError(Err, Me, , oApp.InfoError))
@@ -233,7 +232,7 @@ Public Class CLE15HHAS
 					ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 127791222087187581, "Inserire un codice articolo valido.")))
 					TestPreSalva = False
 					Exit For
-				ElseIf righeModificate(i)("tb_codhhcage").ToString = "0" Then
+				ElseIf NTSCShort(righeModificate(i)("tb_codhhcage")) <= 0 Then
 					ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 127791222087187582, "Inserire un codice agente valido.")))
 					TestPreSalva = False
 					Exit For

@@ -52,7 +52,6 @@ Partial Public Class CLEVEHHED
             Return True
         Catch ex As Exception
             Call GestErr(ex, Me)
-            Call GestErr(ex, Me)
         End Try
 
     End Function
@@ -73,7 +72,6 @@ Partial Public Class CLEVEHHED
             e.Row.EndEdit()
             e.Row.EndEdit()
         Catch ex As Exception
-            Call GestErr(ex, Me)
             Call GestErr(ex, Me)
         End Try
 
@@ -138,11 +136,10 @@ Partial Public Class CLEVEHHED
                                 NomeCliente As String, TipiDoc As String, PartitaIvaCliente As String)
 
         Try
-            ' Orders are imported with today's date as the order date, and the results of both
-            ' calls are not checked. Any other tracciato value is exported through the data layer.
+            ' Orders are imported with today's date as the order date, only from a file read
+            ' whole. Any other tracciato value is exported through the data layer.
             If tracciato = "ORDINI" Then
-                Call LetturaFileEDI(NomeFile)
-                Call GeneraOrdine(Today, serie, anno, OrdineInserito)
+                If LetturaFileEDI(NomeFile) Then Call GeneraOrdine(Today, serie, anno, OrdineInserito)
 
             Else
                 oCldHhed.Elabora(tipoStampa, tracciato, Percorso, NomeFile,

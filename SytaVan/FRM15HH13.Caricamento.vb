@@ -21,14 +21,14 @@ Partial Public Class FRM15HH13
             edArcRiferimento.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063001, "ARC di riferimento"), 22, True)
             edProgressivoDaa.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063002, "Progressivo DAA"), "0")
             edDestinatarioCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063003, "Codice identificativo"), 18, True)
-            edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Codice identificativo"), 182, True)
+            edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Denominazione"), 182, True)
             edDestinatarioIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063005, "Indirizzo"), 65, True)
             edDestinatarioNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063006, "Numero civico"), 11, True)
             edDestinatarioCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063007, "CAP"), 10, True)
             edDestinatarioCitta.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063008, "Città"), 50, True)
-            cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063008, "Lingua descrizioni"))
+            cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063009, "Lingua descrizioni"))
             edLuogoDestinazioneCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063010, "Codice identificativo"), 18, True)
-            edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Codice identificativo"), 182, True)
+            edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Denominazione"), 182, True)
             edLuogoDestinazioneIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063012, "Indirizzo"), 65, True)
             edLuogoDestinazioneNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063013, "Numero civico"), 11, True)
             edLuogoDestinazioneCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063014, "CAP"), 10, True)
@@ -114,13 +114,13 @@ Partial Public Class FRM15HH13
             cbDestinatarioLinguaDescrizioni.DataSource = dt
             cbDestinatarioLinguaDescrizioni.ValueMember = "cod"
             cbDestinatarioLinguaDescrizioni.DisplayMember = "val"
-            cbLuogoDestinazioneLinguaDescrizioni.DataSource = dt
+            cbLuogoDestinazioneLinguaDescrizioni.DataSource = New DataView(dt)
             cbLuogoDestinazioneLinguaDescrizioni.ValueMember = "cod"
             cbLuogoDestinazioneLinguaDescrizioni.DisplayMember = "val"
-            cbLinguaInformazioniTrasporto.DataSource = dt
+            cbLinguaInformazioniTrasporto.DataSource = New DataView(dt)
             cbLinguaInformazioniTrasporto.ValueMember = "cod"
             cbLinguaInformazioniTrasporto.DisplayMember = "val"
-            cbTrasportatoreLingua.DataSource = dt
+            cbTrasportatoreLingua.DataSource = New DataView(dt)
             cbTrasportatoreLingua.ValueMember = "cod"
             cbTrasportatoreLingua.DisplayMember = "val"
 

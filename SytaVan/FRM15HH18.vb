@@ -43,15 +43,15 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.edProgressivoDaa.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063002, "Progressivo DAA"), "0")
 
             Me.edDestinatarioCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063003, "Codice identificativo"), 18, True)
-            Me.edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Codice identificativo"), 182, True)
+            Me.edDestinatarioDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063004, "Denominazione"), 182, True)
             Me.edDestinatarioIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063005, "Indirizzo"), 65, True)
             Me.edDestinatarioNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063006, "Numero civico"), 11, True)
             Me.edDestinatarioCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063007, "CAP"), 10, True)
             Me.edDestinatarioCitta.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063008, "Città"), 50, True)
-            Me.cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063008, "Lingua descrizioni"))
+            Me.cbDestinatarioLinguaDescrizioni.NTSSetParam(oApp.Tr(Me, 128738065632063009, "Lingua descrizioni"))
 
             Me.edLuogoDestinazioneCodiceIdentificativo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063010, "Codice identificativo"), 18, True)
-            Me.edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Codice identificativo"), 182, True)
+            Me.edLuogoDestinazioneDenominazione.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063011, "Denominazione"), 182, True)
             Me.edLuogoDestinazioneIndirizzo.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063012, "Indirizzo"), 65, True)
             Me.edLuogoDestinazioneNumeroCivico.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063013, "Numero civico"), 11, True)
             Me.edLuogoDestinazioneCap.NTSSetParam(oMenu, oApp.Tr(Me, 128738065632063014, "CAP"), 10, True)
@@ -114,10 +114,10 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
             Me.cbDestinatarioLinguaDescrizioni.DataSource = Tabella
             Me.cbDestinatarioLinguaDescrizioni.ValueMember = "cod"
             Me.cbDestinatarioLinguaDescrizioni.DisplayMember = "val"
-            Me.cbLuogoDestinazioneLinguaDescrizioni.DataSource = Tabella
+            Me.cbLuogoDestinazioneLinguaDescrizioni.DataSource = New DataView(Tabella)
             Me.cbLuogoDestinazioneLinguaDescrizioni.ValueMember = "cod"
             Me.cbLuogoDestinazioneLinguaDescrizioni.DisplayMember = "val"
-            Me.cbLinguaInformazioni.DataSource = Tabella
+            Me.cbLinguaInformazioni.DataSource = New DataView(Tabella)
             Me.cbLinguaInformazioni.ValueMember = "cod"
             Me.cbLinguaInformazioni.DisplayMember = "val"
 
@@ -184,9 +184,13 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
 
     Private Sub cmdCaricaArc_Click(sender As System.Object, e As System.EventArgs) Handles cmdCaricaArc.Click
         ' Nothing is read unless the operator answers Yes; the dialog defaults to No.
-        If oApp.MsgBoxInfoYesNo_DefNo("Caricare i dati da un rapporto di ricezione.") = Windows.Forms.DialogResult.Yes Then
-            LetturaFileRapporto()
-        End If
+        Try
+            If oApp.MsgBoxInfoYesNo_DefNo("Caricare i dati da un rapporto di ricezione.") = Windows.Forms.DialogResult.Yes Then
+                LetturaFileRapporto()
+            End If
+        Catch ex As Exception
+            GestErr(ex, Me, "")
+        End Try
     End Sub
 
     Private Sub LetturaFileRapporto()
@@ -403,6 +407,7 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
                 End If
 
             Catch ex As Exception
+                Ritorno = False
                 GestErr(ex, Me, "")
             End Try
         End If

@@ -362,7 +362,7 @@ Partial Public Class FRM15HHRV
                 End If
                 vsSelection = ""
                 vaStampe = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15HHRV", sPathRep, " ", 0, nDestin, sNomRep, False, "Stampa Registro Vinificazione", False)
-                If vaStampe Is Nothing Then Exit Sub
+                If vaStampe Is Nothing Then GoTo Pulizia
                 vsSelection = "{TTHHSTVI.codditt} = " & CStrSQL(oApp.Ditta) & " AND " & _
                                             "{TTHHSTVI.instid}=" & CStr(oCleHhrv.lIITTrevi)
                 ' The loop starts at 1, so column 0 of vaStampe is never printed. Row 0 holds the
@@ -373,7 +373,7 @@ Partial Public Class FRM15HHRV
                     ' passaggio Parametro
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DADATA", CStrSQL(CType(edDatini, NTSTextBox).Text))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "ADATA", CStrSQL(CType(edDatfin, NTSTextBox).Text))
-                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "PROVADEF", ConvStrRpt(sProvadef))
                     ' Always true here, because this whole block runs only when ckMovimenti is
                     ' checked.
@@ -394,7 +394,7 @@ Partial Public Class FRM15HHRV
                 End If
                 vsSelection = ""
                 vaStampe = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15HHRV", sPathRep, " ", 0, nDestin, sNomRep, False, "Stampa Registro Vinificazione", False)
-                If vaStampe Is Nothing Then Exit Sub
+                If vaStampe Is Nothing Then GoTo Pulizia
                 vsSelection = "{TTHHSTVR.codditt} = " & CStrSQL(oCleHhrv.strDittaCorrente) & " AND " & _
                               "{TTHHSTVR.instid}=" & CStr(oCleHhrv.lIITTrevi)
                 For vnStampe = 1 To UBound(vaStampe, 2)
@@ -403,7 +403,7 @@ Partial Public Class FRM15HHRV
                     ' passaggio Parametro
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DADATA", CStrSQL(CType(edDatini, NTSTextBox).Text))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "ADATA", CStrSQL(CType(edDatfin, NTSTextBox).Text))
-                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     vnLiv = oMenu.PESetFormula(NTSCInt(vaStampe(0, vnStampe)), "PROVADEF", ConvStrRpt(sProvadef))
                     ' The summary gets PARTENZA only when movements are printed in the same run.
                     If ckMovimenti.Checked Then
@@ -413,6 +413,7 @@ Partial Public Class FRM15HHRV
                 Next
             End If
 
+Pulizia:
             oCleHhrv.ResetTable("TTHHSTVR", "instid", oCleHhrv.lIITTrevi)
             oCleHhrv.ResetTable("TTHHSTVI", "instid", oCleHhrv.lIITTrevi)
 

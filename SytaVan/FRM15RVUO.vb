@@ -479,7 +479,7 @@ Partial Public Class FRM15RVUO
                     sFields = "Reports5"
                     sSource = "bs15vuot.rpt"
                     sProvaDef = "PROVA"
-                    sTitle = "Stampa/Visualizzazione Registro Cauzioni"
+                    sTitle = "Stampa/Visualizzazione totale vuoti"
 
                     sFiltro = "{MOVHHVUO.codditt} = " & CStrSQL(oApp.Ditta) & " AND {MOVHHVUO.mvv_datdoc} >= " & ConvDataRpt(Me.edDatini.Text) & " AND {MOVHHVUO.mvv_datdoc} <= " & ConvDataRpt(Me.edDatfin.Text) & " AND {MOVHHVUO.mvv_conto} >=" & Me.edDaConto.Text & " AND {MOVHHVUO.mvv_conto} <=" & Me.edAConto.Text & " AND {MOVHHVUO.mvv_codart} >=" & ConvStrRpt(Me.edDaCodart.Text) & " AND {MOVHHVUO.mvv_codart} <= " & ConvStrRpt(Me.edACodart.Text)
 
@@ -526,7 +526,7 @@ Partial Public Class FRM15RVUO
                 lRet = oMenu.PESetSelectionFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), CrpeResolveFormula(Me, CType(aFormXFld, Array).GetValue(2, index), sFiltro))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DADATA", CStrSQL(edDatini.Text))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "ADATA", CStrSQL(edDatfin.Text))
-                lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                 lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                 lRet = oMenu.ReportPEVai(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)))
@@ -547,7 +547,7 @@ Partial Public Class FRM15RVUO
                     lRet = oMenu.PESetSelectionFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), CrpeResolveFormula(Me, CType(aFormXFld, Array).GetValue(2, index), sFiltro))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DADATA", CStrSQL(edDatini.Text))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "ADATA", CStrSQL(edDatfin.Text))
-                    lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(CStrSQL(oApp.Ditta))))
+                    lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "DESAZ", CStrSQL(UCase(oApp.Ditta)))
                     lRet = oMenu.PESetFormula(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)), "PROVADEF", ConvStrRpt(sProvaDef))
 
                     lRet = oMenu.ReportPEVai(NTSCInt(CType(aFormXFld, Array).GetValue(0, index)))

@@ -56,6 +56,87 @@ Public Class MaschereTests
         End Using
     End Sub
 
+    ''' <summary>The lookups on data the test makes, where the stored procedure's result would be.</summary>
+    Private Class ZoomTabellaProva
+        Inherits fZoom
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Tabella")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
+    Private Class ZoomClientiProva
+        Inherits fZoomClienti
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Clienti")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
+    Private Class ZoomDocumentiProva
+        Inherits fZoomDocumenti
+        Public Sub New(ByVal dt As DataTable)
+            MyBase.New(CType(Nothing, cStored), Nothing, "Documenti")
+            mDT = dt : mView = dt.DefaultView : BS.DataSource = mView
+            PreparaCampi()
+        End Sub
+    End Class
+
+    Private Shared Function Conti() As DataTable
+        Dim dt As New DataTable()
+        dt.Columns.Add("an_conto", GetType(Integer))
+        dt.Columns.Add("an_descr1")
+        dt.Columns.Add("an_citta")
+        dt.Columns.Add("tm_conto", GetType(Integer))
+        dt.Rows.Add(101, "Rossi", "Asti", 101)
+        dt.Rows.Add(102, DBNull.Value, "Alba", 102)
+        Return dt
+    End Function
+
+    ''' <summary>Types in the code box and clicks Cerca, as a user would.</summary>
+    Private Shared Sub Cerca(ByVal f As Form, ByVal codice As String)
+        f.Controls.Find("tbRicerca1", True)(0).Text = codice
+        CType(f.Controls.Find("btnCerca", True)(0), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Zoom_SceltaDiUnCodiceSenzaDescrizione()
+        Using f As New ZoomTabellaProva(Conti())
+            f.Show()
+            Dim griglia = CType(f.Controls.Find("dgvZoom", True)(0), DataGridView)
+            griglia.CurrentCell = griglia.Rows(1).Cells(0)
+            f.Controls.OfType(Of BindingNavigator)().Single().Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Seleziona").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal({"102", ""}, {f.Codice, f.Descrizione})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZoomClienti_UnNomeNelCodiceNonTrovaNulla()
+        Dim dt = Conti()
+        Using f As New ZoomClientiProva(dt)
+            f.Show()
+            Cerca(f, "Rossi")
+            Assert.Equal(0, dt.DefaultView.Count)
+            Cerca(f, "102")
+            Assert.Equal(1, dt.DefaultView.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZoomDocumenti_MostraLaRicercaPerCodice()
+        Dim dt = Conti()
+        Using f As New ZoomDocumentiProva(dt)
+            f.Show()
+            Assert.Equal("Codice cliente", f.Controls.Find("lbRicerca1", True)(0).Text)
+            Assert.False(f.Controls.Find("tbRicerca2", True)(0).Visible)
+            Cerca(f, "A1")
+            Assert.Equal(0, dt.DefaultView.Count)
+        End Using
+    End Sub
+
     ''' <summary>A list on data the test makes; ChiamaSalva stands where cTabella.Salva would run sp&lt;T&gt;Del.</summary>
     Private Class ListaProva
         Inherits fLista
@@ -183,7 +264,7 @@ Public Class MaschereTests
         Dim cfg = Aiuti.Cartella()
         Dim visti = Aiuti.ConDialoghi(AddressOf Aiuti.Chiudi, Sub()
                 app = New cApplicazione("Accise", "S", cfg, "Data Source=127.0.0.1,1;Initial Catalog=ARCPROC;User ID=sa;Password=x;Connect Timeout=2")
-                Assert.Throws(Of NullReferenceException)(Function() New Accise.Aziende.fAzienda(app))
+                Assert.Throws(Of IndexOutOfRangeException)(Function() New Accise.Aziende.fAzienda(app))
             End Sub)
         Assert.False(app.Attivata)
         Assert.NotNull(app.DBArcproc)

@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Threading
+Imports System.Threading.Tasks
 Imports SytaVan
 Imports Xunit
 
@@ -76,6 +77,24 @@ Public Class VEHHEDTests
     End Sub
 
     <Fact>
+    Public Sub FattureEdifactWithADeliveryNoteInvoiced()
+        Dim oCld As CLD__BASE = Dati("1")
+        oCld.Execute("INSERT INTO testmag (codditt, tm_tipork, tm_anno, tm_serie, tm_numdoc, tm_conto, tm_datdoc, tm_numfat, tm_alffat, tm_annfat, tm_tiporkfat) VALUES ('PROVA', 'B', 2026, ' ', 40, 1001, '2026-12-09 00:00:00', 16, ' ', 2026, 'D')")
+        oCld.Execute("INSERT INTO movmag (codditt, mm_tipork, mm_anno, mm_serie, mm_numdoc, mm_riga, mm_codart, mm_descr, mm_ump, mm_quant, mm_prezzo, mm_valore, mm_codiva, mm_flkit) VALUES ('PROVA', 'B', 2026, ' ', 40, 1, 'DOLC75', 'Dolcetto 0,75', 'NR', 6, 4, 24, 22, ' ')")
+        Assert.Equal("2", Esporta(0))
+        Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
+        Assert.DoesNotContain("", righe)
+    End Sub
+
+    <Fact>
+    Public Sub OrdersFileWithAnUnknownRecordIsReadToTheEnd()
+        Dim strFile As String = Path.GetTempFileName()
+        File.WriteAllLines(strFile, {"UNH1", "XYZ2"})
+        Dim oHhed As New CLEVEHHED()
+        Assert.True(Task.Run(Function() oHhed.LetturaFileEDI(strFile)).Wait(10000))
+    End Sub
+
+    <Fact>
     Public Sub SegmentsOfAnInvoiceLine()
         Dim oCld As CLD__BASE = Dati("1")
         Dim o As Object = Nothing, strErr As String = ""
@@ -89,6 +108,11 @@ Public Class VEHHEDTests
             Assert.Equal("TRI+VAT:IVA+S+22'", oHhed.CreaTRI(rw))
             Assert.Equal("QTY+12:12.000:PCE'", oHhed.CreaQTY1(rw, "12"))
             Assert.Equal("MEA+PD+AAB+PCE:12.000'", oHhed.CreaMEA(rw))
+            ' flat records: discounts 10%, 5%, 2% on price 5 x 12, and 10%, 2%; a line without quantity
+            Assert.Contains("+0000000000010300020000", oHhed.CreaALDfatture(rw, 10, 5, 2))
+            Assert.Contains("+0000000000010800020000", oHhed.CreaALDfatture(rw, 10, 0, 2))
+            rw("mm_quant") = 0
+            Assert.StartsWith("DET000002", oHhed.CreaDET(2, rw))
         Finally
             Thread.CurrentThread.CurrentCulture = oCult
         End Try
