@@ -45,13 +45,13 @@ Public Class cFirmaDigitale
                 'ottieni un enumeratore per gli alias degli item di tipo key entry
                 For Each n As Object In p12.Aliases
 
-                    Dim alias_1St As String = Convert.ToString(If(n, ""))
-                    If Not p12.IsKeyEntry(alias_1St) Then Continue For
+                    Dim NomeAlias As String = Convert.ToString(If(n, ""))
+                    If Not p12.IsKeyEntry(NomeAlias) Then Continue For
                     'se l'item corrente è veramente un key entry, ottieni certificato e chiave
-                    If p12.GetCertificate(alias_1St) IsNot Nothing Then
+                    If p12.GetCertificate(NomeAlias) IsNot Nothing Then
 
-                        Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2(p12.GetCertificate(alias_1St).Certificate.GetEncoded())
-                        Dim k As Org.BouncyCastle.Pkcs.AsymmetricKeyEntry = p12.GetKey(alias_1St)
+                        Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2(p12.GetCertificate(NomeAlias).Certificate.GetEncoded())
+                        Dim k As Org.BouncyCastle.Pkcs.AsymmetricKeyEntry = p12.GetKey(NomeAlias)
 
                         If k IsNot Nothing Then
                             chiave = k.Key
