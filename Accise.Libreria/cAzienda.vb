@@ -149,7 +149,6 @@ Public Class cAzienda
     ''' gives an empty list.
     ''' </summary>
     Public Shared Function LeggiTutti(oDB As cDB) As List(Of cAzienda)
-        Dim c As New cAzienda
         Dim eleCls As New List(Of cAzienda)
         Dim dt As DataTable
 
@@ -179,8 +178,7 @@ Public Class cAzienda
         Params(3).Value = mDescrizione
         Params(3).Direction = ParameterDirection.Input
 
-        Dim Esito As Boolean = oDB.SalvaRecord("spComuniUpd", Params)
-        Return Esito
+        Return oDB.SalvaRecord("spComuniUpd", Params)
 
     End Function
 
