@@ -78,11 +78,11 @@ Public Class cZoom
         Next
 
         i = 0
-        Dim Zoom As New fZoomClienti(StoredProcedure, mDB, Titolo)
-        Zoom.ElencoColonne = ElencoColonne
+        Dim frmZoom As New fZoomClienti(StoredProcedure, mDB, Titolo)
+        frmZoom.ElencoColonne = ElencoColonne
 
-        If Zoom.ShowDialog = DialogResult.OK Then
-            For Each Campo As String In Zoom.Campi
+        If frmZoom.ShowDialog = DialogResult.OK Then
+            For Each Campo As String In frmZoom.Campi
                 ReDim Preserve Valori(i)
                 If IsNothing(Campo) Then
                     Valori(i) = ""
@@ -93,7 +93,7 @@ Public Class cZoom
             Next
             Ok = True
         End If
-        Zoom.Dispose()
+        frmZoom.Dispose()
         Return Ok
     End Function
 
@@ -109,11 +109,11 @@ Public Class cZoom
         Next
 
         i = 0
-        Dim Zoom As New fZoomDocumenti(StoredProcedure, mDB, Titolo)
-        Zoom.ElencoColonne = ElencoColonne
+        Dim frmZoom As New fZoomDocumenti(StoredProcedure, mDB, Titolo)
+        frmZoom.ElencoColonne = ElencoColonne
 
-        If Zoom.ShowDialog = DialogResult.OK Then
-            For Each Campo As String In Zoom.Campi
+        If frmZoom.ShowDialog = DialogResult.OK Then
+            For Each Campo As String In frmZoom.Campi
                 ReDim Preserve Valori(i)
                 If IsNothing(Campo) Then
                     Valori(i) = ""
@@ -124,7 +124,7 @@ Public Class cZoom
             Next
             Ok = True
         End If
-        Zoom.Dispose()
+        frmZoom.Dispose()
         Return Ok
     End Function
 
