@@ -9,7 +9,7 @@ Partial Public Class CLDVEHHED
 
     'TIPI DOCUMENTO: TipiDoc compattato ( Es. "'B','D',..."
     Public Overridable Function Fatture(ByVal rea As String, ByVal RferimentoEDICliente As String, ByVal CodPaga As String, ByVal DesPaga As String, ByVal dataInizio As String, ByVal dataFine As String, ByVal daNumdoc As Integer, ByVal aNumdoc As Integer, ByVal anno As Integer, ByVal serie As String, ByVal PartitaIVASede As String, ByRef VociTrasmesse As Integer, ByVal TipoFile As String, ByRef ProgrFile As Integer, ByVal TipiDoc As String, ByVal PartitaIvaCliente As String, ByVal NomeCliente As String) As Boolean
-        Dim PrimaVolta As Boolean = False
+        Dim FattureTrovate As Boolean = False
         ' j is the index of the last line written. Starting at -1 makes the first line land at
         ' index 0.
         Dim j As Integer = -1
@@ -42,7 +42,7 @@ Partial Public Class CLDVEHHED
             If dbTesta.Rows.Count > 0 Then
                 ' The return value is True only when at least one invoice header matched. On any
                 ' exception it is False, and RigheEdi may hold a partial file.
-                PrimaVolta = True
+                FattureTrovate = True
 
                 ' Only file type "1" gets the interchange envelope (UNA, UNB, UNH, UNT, UNZ) and
                 ' the per-message segment count. Other types write bare segments.
@@ -184,7 +184,7 @@ Partial Public Class CLDVEHHED
 
                         If dbRighe.Rows.Count > 0 Then
 
-                            PrimaVolta = True
+                            FattureTrovate = True
 
                             For Each rowRighe As DataRow In dbRighe.Rows
                                 ' CodIva keeps the code of the last line read. It stays 0 when no
@@ -365,7 +365,7 @@ Partial Public Class CLDVEHHED
 
                         If dbRighe.Rows.Count > 0 Then
 
-                            PrimaVolta = True
+                            FattureTrovate = True
 
                             For Each rowRighe As DataRow In dbRighe.Rows
                                 CodIva = NTSCInt(rowRighe("mm_codiva"))
@@ -457,7 +457,7 @@ Partial Public Class CLDVEHHED
 
             End If
 
-            Return PrimaVolta
+            Return FattureTrovate
 
         Catch ex As Exception
             GestErr(ex, Me)
