@@ -356,7 +356,7 @@ Public Class FRMVEHHED
 
    '--------------------------------------------------------------------------------
    Public Overridable Sub Elabora()
-      Dim tiposaa As String = ""
+      Dim tracciato As String = ""
       Dim ordTrasm As Integer = 0
       Dim numOrdCorr As Decimal = 0
       Dim numOrd As Decimal = 0
@@ -369,37 +369,37 @@ Public Class FRMVEHHED
             ' emptied so that no folder is put in front of it. Percorso stays empty until a
             ' registry read fills it again.
             If opImportaOrdini.Checked Then
-               tiposaa = "ORDINI"
+               tracciato = "ORDINI"
                NomeFile = edNomeFile.Text
                 Percorso = ""
             End If
             If opEsportaConferme.Checked Then
-                tiposaa = "CONFERME"
+                tracciato = "CONFERME"
             End If
             ' Each test overwrites the one before it. If several options were checked, BOLLE would
-            ' win, and if none were, tiposaa would be passed empty.
+            ' win, and if none were, tracciato would be passed empty.
             If opEsportaFatture.Checked Then
-                tiposaa = "FATTURE"
+                tracciato = "FATTURE"
             End If
             If opEsportaBolle.Checked Then
-                tiposaa = "BOLLE"
+                tracciato = "BOLLE"
             End If
 
-            lbStatus.Text = "Elaborazione in corso documenti " & tiposaa & " ...."
+            lbStatus.Text = "Elaborazione in corso documenti " & tracciato & " ...."
             ' DoEvents lets the status text paint before the synchronous call below blocks the UI
             ' thread.
             Application.DoEvents()
 
             ' Here the first argument is -1, while Stampa passes 1 for printer or 0 for preview.
             ' The same entity call therefore covers processing, printing and preview.
-            oCleHhed.Elabora(-1, tiposaa, Percorso, NomeFile, NomeFileSec, Rea, ParIvaCliente, Codpaga,
+            oCleHhed.Elabora(-1, tracciato, Percorso, NomeFile, NomeFileSec, Rea, ParIvaCliente, Codpaga,
                             DesPaga, NTSCInt(edAnno.Text), edSerie.Text, 0, "01234567890", edDatini.Text, edDatfin.Text,
                             NTSCInt(edDanumdoc.Text),
                             NTSCInt(edAnumdoc.Text), EanDitta, ordTrasm, ordineInserito, TipoFile, ProgrFile,
                             NomeCliente, TipiDoc, edPariva.Text)
             ' An import shows the message returned in ordineInserito. Exports show the transmitted
             ' count instead and also copy it to edTrasmessi.
-            If tiposaa = "ORDINI" Then
+            If tracciato = "ORDINI" Then
                     lbStatus.Text = ordineInserito
                 Else
                     lbStatus.Text = "Documenti trasmessi: " & ordTrasm.ToString
@@ -415,7 +415,7 @@ Public Class FRMVEHHED
    Public Overridable Sub Stampa(nDestin As Integer)
 
       '--------------------------------------------------------------------------------
-      Dim tiposaa As String = ""
+      Dim tracciato As String = ""
       Dim ordTrasm As Integer = 0
       Dim numOrdCorr As Decimal = 0
       Dim numOrd As Decimal = 0
@@ -426,28 +426,28 @@ Public Class FRMVEHHED
       Try
 
             If opImportaOrdini.Checked Then
-                tiposaa = "ORDINI"
+                tracciato = "ORDINI"
                 NomeFile = edNomeFile.Text
                 Percorso = ""
             End If
             If opEsportaConferme.Checked Then
-                tiposaa = "CONFERME"
+                tracciato = "CONFERME"
             End If
             If opEsportaFatture.Checked Then
-                tiposaa = "FATTURE"
+                tracciato = "FATTURE"
             End If
             If opEsportaBolle.Checked Then
-                tiposaa = "BOLLE"
+                tracciato = "BOLLE"
             End If
 
             ' The count is reset before the run, so if the call throws, a count from an earlier
             ' run is not left on screen.
             edTrasmessi.Text = "0"
 
-        lbStatus.Text = "Elaborazione in corso tracciato " & tiposaa & " ...."
+        lbStatus.Text = "Elaborazione in corso tracciato " & tracciato & " ...."
         Application.DoEvents()
 
-            oCleHhed.Elabora(nDestin, tiposaa, Percorso, NomeFile, NomeFileSec, Rea, ParIvaCliente, Codpaga, DesPaga, NTSCInt(edAnno.Text), edSerie.Text,
+            oCleHhed.Elabora(nDestin, tracciato, Percorso, NomeFile, NomeFileSec, Rea, ParIvaCliente, Codpaga, DesPaga, NTSCInt(edAnno.Text), edSerie.Text,
                          0, "01234567890", edDatini.Text, edDatfin.Text, NTSCInt(edDanumdoc.Text),
                          NTSCInt(edAnumdoc.Text), EanDitta, ordTrasm, ordineInserito, TipoFile, ProgrFile,
                          NomeCliente, TipiDoc, edPariva.Text)
@@ -547,12 +547,12 @@ Public Class FRMVEHHED
       edPariva.Text = cbCliente.SelectedValue
       ' A change of chain reloads the registry values of the selected document kind and refreshes
       ' the shown path.
-      Dim tiposaa As String = "FATTURE"
-      If opImportaOrdini.Checked Then tiposaa = "ORDINI"
-      If opEsportaConferme.Checked Then tiposaa = "CONFERME"
-      If opEsportaFatture.Checked Then tiposaa = "FATTURE"
-      If opEsportaBolle.Checked Then tiposaa = "BOLLE"
-      oCleHhed.LeggiRegistro(tiposaa, NomeCliente, Percorso, NomeFile, NomeFileSec, Rea,
+      Dim tracciato As String = "FATTURE"
+      If opImportaOrdini.Checked Then tracciato = "ORDINI"
+      If opEsportaConferme.Checked Then tracciato = "CONFERME"
+      If opEsportaFatture.Checked Then tracciato = "FATTURE"
+      If opEsportaBolle.Checked Then tracciato = "BOLLE"
+      oCleHhed.LeggiRegistro(tracciato, NomeCliente, Percorso, NomeFile, NomeFileSec, Rea,
                                 ParIvaCliente, Codpaga, DesPaga, EanDitta, TipoFile, ProgrFile, TipiDoc)
       edPercorso.Text = Percorso
    End Sub
