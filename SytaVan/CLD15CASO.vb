@@ -15,7 +15,7 @@ Public Class CLD15CASO
 		Dim intRiga As Int32 = 0
 		Dim strGruppo As String
 		' This is an Integer, so the area is written into tt_grado as a whole number.
-		Dim dblSupviDoc As Integer
+		Dim intSuperficie As Integer
 		Dim intRet As Integer
 
 		Try
@@ -69,12 +69,12 @@ Public Class CLD15CASO
 						dtbGruppo = OpenRecordset(sSQL)
 						' This is reset for every row, so one member's area never carries over to
 						' the next.
-						dblSupviDoc = 0
+						intSuperficie = 0
 						If dtbGruppo.Rows.Count > 0 Then
 							If strGruppo = "D" Then
-								dblSupviDoc = CLN__STD.NTSCInt(dtbGruppo.Rows(0).Item("SupDoc"))
+								intSuperficie = CLN__STD.NTSCInt(dtbGruppo.Rows(0).Item("SupDoc"))
 							Else
-								dblSupviDoc = CLN__STD.NTSCInt(dtbGruppo.Rows(0).Item("SupTotale"))
+								intSuperficie = CLN__STD.NTSCInt(dtbGruppo.Rows(0).Item("SupTotale"))
 							End If
 						End If
 						intRiga += 1
@@ -84,7 +84,7 @@ Public Class CLD15CASO
 						sSQL = sSQL & "VALUES (" & CLN__STD.CStrSQL(strDitta) & ", " & Instid & ", " & intRiga & ", " & rwTabAggr.Item("cu_conto") & ", " & CLN__STD.CStrSQL(rwTabAggr.Item("cu_codart")) & ", "
 						' In type "3", tt_grado holds the vineyard area instead of the grape
 						' grade, and tt_qualita is always 'O'.
-						sSQL = sSQL & CLN__STD.CDblSQL(dblSupviDoc) & ", 'O', " & CLN__STD.CStrSQL(rwTabAggr("an_descr1")) & ", "
+						sSQL = sSQL & CLN__STD.CDblSQL(intSuperficie) & ", 'O', " & CLN__STD.CStrSQL(rwTabAggr("an_descr1")) & ", "
 						sSQL = sSQL & CLN__STD.CStrSQL(rwTabAggr("an_descr2")) & ", " & CLN__STD.CStrSQL(rwTabAggr.Item("ar_descr")) & ", " & CLN__STD.CDblSQL(rwTabAggr("Netto")) & ");"
 						intRet = Execute(sSQL)
 
