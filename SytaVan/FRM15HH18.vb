@@ -275,7 +275,6 @@ Optional ByVal Ditta As String = "", Optional ByRef SharedControls As CLE__EVNT 
                         End If
                         If item.Name.LocalName = "BodyEaad" Or item.Name.LocalName = "BodyEad" Or item.Name.LocalName = "BodyEadEsad" Then
                             Dim indexProd As Integer = 0
-                            Dim gridRow As DataGridViewRow = Nothing
                             For Each headchid As XElement In item.Descendants()
                                 If headchid.Name.LocalName = "BodyRecordUniqueReference" Then
                                     indexProd = Convert.ToInt32(headchid.Value)
