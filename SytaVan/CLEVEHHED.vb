@@ -497,7 +497,6 @@ Partial Public Class CLEVEHHED
     ''' </summary>
     Public Overridable Function GeneraOrdine(dataord As Date, Serie As String, anno As Integer, ByRef OrdineInserito As String) As Boolean
         Dim lNumDoc As Integer
-        Dim i As Integer
 
         lNumDoc = 0
         ' Zero means numbering is not active for this type, series and year; in that case nothing
@@ -539,16 +538,13 @@ Partial Public Class CLEVEHHED
     ''' </summary>
     Public Overridable Function SettaTestata(numDoc As Integer, dataord As Date, Serie As String, anno As Integer) As Boolean
 
-        Dim nContoHhed As Integer, CampoTabella As Decimal
-        Dim nContoGsor As Integer, nCaumag As Integer, nNtraGsor As Integer
+        Dim nCaumag As Integer, nNtraGsor As Integer
         Dim nMagazz As Integer, nConto As Integer, nCaumagord As Integer, sTestci As String
-        Dim nProgDest As Integer = 0, nResp As Integer, nCodAge As Integer
-        Dim pdataInizio As String, pdataFine As String
+        Dim nProgDest As Integer = 0
         Dim oTrovato As Boolean
         Dim otb As New DataTable, oTbAna As New DataTable
         Dim nVal As Integer = 0 'v. funzione valuta 
         Dim sKeyRKOrdine As String
-        Dim ValutaAna As String
         Dim nCenCost As Integer
         Try
             ' Starts from the order entity's movement cause. The bill type table may replace it
@@ -692,20 +688,14 @@ Partial Public Class CLEVEHHED
     Public Overridable Function ScriviRigaDocDaEDI(i As Integer, t As mRecLIN, lNumDoc As Integer) As Boolean
 
         Dim nNum As Integer
-        Dim CampoTabella As Decimal, nContoNew As Integer, Errore As String
-        Dim nQtaresa As Decimal
         Dim sPagespe As String = ""
-        Dim sStringa As String = "", Sql As String, CodArt0 As String
-        Dim codart As String, Codclie As Integer
-        Dim oTrovato As Boolean
-        Dim Data As Date
-        Dim nMagUbi As Integer
+        Dim sStringa As String = "", Sql As String
+        Dim codart As String
         Dim nCaumag As Integer
         Dim nValuta As Integer = 0 'v. funzione valuta 
-        Dim iRigaNoVis As Integer
         Dim nMagazzord As Integer
-        Dim otb As New DataTable, nMagazz As Integer, nFirstTime As Integer, iLenDescart As Integer
-        Dim sTipoIvaOrd As String = "", sCodiva As String
+        Dim otb As New DataTable
+        Dim sTipoIvaOrd As String = ""
         Dim tb As New DataTable
 
         Try
