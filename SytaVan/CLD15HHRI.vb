@@ -635,17 +635,10 @@ Public Class CLD15HHRI
     ''' </summary>
     Public Overridable Function InserDatiTTHH0(ByVal lIITTstdb As Integer, ByVal strDitta As String, ByVal TipoStampa As String, ByVal TipoBF As String, ByVal datini As String, ByVal datfin As String, ByVal SommaDamigiane As Boolean) As Boolean
         Dim strSQL As String
-        Dim val As Integer
-        Dim sCodArtDam As String
-        Dim SommaCap As Decimal
-        Dim sSQL2 As String
         Dim dt As New DataTable
         Dim i As Integer = 0
         Dim y As Integer = 0
         Dim bRigheInserite As Boolean = False
-        Dim SommaCalo As Decimal
-        Dim SommaPren As Decimal
-        Dim SommaImbo As Decimal
         Dim sSQL3 As String = ""
         Dim ds As New DataSet
         Dim nSTDB As Integer = 0
