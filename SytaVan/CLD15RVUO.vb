@@ -23,7 +23,6 @@ Public Class CLD15RVUO
 
     Public Overridable Function InserDatiTTHH0(lIITTstdb As Integer, strDitta As String, ByVal TipoStampa As String, _
     ByVal datini As String, ByVal datfin As String) As Boolean
-        Dim lItemp As Integer
         Dim sSQL As String = ""
         Dim rsTemp As New DataTable
         Dim lProgRiga As Integer = 0
