@@ -29,7 +29,7 @@ Public Class FRM15ANST
     Public Overridable Sub InitControls()
         Dim o As Control = Me
         Dim dtTipoStampa, dtCodSelez As DataTable
-        Dim tmp, ris
+        Dim tmp
         InitControlsBeginEndInit(o, False)
         Try
             dtTipoStampa = New DataTable
