@@ -131,7 +131,6 @@ Partial Class FRM15FASO
     Public Overridable Sub InitControls()
         Dim dt As DataTable
         Dim ex As Exception
-        Dim Obj, ObjSender As Object
         Try
             '----------------------------------------------------------------------------------------------
             Try
