@@ -257,13 +257,12 @@ Public Class FRM15HHRC
     ''' unchanged to ReportPEInit for both reports.
     ''' </summary>
     Public Overridable Sub Stampa(ByVal nDestin As Integer)
-        Dim lResult As Integer, sFormula As String, sSql As String
+        Dim lResult As Integer, sSql As String
 
         Dim nIndex As Integer = 0, strReport As String = "", nRows As Integer = 0, sReportKey As String = "", _
                 MaskRpt As String = "", MaskPrd As String = "", Etichetta As String = "", DataA As String = "", sProvaDef As String = ""
 
 
-        Dim nStep As Integer
 
         Dim objProgess As Object
 
