@@ -380,9 +380,9 @@ Partial Public Class FRM15TRAT
 
             ' The report selects by company and by the year in edAnno only. The member filter does
             ' not narrow it.
-            strFormula = "{hhTrattenute.codditt} = " & ConvStrRpt(Me.oApp.Ditta)
+            strFormula = "{hhTrattenute.codditt} = " & ConvStrRpt(Me.DittaCorrente)
             strFormula = strFormula & " AND {hhTrattenute.tr_anno}=" & NTSCInt(Me.edAnno.Text).ToString
-            CrpeArgs = Me.oMenu.ReportPEInit(Me.oApp.Ditta, Me, "BS15TRAT", "Reports1", " ", 0, nDestin, PeRepNam, False, PeRepPath, False)
+            CrpeArgs = Me.oMenu.ReportPEInit(Me.DittaCorrente, Me, "BS15TRAT", "Reports1", " ", 0, nDestin, PeRepNam, False, PeRepPath, False)
             If CrpeArgs Is Nothing Then Exit Sub
 
             ' Each column of CrpeArgs from 1 upward is one report job. Row 0 holds the job number

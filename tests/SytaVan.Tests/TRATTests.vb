@@ -116,4 +116,17 @@ Public Class TRATTests
         Assert.Equal(2026, CInt(frm.grvTabe.NTSGetCurrentDataRow()!tr_anno))
         frm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub FormDiUnAltraDittaStampaQuellaDitta()
+        oCld.Execute("INSERT INTO tabanaz (codditt, tb_escomp) VALUES ('ALTRA', 2026)")
+        Dim frm As New FRM15TRAT
+        Assert.True(frm.Init(New CLE__MENU(oApp), Nothing, "ALTRA"))
+        frm.Show()
+        Dim strFile As String = IO.Path.Combine(oApp.RptDir, "reports.txt")
+        If IO.File.Exists(strFile) Then IO.File.Delete(strFile)
+        frm.Stampa(0)
+        Assert.Contains("selezione {hhTrattenute.codditt} = 'ALTRA'", IO.File.ReadAllText(strFile))
+        frm.Dispose()
+    End Sub
 End Class
