@@ -104,6 +104,7 @@ Public Class FRM15RDAA
         If Not oCle.Init(oApp, oScript, oMenu.oCleComm, "TABSCON", False, "", "") Then
             Return False
         End If
+        oCle.strDittaCorrente = DittaCorrente
 
         Return True
 
@@ -338,7 +339,7 @@ Public Class FRM15RDAA
             sTitolo = "Visualizzazione Stampa Registro Scarico DAA"
 
             sGroupName = "Reports1"
-            oRepo = oMenu.ReportPEInit(oApp.Ditta, Me, "BS15RDAA", sGroupName, " ", 0, nDestin, sReportName, False, sTitolo, False)
+            oRepo = oMenu.ReportPEInit(DittaCorrente, Me, "BS15RDAA", sGroupName, " ", 0, nDestin, sReportName, False, sTitolo, False)
 
             If oRepo Is Nothing Then Exit Sub
 
@@ -346,10 +347,10 @@ Public Class FRM15RDAA
             ' the text passed to CrpeResolveFormula.
             For i = 1 To UBound(oRepo, 2)
                 'Query di selezione
-                b = oMenu.PESetSelectionFormula(NTSCInt(oRepo(0, i)), CrpeResolveFormula(Me, oRepo(2, i), "{TTHHSTDAA.codditt} = " & ConvStrRpt(oApp.Ditta) & " AND {TTHHSTDAA.instid} = " & oCle.lIITT.ToString))
+                b = oMenu.PESetSelectionFormula(NTSCInt(oRepo(0, i)), CrpeResolveFormula(Me, oRepo(2, i), "{TTHHSTDAA.codditt} = " & ConvStrRpt(DittaCorrente) & " AND {TTHHSTDAA.instid} = " & oCle.lIITT.ToString))
 
 
-                b = oMenu.PESetFormula(NTSCInt(oRepo(0, i)), "DESAZ", ConvStrRpt(oApp.Ditta))
+                b = oMenu.PESetFormula(NTSCInt(oRepo(0, i)), "DESAZ", ConvStrRpt(DittaCorrente))
 
                 b = oMenu.PESetFormula(NTSCInt(oRepo(0, i)), "DADATA", ConvStrRpt(edDataInizio.Text))
                 b = oMenu.PESetFormula(NTSCInt(oRepo(0, i)), "ADATA", ConvStrRpt(edDataFine.Text))

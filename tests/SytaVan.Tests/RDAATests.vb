@@ -90,4 +90,24 @@ Public Class RDAATests
             Thread.CurrentThread.CurrentCulture = ci
         End Try
     End Sub
+
+    <Fact>
+    Public Sub FormDittaPassataDiversaDaQuellaDellApplicazione()
+        Dim oCld As CLD__BASE = NuovoDb()
+        For Each s As String In strDati
+            oCld.Execute(s)
+        Next
+        Dim oMenu As New CLE__MENU(New CLE__APP With {.Ditta = "ALTRA"})
+        Dim nLog As Long = If(File.Exists(oMenu.ReportLogFile), New FileInfo(oMenu.ReportLogFile).Length, 0)
+        Using frm As New FRM15RDAA
+            Assert.True(frm.Init(oMenu, Nothing, "PROVA"))
+            frm.Show()
+            Ctl(frm, "edDataInizio").Text = "01/03/2026"
+            Ctl(frm, "edDataFine").Text = "05/04/2026"
+            frm.Stampa(0)
+        End Using
+        Dim strLog As String = File.ReadAllText(oMenu.ReportLogFile).Substring(CInt(nLog))
+        Assert.Contains("selezione {TTHHSTDAA.codditt} = 'PROVA' AND {TTHHSTDAA.instid} = 1", strLog)
+        Assert.Contains("formula DESAZ = 'PROVA'", strLog)
+    End Sub
 End Class
