@@ -156,7 +156,7 @@ Public Class CLFMGARTI
         Dim bSuccess As Boolean = False
         Dim dr As DataRow = Nothing, drc() As DataRow = Nothing
         Try
-            ' Griglia 1 is TABHHPREN, 2 is TABHHMETR and 3 is TABHHVARI. TABHHPAPR has no case.
+            ' Griglia 1 is TABHHPREN, 2 is TABHHMETR, 3 is TABHHVARI and 4 is TABHHPAPR.
             ' Any other number returns True without touching any row.
             Select Case Griglia
                 Case 1
@@ -170,6 +170,9 @@ Public Class CLFMGARTI
                     dr.RejectChanges()
                 Case 3
                     dr = (dsShared.Tables("TABHHVARI").Select(strFilter))(nRow)
+                    dr.RejectChanges()
+                Case 4
+                    dr = (dsShared.Tables("TABHHPAPR").Select(strFilter))(nRow)
                     dr.RejectChanges()
             End Select
             bSuccess = True

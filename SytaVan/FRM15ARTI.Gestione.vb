@@ -465,8 +465,8 @@ Partial Public Class FRM15ARTI
                 If grvPraticheEnologiche.Focused Then
                     If Not grvPraticheEnologiche.NTSRipristinaRigaCorrenteBefore(dcPraticheEnologiche, True) Then Exit Sub
                     ' The first argument picks the grid for RecordRipristina: 1 for practices, 2
-                    ' for traditional mentions, 3 for varieties. NTSRipristinaRigaCorrenteAfter
-                    ' runs only when RecordRipristina returns True.
+                    ' for traditional mentions, 3 for varieties, 4 for countries of origin.
+                    ' NTSRipristinaRigaCorrenteAfter runs only when RecordRipristina returns True.
                     If CType(oCleArti, CLFMGARTI).RecordRipristina(1, dcPraticheEnologiche.Position, dcPraticheEnologiche.Filter) Then
                         grvPraticheEnologiche.NTSRipristinaRigaCorrenteAfter()
                     End If
@@ -485,7 +485,7 @@ Partial Public Class FRM15ARTI
                 End If
                 If grvPaesiProvenienza.Focused Then
                     If Not grvPaesiProvenienza.NTSRipristinaRigaCorrenteBefore(dcPaesiProvenienza, True) Then Exit Sub
-                    If CType(oCleArti, CLFMGARTI).RecordRipristina(3, dcPaesiProvenienza.Position, dcPaesiProvenienza.Filter) Then
+                    If CType(oCleArti, CLFMGARTI).RecordRipristina(4, dcPaesiProvenienza.Position, dcPaesiProvenienza.Filter) Then
                         grvPaesiProvenienza.NTSRipristinaRigaCorrenteAfter()
                     End If
                 End If

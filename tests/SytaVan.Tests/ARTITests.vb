@@ -87,4 +87,20 @@ Public Class ARTITests
         frm.Close()
         Assert.Equal("S|CHARMAT|BRUT", String.Join("|", oCld.OpenRecordset("SELECT ar_hhtipoart, ar_hhmetodospu, ar_hhnaturaspu FROM artico").Rows(0).ItemArray))
     End Sub
+
+    <Fact>
+    Public Sub RipristinaRigaDelPaeseDiProvenienza()
+        HostDbProva.NuovoDb().Execute("INSERT INTO artico (codditt, ar_codart, ar_descr) VALUES ('PROVA', 'VINO03', 'Vino'); INSERT INTO tabhhpapr VALUES ('PROVA', 'VINO03', 'IT')")
+        Dim oApp As New CLE__APP With {.Ditta = "PROVA"}
+        Dim frm As FRM15ARTI = HostStart.ApriForm(New CLE__MENU(oApp), "FRM15ARTI", "VINO03")
+        frm.Show()
+        CType(frm.NtsTabPage6.Parent, NTSTabControl).SelectedTabPage = frm.NtsTabPage6
+        frm.grvPaesiProvenienza.Focus()
+        Application.DoEvents()
+        frm.dsArti.Tables("TABHHPAPR").Rows(0)!pp_codhhpp = "FR"
+        ' with the countries grid focused, "Ripristina riga" puts the country back
+        oApp.Risposte.Enqueue(DialogResult.Yes)
+        frm.tlbRecordRipristina_ItemClick(Nothing, Nothing)
+        Assert.Equal("IT", CStr(frm.dsArti.Tables("TABHHPAPR").Rows(0)!pp_codhhpp))
+    End Sub
 End Class
