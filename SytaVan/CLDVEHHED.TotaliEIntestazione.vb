@@ -258,9 +258,9 @@ Partial Public Class CLDVEHHED
             strOut &= PARTITAIVACLIENTE.PadRight(35)
             strOut &= "ZZ".PadRight(4)
             strOut &= Space(14)
-            ' Only type "B" emits INVOIC, the number and the date. For any other type those 49
-            ' characters are left out, so the record is 119 characters long instead of 168.
-            If NTSCStr(rw("tm_tipork")) = "B" Then 'fatture
+            ' Types "B", "D" and "£" emit INVOIC, the number and the date. For any other type those
+            ' 49 characters are left out, so the record is 119 characters long instead of 168.
+            If NTSCStr(rw("tm_tipork")) = "B" OrElse NTSCStr(rw("tm_tipork")) = "D" OrElse NTSCStr(rw("tm_tipork")) = "£" Then 'fatture
                 strOut &= "INVOIC"
                 If NTSCStr(rw("tm_alffat")).Trim <> "" Then
                     ' "N0" adds digit grouping, which is then stripped on the assumption that "."

@@ -72,6 +72,7 @@ Public Class VEHHEDTests
         Assert.Equal("2", Esporta(0))
         Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
         Assert.Equal(2, righe.Count(Function(r) r.StartsWith("BGM01234560789")))
+        Assert.Contains(righe, Function(r) r.StartsWith("BGM01234560789") AndAlso r.Contains("INVOIC16" & Space(33) & "20261210"))
         Assert.Equal(3, righe.Count(Function(r) r.StartsWith("DET")))
         Assert.Contains(righe, Function(r) r.StartsWith("TMA+000000000122000"))
     End Sub
