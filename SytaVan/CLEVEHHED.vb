@@ -9,6 +9,8 @@ Partial Public Class CLEVEHHED
 
     '---------------------------------------------------------------------------------------
     Private mTipoRKImpegno As String = "R"
+    ' Order number (BGM) whose document GeneraOrdine is building; SettaTestata reads its records.
+    Private mOrdineEDI As String = ""
 
 #Region "Definizione strutture tracciato ORDINI HHED"
     ''' <summary>
@@ -491,50 +493,53 @@ Partial Public Class CLEVEHHED
     End Function
 
     ''' <summary>
-    ''' Creates one customer order from the lists filled by LetturaFileEDI, and must run after it on
-    ''' the same instance. It takes the next number, opens a new document, fills the header, adds
-    ''' each LIN as a body row and saves.
+    ''' Creates one customer order for each BGM in the lists filled by LetturaFileEDI, and must run
+    ''' after it on the same instance. For each order it takes the next number, opens a new
+    ''' document, fills the header, adds the order's LIN records as body rows and saves.
     ''' </summary>
     Public Overridable Function GeneraOrdine(dataord As Date, Serie As String, anno As Integer, ByRef OrdineInserito As String) As Boolean
         Dim lNumDoc As Integer
 
-        lNumDoc = 0
-        ' Zero means numbering is not active for this type, series and year; in that case nothing
-        ' is created.
-        lNumDoc = oCleGsor.LegNuma(mTipoRKImpegno, Serie, anno) 'LA NUMERAZIONE RIMANE LA STESSA PER FATTURE E BOLLE 
-        If lNumDoc = 0 Then
-            MyBase.ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128699231787692325, "Prima di creare un nuovo documento è necessario attivare la numerazione del documento")))
-            Return False
-        End If
-        ' The number from LegNuma is raised by one before use, so 41 becomes 42.
-        lNumDoc += 1
-        oCleGsor.ApriOrdine(strDittaCorrente, True, mTipoRKImpegno, anno, Serie, 0, dsShared)
-        Call oCleGsor.NuovoDocumento(strDittaCorrente, mTipoRKImpegno, anno, Serie, lNumDoc, "")
-        oCleGsor.bInNuovoDocSilent = True
-        ' If it fails, no rows are added and no save is attempted.
-        If Not SettaTestata(lNumDoc, dataord, Serie, anno) Then Return False
+        For Each bgm In mBGM
+            mOrdineEDI = bgm.A01_NUMDOC
+            lNumDoc = 0
+            ' Zero means numbering is not active for this type, series and year; in that case nothing
+            ' is created.
+            lNumDoc = oCleGsor.LegNuma(mTipoRKImpegno, Serie, anno) 'LA NUMERAZIONE RIMANE LA STESSA PER FATTURE E BOLLE 
+            If lNumDoc = 0 Then
+                MyBase.ThrowRemoteEvent(New NTSEventArgs("", oApp.Tr(Me, 128699231787692325, "Prima di creare un nuovo documento è necessario attivare la numerazione del documento")))
+                Return False
+            End If
+            ' The number from LegNuma is raised by one before use, so 41 becomes 42.
+            lNumDoc += 1
+            oCleGsor.ApriOrdine(strDittaCorrente, True, mTipoRKImpegno, anno, Serie, 0, dsShared)
+            Call oCleGsor.NuovoDocumento(strDittaCorrente, mTipoRKImpegno, anno, Serie, lNumDoc, "")
+            oCleGsor.bInNuovoDocSilent = True
+            ' If it fails, no rows are added and no save is attempted.
+            If Not SettaTestata(lNumDoc, dataord, Serie, anno) Then Return False
 
 
-        ' Every LIN record in the file goes into this one document, whatever its A01_NUMDOC. The
-        ' stored line number is passed as the row number. A row rejected on save is removed inside
-        ' ScriviRigaDocDaEDI and the loop goes on.
-        For Each rcd In mLIN
-            ScriviRigaDocDaEDI(rcd.A02_NUMRIGA, rcd, lNumDoc)
+            ' Only the LIN records of this order (same A01_NUMDOC) go into this document. The
+            ' stored line number is passed as the row number. A row rejected on save is removed
+            ' inside ScriviRigaDocDaEDI and the loop goes on.
+            For Each rcd In mLIN.FindAll(Function(f) f.A01_NUMDOC = bgm.A01_NUMDOC)
+                ScriviRigaDocDaEDI(rcd.A02_NUMRIGA, rcd, lNumDoc)
+            Next
+
+            ' If saving fails, OrdineInserito is left as it was (the order saved before, if any).
+            If Not oCleGsor.SalvaOrdine("N") Then
+                LogWrite(oApp.Tr(Me, 128843594045134000, "Ordine non salvato"), True)
+                Return False
+            End If
+            OrdineInserito = "INSERITO IMPEGNO CLIENTE N. " & lNumDoc.ToString
         Next
-
-        ' If saving fails, OrdineInserito is left unchanged.
-        If Not oCleGsor.SalvaOrdine("N") Then
-            LogWrite(oApp.Tr(Me, 128843594045134000, "Ordine non salvato"), True)
-            Return False
-        End If
-        OrdineInserito = "INSERITO IMPEGNO CLIENTE N. " & lNumDoc.ToString
         Return True
 
     End Function
     ''' <summary>
-    ''' Fills row 0 of oCleGsor.dttET from the customer master data and the first BGM, NAI, NAD and
-    ''' DTM records. Each of those lists needs at least one record. An empty list throws here; the
-    ''' error ends in GestErr and the function returns False.
+    ''' Fills row 0 of oCleGsor.dttET from the customer master data and the BGM, NAI, NAD and DTM
+    ''' records of order mOrdineEDI. Each of those lists needs a record of that order. A missing one
+    ''' throws here; the error ends in GestErr and the function returns False.
     ''' </summary>
     Public Overridable Function SettaTestata(numDoc As Integer, dataord As Date, Serie As String, anno As Integer) As Boolean
 
@@ -547,6 +552,10 @@ Partial Public Class CLEVEHHED
         Dim sKeyRKOrdine As String
         Dim nCenCost As Integer
         Try
+            Dim iBGM As Integer = mBGM.FindIndex(Function(f) f.A01_NUMDOC = mOrdineEDI)
+            Dim iNAI As Integer = mNAI.FindIndex(Function(f) f.A01_NUMDOC = mOrdineEDI)
+            Dim iNAD As Integer = mNAD.FindIndex(Function(f) f.A01_NUMDOC = mOrdineEDI)
+            Dim iDTM As Integer = mDTM.FindIndex(Function(f) f.A01_NUMDOC = mOrdineEDI)
             ' Starts from the order entity's movement cause. The bill type table may replace it
             ' below.
             nCaumag = oCleGsor.nPeveCaumag
@@ -586,19 +595,19 @@ Partial Public Class CLEVEHHED
             ' Only the qualifier "VA" is handled: the customer account is the ANAGRA record whose
             ' VAT number equals the invoice party code. Any other qualifier throws and stops the
             ' header.
-            If mNAI(0).C03_QCODFATT.Trim = "VA" Then
-                nConto = NTSCInt(oCldHhed.GetCampoTabella("ANAGRA", "an_conto", "an_pariva=" & CStrSQL(mNAI(0).C02_CODFATT.Trim)))
+            If mNAI(iNAI).C03_QCODFATT.Trim = "VA" Then
+                nConto = NTSCInt(oCldHhed.GetCampoTabella("ANAGRA", "an_conto", "an_pariva=" & CStrSQL(mNAI(iNAI).C02_CODFATT.Trim)))
                 oTrovato = oCldHhed.ValCodiceDb(NTSCStr(nConto), strDittaCorrente, "ANAGRA", "N", "", oTbAna)
             Else
-                Throw New NTSException(GestError(New Exception("Tipo cliente non gestito:" & mNAI(0).C03_QCODFATT), Me, "", oApp.InfoError, "", False))
+                Throw New NTSException(GestError(New Exception("Tipo cliente non gestito:" & mNAI(iNAI).C03_QCODFATT), Me, "", oApp.InfoError, "", False))
             End If
             ' Only the qualifier "92" is handled. The destination is the DESTDIV record of this
             ' customer whose dd_turno equals the delivery code, so nConto must already be
             ' resolved.
-            If mNAD(0).C03_QCODCONS.Trim = "92" Then
-                nProgDest = NTSCInt(oCldHhed.GetCampoTabella("DESTDIV", "dd_coddest", "dd_turno=" & CStrSQL(mNAD(0).C02_CODCONS.Trim) & " and dd_conto=" & nConto))
+            If mNAD(iNAD).C03_QCODCONS.Trim = "92" Then
+                nProgDest = NTSCInt(oCldHhed.GetCampoTabella("DESTDIV", "dd_coddest", "dd_turno=" & CStrSQL(mNAD(iNAD).C02_CODCONS.Trim) & " and dd_conto=" & nConto))
             Else
-                Throw New NTSException(GestError(New Exception("Tipo destinazione non gestito:" & mNAD(0).C03_QCODCONS), Me, "", oApp.InfoError, "", False))
+                Throw New NTSException(GestError(New Exception("Tipo destinazione non gestito:" & mNAD(iNAD).C03_QCODCONS), Me, "", oApp.InfoError, "", False))
             End If
 
             nNtraGsor = 0
@@ -645,7 +654,7 @@ Partial Public Class CLEVEHHED
             oCleGsor.dttET.Rows(0)("et_vettor") = 0
             ' The DTM date is YYYYMMDD. It is rearranged to DD/MM/YYYY before conversion:
             ' characters 7-8 become the day, 5-6 the month and 1-4 the year.
-            oCleGsor.dttET.Rows(0)("et_datcons") = NTSCDate(Right(mDTM(0).C02_DATACONS, 2) & "/" & Mid(mDTM(0).C02_DATACONS, 5, 2) & "/" & Left(mDTM(0).C02_DATACONS, 4))
+            oCleGsor.dttET.Rows(0)("et_datcons") = NTSCDate(Right(mDTM(iDTM).C02_DATACONS, 2) & "/" & Mid(mDTM(iDTM).C02_DATACONS, 5, 2) & "/" & Left(mDTM(iDTM).C02_DATACONS, 4))
 
             oCleGsor.dttET.Rows(0)("et_aspetto") = " "
             oCleGsor.dttET.Rows(0)("et_caustra") = nCaumag
@@ -669,8 +678,8 @@ Partial Public Class CLEVEHHED
             oCleGsor.dttET.Rows(0)("et_contfatt") = 0
             oCleGsor.dttET.Rows(0)("et_cambio") = 0
             ' Same YYYYMMDD to DD/MM/YYYY rearrangement, applied to the BGM document date.
-            oCleGsor.dttET.Rows(0)("et_datpar") = NTSCDate(Right(mBGM(0).C10_DATADOC, 2) & "/" & Mid(mBGM(0).C10_DATADOC, 5, 2) & "/" & Left(mBGM(0).C10_DATADOC, 4))
-            oCleGsor.dttET.Rows(0)("et_riferim") = mBGM(0).C09_NUMDOC
+            oCleGsor.dttET.Rows(0)("et_datpar") = NTSCDate(Right(mBGM(iBGM).C10_DATADOC, 2) & "/" & Mid(mBGM(iBGM).C10_DATADOC, 5, 2) & "/" & Left(mBGM(iBGM).C10_DATADOC, 4))
+            oCleGsor.dttET.Rows(0)("et_riferim") = mBGM(iBGM).C09_NUMDOC
 
             Return True
 

@@ -117,4 +117,35 @@ Public Class VEHHEDTests
             Thread.CurrentThread.CurrentCulture = oCult
         End Try
     End Sub
+
+    <Fact>
+    Public Sub OrdersFileWithTwoOrdersMakesTwoOrders()
+        Dim oCld As CLD__BASE = Dati("1")
+        oCld.Execute("INSERT INTO tabnuma (codditt, tb_numtipo, tb_numserie, tb_numcodl, tb_numval) VALUES ('PROVA', 'R', ' ', 2026, 41)")
+        ' the schema lacks td_datdoc and types td_subcommeca int, SettaTestata writes a date and " "
+        For Each s As String In {"ADD COLUMN td_datdoc datetime", "DROP COLUMN td_subcommeca", "ADD COLUMN td_subcommeca varchar(255)"}
+            oCld.Execute("ALTER TABLE testord " & s)
+        Next
+        oCld.Execute("INSERT INTO barcode (codditt, bc_code, bc_codart) VALUES ('PROVA', '8001', 'BARB75')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_unmis, ar_codiva) VALUES ('PROVA', 'BARB75', 'NR', 22)")
+        Dim r = Function(w As Integer(), v As String()) String.Concat(w.Select(Function(n, i) If(i < v.Length, v(i), "").PadRight(n)))
+        Dim strFile As String = Path.GetTempFileName(), righe As New List(Of String)
+        For Each strOrd As String In {"ORD1", "ORD2"}
+            righe.Add(r({3, 35, 4, 14, 35, 4, 14, 6, 35, 8, 4, 3, 3, 3}, {"BGM", "", "", "", "", "", "", "", strOrd, "20261201"}))
+            righe.Add(r({3, 17, 3, 70, 70, 35, 9, 9, 3}, {"NAI", "04916380159", "VA"}))
+            righe.Add(r({3, 17, 3, 70, 70, 35, 9, 9, 3}, {"NAD", "1", "92"}))
+            righe.Add(r({3, 8, 4, 3, 8, 4, 3}, {"DTM", "20261210"}))
+            righe.Add(r({3, 6, 35, 3, 35, 35, 35, 35, 3, 15, 3, 15, 3, 3, 15, 3, 15, 3, 15, 3, 3}, {"LIN", "1", "", "", "8001", "", "", "Barbera", "", "12000", "", "", "", "", "6000"}))
+        Next
+        File.WriteAllLines(strFile, righe)
+        Using frm As FRMVEHHED = CType(HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRMVEHHED"), FRMVEHHED)
+            Dim strMsg As String = ""
+            Assert.True(frm.oCleHhed.LetturaFileEDI(strFile))
+            Assert.True(frm.oCleHhed.GeneraOrdine(Today, " ", 2026, strMsg))
+            Assert.Equal("INSERITO IMPEGNO CLIENTE N. 43", strMsg)
+        End Using
+        ' one order for each BGM, with its own reference and line
+        Dim dt As DataTable = oCld.OpenRecordset("SELECT td_numord, td_riferim, (SELECT COUNT(*) FROM movord WHERE mo_numord = td_numord) AS n FROM testord ORDER BY td_numord")
+        Assert.Equal({"42 ORD1 1", "43 ORD2 1"}, dt.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & Trim(x(1)) & " " & x(2)))
+    End Sub
 End Class
