@@ -597,7 +597,7 @@ Public Class CLD15COFA
 
                     ' A single document whose partita already has schedules stops the whole run.
                     ' The transaction is rolled back, the jump skips all remaining invoices and
-                    ' self-invoices, and the method still returns True.
+                    ' self-invoices, and the note is shown as the error that makes it return False.
                     If Not Res Then
                         TestoNote = TestoNote & "Documento " & AlfDoc & NumDoc & " non elaborabile/rielaborabile. " &
                                     "Già presenti scadenze e/o saldi di scadenze sulla relativa partita " & vbCrLf
@@ -922,6 +922,7 @@ Public Class CLD15COFA
 
             dbConn.Close()
 FineElabora:
+            If TestoNote <> "" Then Throw New NTSException(TestoNote)
 
             Elabora = True
 

@@ -47,6 +47,10 @@ Public Class COFATests
         ' posted once: a second run finds nothing left to post
         Assert.True(oCofa.Elabora("PROVA", 2026, 61, 60, 4001, "1", False, True, New Date(2026, 12, 31)))
         Assert.Equal(3, oCld.OpenRecordset("SELECT * FROM prinot").Rows.Count)
+        ' posted again by hand: its schedule stops the run, and the caller is told
+        oCld.Execute("UPDATE hhtestatafatture SET ft_datreg = '2099-12-31 00:00:00'")
+        Assert.False(oCofa.Elabora("PROVA", 2026, 61, 60, 4001, "1", False, True, New Date(2026, 12, 31)))
+        Assert.Contains(CLE__APP.AppCorrente.Messaggi, Function(m) m.Contains("Documento  5 non elaborabile"))
     End Sub
 
     <Fact>
