@@ -176,8 +176,9 @@ Public Class CLD15COFA
     End Function
 
     ''' <summary>
-    ''' Returns the first value of NomeCampo as text, or "" when there are no rows, the value is
-    ''' null, or an error occurs. All three arguments are pasted into the SQL text unchanged.
+    ''' Returns the first value of NomeCampo as text, or "" when there are no rows or the value is
+    ''' null. An error is passed on to the caller. All three arguments are pasted into the SQL
+    ''' text unchanged.
     ''' </summary>
     Public Overridable Function GetCampoTabella(ByVal NomeTabella As String, ByVal NomeCampo As String, ByVal ClausolaWhere As String, ByVal dbConn As DbConnection) As String
         Dim StrSQL As String = ""
@@ -198,10 +199,10 @@ Public Class CLD15COFA
 
         Catch ex As Exception
             ' A failed lookup rolls back whatever transaction the caller has open, not just this
-            ' query.
+            ' query, so the caller must stop too.
             If IsInTrans Then AnnullaTrans()
             CLN__STD.GestErr(ex, Me, StrSQL)
-            GetCampoTabella = ""
+            Throw
         End Try
 
     End Function
@@ -209,7 +210,7 @@ Public Class CLD15COFA
     ''' <summary>
     ''' Returns False when the account manages schedules (an_scaden "S") and scaden already holds
     ''' rows with sc_integr 'N' for the same year, series and number of the partita. Accounts
-    ''' without schedule management always pass.
+    ''' without schedule management always pass. An error also returns False.
     ''' </summary>
     Public Overridable Function TestNewDoc(ByVal strDitta As String, ByVal lConto As Integer, ByVal nAnnpar As Integer,
                         ByVal lNumpar As Integer, ByVal strAlfpar As String, ByVal dbConn As DbConnection) As Boolean
@@ -235,6 +236,7 @@ Public Class CLD15COFA
                 End If
             End If
         Catch ex As Exception
+            TestNewDoc = False
             CLN__STD.GestErr(ex, Me, strSQL)
         End Try
 

@@ -54,6 +54,14 @@ Public Class COFATests
     End Sub
 
     <Fact>
+    Public Sub FailedLookupStopsThePosting()
+        oCld.Execute("DROP TABLE tabpaga")   ' the schedule's payment lookup fails
+        Assert.False(oCofa.Elabora("PROVA", 2026, 61, 60, 4001, "1", False, True, New Date(2026, 12, 31)))
+        Assert.Empty(oCld.OpenRecordset("SELECT * FROM prinot").Rows)
+        Assert.Empty(oCld.OpenRecordset("SELECT * FROM scaden").Rows)
+    End Sub
+
+    <Fact>
     Public Sub SelfInvoicePostingIsKept()
         oCld.Execute("INSERT INTO tabcauc (codditt, tb_codcauc, tb_descauc, tb_tipreg, tb_contiva) VALUES ('PROVA', 61, 'Autofattura socio', 'A', 3002)")
         oCld.Execute("INSERT INTO hhtestatafatture (ID, codditt, ft_anno, ft_acconto, ft_tipo, ft_numdoc, ft_serie, ft_datdoc, ft_datreg, ft_codana, ft_imponibile, ft_imponibile_totale, ft_iva, ft_totale, ft_codiva, ft_aliquota) VALUES " &
