@@ -171,7 +171,7 @@ Public Class CLD15RECS
                             ' progressive counters and the period is reset.
                             EseguiElaborazione = CreazioneTabellaRiepilogo(lIITTrecs, sDitta, 0, dbconn)
                             If EseguiElaborazione Then
-                                EseguiElaborazione = AggiornaParzialiVitigni(sDitta, dbconn)
+                                EseguiElaborazione = AggiornaParzialiVitigni(lIITTrecs, sDitta, dbconn)
                             End If
                         End If
                         If EseguiElaborazione Then
@@ -361,7 +361,7 @@ Public Class CLD15RECS
 
     End Function
 
-    Public Function AggiornaParzialiVitigni(ByVal sDitta As String, ByVal dbconn As DbConnection) As Boolean
+    Public Function AggiornaParzialiVitigni(ByVal lIITTrecs As Integer, ByVal sDitta As String, ByVal dbconn As DbConnection) As Boolean
         Dim sSQL As String = ""
         Dim lRecs As Integer = 0
         AggiornaParzialiVitigni = True
@@ -371,8 +371,8 @@ Public Class CLD15RECS
             ' progressive counters are left unchanged.
             sSQL = "UPDATE TABHHVI SET TABHHVI.tb_carper = tabhhvi.tb_carper + tthhstmr.tt_carico * 100, TABHHVI.tb_scarper = tabhhvi.tb_scarper + tthhstmr.tt_scarico * 100"
             sSQL = sSQL & " FROM TABHHVI"
-            sSQL = sSQL & " INNER JOIN TTHHSTMR ON TABHHVI.tb_codhhvi = TTHHSTMR.tt_codviti "
-            sSQL = sSQL & " WHERE TABHHVI.codditt = " & CStrSQL(sDitta)
+            sSQL = sSQL & " INNER JOIN TTHHSTMR ON TABHHVI.tb_codhhvi = TTHHSTMR.tt_codviti and TABHHVI.tb_codmaga = TTHHSTMR.tt_codmaga and TABHHVI.codditt = TTHHSTMR.codditt"
+            sSQL = sSQL & " WHERE instid = " & lIITTrecs.ToString & " AND TABHHVI.codditt = " & CStrSQL(sDitta)
 
             lRecs = Me.Execute(sSQL,, dbconn)
             If lRecs = -1 Then

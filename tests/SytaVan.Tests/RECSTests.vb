@@ -56,6 +56,17 @@ Public Class RECSTests
     End Sub
 
     <Fact>
+    Public Sub DefinitivaSenzaRiepilogoSommaSoloLaPropriaElaborazione()
+        Prova(Sub(frm, oApp, oCld)
+                  ' this run (7): variety 10 in warehouse 1; an earlier run (99) and warehouse 2 hold variety 11
+                  oCld.Execute("INSERT INTO tthhstmr (codditt, instid, tt_codviti, tt_carico, tt_scarico, tt_codmaga) VALUES " &
+                               "('PROVA', 7, 10, 2, 1, 1), ('PROVA', 99, 11, 5, 0, 1), ('PROVA', 7, 11, 3, 0, 2)")
+                  Assert.True(frm.oCleRecs.oCldRecs.AggiornaParzialiVitigni(7, "PROVA", Nothing))
+                  Assert.Equal("300|120|50|10", Valore(oCld, "SELECT group_concat(CAST(tb_carper AS INT) || '|' || CAST(tb_scarper AS INT), '|') FROM (SELECT * FROM tabhhvi ORDER BY tb_codhhvi)"))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StampaSiFermaAllaStoredProcedure()
         Prova(Sub(frm, oApp, oCld)
                   ' nothing chosen: refused
