@@ -671,7 +671,7 @@ Public Class CLD15TELE
                             End If
                             Prodotto.Biologico = CLN__STD.NTSCStr(.Item("ar_hhcodbiologico"))
                             Prodotto.CodTenoreZucch = CLN__STD.NTSCStr(.Item("ar_hhcodtenorezucchero"))
-                            sSQL = "select * from TABHHPREN where pe_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
+                            sSQL = "select * from TABHHPREN where codditt=" & CLN__STD.CStrSQL(.Item("codditt")) & " and pe_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
                             dtAnaPe = OpenRecordset(sSQL)
                             If dtAnaPe.Rows.Count > 0 Then
                                 For Each rpe As DataRow In dtAnaPe.Rows

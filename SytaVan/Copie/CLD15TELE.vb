@@ -360,13 +360,13 @@ Public Class CLD15TELE
 
     End Function
 
-    Public Overridable Sub ProdottoPraticheEnologiche(Codart As String, ByRef prod As cAnagraficaProdotto)
+    Public Overridable Sub ProdottoPraticheEnologiche(strDitta As String, Codart As String, ByRef prod As cAnagraficaProdotto)
         Dim SQL As String = ""
         Dim cTmpDT As DataTable
         Dim rw As DataRow
 
         Try
-            SQL = "SELECT * FROM TABHHPREN WHERE pe_codart=" & CStrSQL(Codart)
+            SQL = "SELECT * FROM TABHHPREN WHERE codditt=" & CStrSQL(strDitta) & " AND pe_codart=" & CStrSQL(Codart)
             cTmpDT = OpenRecordset(SQL)
 
             If cTmpDT.Rows.Count > 0 Then
