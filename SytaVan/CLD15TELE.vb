@@ -648,7 +648,7 @@ Public Class CLD15TELE
                                 Prodotto.PaesiProvenienza.Add("380")
                             End If
                             Prodotto.CodZonaViticola = CLN__STD.NTSCStr(.Item("ar_hhcodzonaviticola"))
-                            sSQL = "select * from TABHHVARI where vr_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
+                            sSQL = "select * from TABHHVARI where codditt=" & CLN__STD.CStrSQL(.Item("codditt")) & " and vr_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
                             dtAnaVari = OpenRecordset(sSQL)
                             If dtAnaVari.Rows.Count > 0 Then
                                 For Each rVa As DataRow In dtAnaVari.Rows

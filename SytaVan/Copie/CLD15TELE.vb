@@ -407,14 +407,14 @@ Public Class CLD15TELE
 
     End Sub
 
-    Public Overridable Sub ProdottoVarieta(Codart As String, ByRef prod As cAnagraficaProdotto)
+    Public Overridable Sub ProdottoVarieta(strDitta As String, Codart As String, ByRef prod As cAnagraficaProdotto)
         Dim SQL As String = ""
         Dim cTmpDT As DataTable
         Dim rw As DataRow
         Dim cVar As cVarieta
 
         Try
-            SQL = "SELECT * FROM TABHHVARI WHERE vr_codart=" & CStrSQL(Codart)
+            SQL = "SELECT * FROM TABHHVARI WHERE codditt=" & CStrSQL(strDitta) & " AND vr_codart=" & CStrSQL(Codart)
             cTmpDT = OpenRecordset(SQL)
 
             If cTmpDT.Rows.Count > 0 Then
