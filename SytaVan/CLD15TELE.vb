@@ -636,7 +636,7 @@ Public Class CLD15TELE
                             Prodotto.CodEbacchus = CLN__STD.NTSCStr(.Item("ar_hhcodEbacchus"))
                             Prodotto.OrigineUve = CLN__STD.NTSCStr(.Item("ar_hhorigineuve"))
                             Prodotto.Provenienza = CLN__STD.NTSCStr(.Item("ar_hhprovenienza"))
-                            sSQL = "select * from TABHHPAPR where pp_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
+                            sSQL = "select * from TABHHPAPR where codditt=" & CLN__STD.CStrSQL(.Item("codditt")) & " and pp_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
                             dtAnaPap = OpenRecordset(sSQL)
                             If dtAnaPap.Rows.Count > 0 Then
                                 ' Without country rows a single fixed default code is added, so
@@ -662,7 +662,7 @@ Public Class CLD15TELE
                             Prodotto.CodSottozona = CLN__STD.NTSCStr(.Item("ar_hhcodsottozona"))
                             Prodotto.CodVigna = CLN__STD.NTSCStr(.Item("ar_hhcodvigna"))
                             Prodotto.CodColore = CLN__STD.NTSCStr(.Item("ar_hhcodcolore"))
-                            sSQL = "select * from TABHHMETR where mt_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
+                            sSQL = "select * from TABHHMETR where codditt=" & CLN__STD.CStrSQL(.Item("codditt")) & " and mt_codart=" & CLN__STD.CStrSQL(.Item("mm_codart"))
                             dtAnaMetr = OpenRecordset(sSQL)
                             If dtAnaMetr.Rows.Count > 0 Then
                                 For Each rme As DataRow In dtAnaMetr.Rows

@@ -386,13 +386,13 @@ Public Class CLD15TELE
 
     End Sub
 
-    Public Overridable Sub ProdottoMenzioniTradizionali(Codart As String, ByRef prod As cAnagraficaProdotto)
+    Public Overridable Sub ProdottoMenzioniTradizionali(strDitta As String, Codart As String, ByRef prod As cAnagraficaProdotto)
         Dim SQL As String = ""
         Dim cTmpDT As DataTable
         Dim rw As DataRow
 
         Try
-            SQL = "SELECT * FROM TABHHMETR WHERE mt_codart=" & CStrSQL(Codart)
+            SQL = "SELECT * FROM TABHHMETR WHERE codditt=" & CStrSQL(strDitta) & " AND mt_codart=" & CStrSQL(Codart)
             cTmpDT = OpenRecordset(SQL)
 
             If cTmpDT.Rows.Count > 0 Then
@@ -432,13 +432,13 @@ Public Class CLD15TELE
 
     End Sub
 
-    Public Overridable Sub ProdottoPaesiProvenienza(Codart As String, ByRef prod As cAnagraficaProdotto)
+    Public Overridable Sub ProdottoPaesiProvenienza(strDitta As String, Codart As String, ByRef prod As cAnagraficaProdotto)
         Dim SQL As String = ""
         Dim cTmpDT As DataTable
         Dim rw As DataRow
 
         Try
-            SQL = "SELECT * FROM TABHHPAPR WHERE pp_codart=" & CStrSQL(Codart)
+            SQL = "SELECT * FROM TABHHPAPR WHERE codditt=" & CStrSQL(strDitta) & " AND pp_codart=" & CStrSQL(Codart)
             cTmpDT = OpenRecordset(SQL)
 
             If cTmpDT.Rows.Count > 0 Then

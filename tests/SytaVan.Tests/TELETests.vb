@@ -69,8 +69,9 @@ Public Class TELETests
     <Fact>
     Public Sub RegistroSuFileScriveLXmlEPoiSiFermaAlBloccoNote()
         oCld.Execute("UPDATE movmag SET mm_quant = 1.005 WHERE mm_codart = 'VINO2'")
-        ' another company's article VINO1: its practice and variety are not VINO1's here
-        oCld.Execute("INSERT INTO tabhhpren VALUES ('ALTRA', 'VINO1', '77'); INSERT INTO tabhhvari VALUES ('ALTRA', 'VINO1', 'ZZ9', 40)")
+        ' another company's article VINO1: its practice, variety, mention and country are not VINO1's here
+        oCld.Execute("INSERT INTO tabhhpren VALUES ('ALTRA', 'VINO1', '77'); INSERT INTO tabhhvari VALUES ('ALTRA', 'VINO1', 'ZZ9', 40); " &
+                     "INSERT INTO tabhhmetr VALUES ('ALTRA', 'VINO1', 'MT9'); INSERT INTO tabhhpapr VALUES ('ALTRA', 'VINO1', '250')")
         Dim oTele As Object = Tele()
         Dim l As New List(Of String), strLog As String = "", strTel As String = ""
         ' schema.xsd (the authority's) is not in oApp.Dir: the log says so and is opened with
@@ -82,7 +83,7 @@ Public Class TELETests
         Assert.Contains("<RagioneSociale>Az. Agricola Verdi</RagioneSociale>", strXml)
         Assert.Contains("<codRecipiente>3</codRecipiente>", strXml)
         Assert.Contains("<quantita>1.005</quantita>", strXml)
-        For Each strAltra As String In {"<PraticheEnologiche>77<", "<Codice>ZZ9<"}
+        For Each strAltra As String In {"<PraticheEnologiche>77<", "<Codice>ZZ9<", "<Menzioni>MT9<", "<PaesiProvenienza>250<"}
             Assert.DoesNotContain(strAltra, strXml)
         Next
         Dim strEsiti As String = File.ReadAllText(Directory.GetFiles(strDir, "EsitiTelematico__*.TXT", SearchOption.AllDirectories).Single())
