@@ -310,7 +310,7 @@ Public Class CLD15TELE
 
     ''' <summary>
     ''' ListaOperazioni and strDitta's sibling ditta are not read here, and strDitta selects the
-    ''' company codes. Selection rules follow the same Tipobf and Magazzino meaning as
+    ''' company codes and movements. Selection rules follow the same Tipobf and Magazzino meaning as
     ''' SbloccaMovimenti.
     ''' </summary>
     Public Overridable Function GeneraMovimentiTelematico(strDitta As String, Percorso As String, Visualizza As Boolean, ditta As String, _
@@ -402,7 +402,7 @@ Public Class CLD15TELE
                             + " testmag On movmag.codditt = testmag.codditt And movmag.mm_tipork = testmag.tm_tipork And movmag.mm_anno = testmag.tm_anno And movmag.mm_serie = testmag.tm_serie And " _
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf On testmag.tm_tipobf = tabtpbf.tb_codtpbf And testmag.codditt = tabtpbf.codditt " _
-                        + " where mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) + " " _
+                        + " where movmag.codditt=" & CLN__STD.CStrSQL(strDitta) & " and mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) + " " _
                         + " order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 Else
                     sSQL = "Select tm_hhcommittente, tb_destpbf,tm_codhhod,tm_note, " _
@@ -420,7 +420,7 @@ Public Class CLD15TELE
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf On testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                             + " and testmag.codditt = tabtpbf.codditt " _
-                        + " where km_magaz=" & Magazzino & " and mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) + " " _
+                        + " where movmag.codditt=" & CLN__STD.CStrSQL(strDitta) & " and km_magaz=" & Magazzino & " and mm_quant<>0 And mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc>=" + CLN__STD.CDataSQL(datini) + " and tm_datdoc<=" + CLN__STD.CDataSQL(datfin) + " " _
                         + " order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 End If
             Else
@@ -438,7 +438,7 @@ Public Class CLD15TELE
                             + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                             + " tabtpbf ON testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                             + " and testmag.codditt = tabtpbf.codditt " _
-                        + " where mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
+                        + " where movmag.codditt=" & CLN__STD.CStrSQL(strDitta) & " and mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
                         + "order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 Else
                     sSQL = "Select tm_hhcommittente, tb_destpbf, case when tm_tipork='U' then 'T' else tm_tipork end as tm_tipork, tm_codhhod,tm_anno, tm_note, tm_conto, tm_datdoc, tm_numdoc, tm_tipobf, tb_hhcodope, " _
@@ -454,7 +454,7 @@ Public Class CLD15TELE
                            + " movmag.mm_numdoc = testmag.tm_numdoc INNER JOIN " _
                            + " tabtpbf ON testmag.tm_tipobf = tabtpbf.tb_codtpbf " _
                            + " and testmag.codditt = tabtpbf.codditt " _
-                       + " where  km_magaz=" & Magazzino & " and mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
+                       + " where movmag.codditt=" & CLN__STD.CStrSQL(strDitta) & " and  km_magaz=" & Magazzino & " and mm_quant<>0 and mm_hhfltelematico='N' and tb_hhcodope<>' ' and ar_hhcodcategoria<>' ' and tm_datdoc=" + CLN__STD.CDataSQL(datini) + " and tm_tipobf=" & Tipobf & " " _
                        + "order by tm_datdoc, tm_tipork, tm_serie, tm_numdoc, mm_riga"
                 End If
             End If

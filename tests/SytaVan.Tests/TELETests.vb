@@ -52,12 +52,16 @@ Public Class TELETests
 
     <Fact>
     Public Sub RegistroInAnteprimaRaggruppaArticoliERiempieLaTabellaDiStampa()
+        ' another company with the same document, articles and loads in the period
+        For Each t As String In {"tabtpbf", "testmag", "artico", "movmag", "keymag"}
+            oCld.Execute("CREATE TEMP TABLE x AS SELECT * FROM " & t & "; UPDATE x SET codditt = 'ALTRA'; INSERT INTO " & t & " SELECT * FROM x; DROP TABLE x")
+        Next
         Dim oTele As Object = Tele()
         Assert.IsType(Of CLD15TELE)(oTele.oCldTele)
         Dim l As New List(Of String), strLog As String = "", strTel As String = ""
         Assert.True(oTele.ElaboraRegistroTelematico(Path.Combine(strDir, "out"), True, 0, 0, "01/12/2026", "31/12/2026", l, strLog, strTel))
         ' VINO2 has VINO1's key: it takes VINO1's telematic id; BIANCO differs by colour
-        Dim dtr As DataRowCollection = Righe("SELECT ar_codart, ar_hhidtelematico FROM artico ORDER BY ar_codart")
+        Dim dtr As DataRowCollection = Righe("SELECT ar_codart, ar_hhidtelematico FROM artico WHERE codditt = 'PROVA' ORDER BY ar_codart")
         Assert.Equal({"BIANCO", "VINO1", "VINO1"}, dtr.Cast(Of DataRow).Select(Function(x) CStr(x(1)).Trim).ToArray())
         dtr = Righe("SELECT tb_codart, tb_carico, tb_scarico, tb_tipodocumento FROM tthhregistri ORDER BY tb_codart")
         Assert.Equal(3, dtr.Count)
