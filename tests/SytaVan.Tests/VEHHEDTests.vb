@@ -123,10 +123,6 @@ Public Class VEHHEDTests
     Public Sub OrdersFileWithTwoOrdersMakesTwoOrders()
         Dim oCld As CLD__BASE = Dati("1")
         oCld.Execute("INSERT INTO tabnuma (codditt, tb_numtipo, tb_numserie, tb_numcodl, tb_numval) VALUES ('PROVA', 'R', ' ', 2026, 41)")
-        ' the schema lacks td_datdoc and types td_subcommeca int, SettaTestata writes a date and " "
-        For Each s As String In {"ADD COLUMN td_datdoc datetime", "DROP COLUMN td_subcommeca", "ADD COLUMN td_subcommeca varchar(255)"}
-            oCld.Execute("ALTER TABLE testord " & s)
-        Next
         oCld.Execute("INSERT INTO barcode (codditt, bc_code, bc_codart) VALUES ('PROVA', '8001', 'BARB75')")
         oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_unmis, ar_codiva) VALUES ('PROVA', 'BARB75', 'NR', 22)")
         Dim r = Function(w As Integer(), v As String()) String.Concat(w.Select(Function(n, i) If(i < v.Length, v(i), "").PadRight(n)))
