@@ -72,6 +72,7 @@ Public Class VEHHEDTests
         Assert.Equal("2", Esporta(0))
         Dim righe As String() = File.ReadAllLines(Path.Combine(strDir, "FATT_20261201.txt"))
         Assert.Equal(2, righe.Count(Function(r) r.StartsWith("BGM01234560789")))
+        Assert.Contains(righe, Function(r) r.StartsWith("BGM01234560789") AndAlso r.Contains("INVOIC16" & Space(33) & "20261210"))
         Assert.Equal(3, righe.Count(Function(r) r.StartsWith("DET")))
         Assert.Contains(righe, Function(r) r.StartsWith("TMA+000000000122000"))
     End Sub
@@ -116,5 +117,32 @@ Public Class VEHHEDTests
         Finally
             Thread.CurrentThread.CurrentCulture = oCult
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub OrdersFileWithTwoOrdersMakesTwoOrders()
+        Dim oCld As CLD__BASE = Dati("1")
+        oCld.Execute("INSERT INTO tabnuma (codditt, tb_numtipo, tb_numserie, tb_numcodl, tb_numval) VALUES ('PROVA', 'R', ' ', 2026, 41)")
+        oCld.Execute("INSERT INTO barcode (codditt, bc_code, bc_codart) VALUES ('PROVA', '8001', 'BARB75')")
+        oCld.Execute("INSERT INTO artico (codditt, ar_codart, ar_unmis, ar_codiva) VALUES ('PROVA', 'BARB75', 'NR', 22)")
+        Dim r = Function(w As Integer(), v As String()) String.Concat(w.Select(Function(n, i) If(i < v.Length, v(i), "").PadRight(n)))
+        Dim strFile As String = Path.GetTempFileName(), righe As New List(Of String)
+        For Each strOrd As String In {"ORD1", "ORD2"}
+            righe.Add(r({3, 35, 4, 14, 35, 4, 14, 6, 35, 8, 4, 3, 3, 3}, {"BGM", "", "", "", "", "", "", "", strOrd, "20261201"}))
+            righe.Add(r({3, 17, 3, 70, 70, 35, 9, 9, 3}, {"NAI", "04916380159", "VA"}))
+            righe.Add(r({3, 17, 3, 70, 70, 35, 9, 9, 3}, {"NAD", "1", "92"}))
+            righe.Add(r({3, 8, 4, 3, 8, 4, 3}, {"DTM", "20261210"}))
+            righe.Add(r({3, 6, 35, 3, 35, 35, 35, 35, 3, 15, 3, 15, 3, 3, 15, 3, 15, 3, 15, 3, 3}, {"LIN", "1", "", "", "8001", "", "", "Barbera", "", "12000", "", "", "", "", "6000"}))
+        Next
+        File.WriteAllLines(strFile, righe)
+        Using frm As FRMVEHHED = CType(HostStart.ApriForm(New CLE__MENU(New CLE__APP With {.Ditta = "PROVA"}), "FRMVEHHED"), FRMVEHHED)
+            Dim strMsg As String = ""
+            Assert.True(frm.oCleHhed.LetturaFileEDI(strFile))
+            Assert.True(frm.oCleHhed.GeneraOrdine(Today, " ", 2026, strMsg))
+            Assert.Equal("INSERITO IMPEGNO CLIENTE N. 43", strMsg)
+        End Using
+        ' one order for each BGM, with its own reference and line
+        Dim dt As DataTable = oCld.OpenRecordset("SELECT td_numord, td_riferim, (SELECT COUNT(*) FROM movord WHERE mo_numord = td_numord) AS n FROM testord ORDER BY td_numord")
+        Assert.Equal({"42 ORD1 1", "43 ORD2 1"}, dt.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & Trim(x(1)) & " " & x(2)))
     End Sub
 End Class
